@@ -1,0 +1,7 @@
+Namespace My
+    Partial Friend Class MyApplication
+        Protected Overrides Sub OnCreateMainForm()
+            Me.MainForm = Global.Friend_of_Shortcut_setup.Friend_Setup_Main_Form
+        End Sub
+    End Class
+End Namespace
