@@ -464,14 +464,14 @@ Public Class Friend_Index_013_Form
 
                 dtLeft_Form_Title = "インデックス右クリックメニュー"
 
-                dtLeft_Form_Menu(0) = "・本サブメニューを閉じる" & ControlChars.FullWidthSpace
-                dtLeft_Form_Menu(1) = "・新たなファィラーで開く" & ControlChars.FullWidthSpace
-                dtLeft_Form_Menu(2) = "・Windowsのファイラーで開く" & ControlChars.FullWidthSpace
-                dtLeft_Form_Menu(3) = "・フォルダの削除" & ControlChars.FullWidthSpace
-                dtLeft_Form_Menu(4) = "・フォルダのコピー" & ControlChars.FullWidthSpace
-                dtLeft_Form_Menu(5) = "・フォルダのリネーム" & ControlChars.FullWidthSpace
-                dtLeft_Form_Menu(6) = "・フォルダの切り取り" & ControlChars.FullWidthSpace
-                dtLeft_Form_Menu(7) = "・フォルダ、ファイルの貼り付け" & ControlChars.FullWidthSpace
+                dtLeft_Form_Menu(0) = "・本サブメニューを閉じる　"
+                dtLeft_Form_Menu(1) = "・新たなファィラーで開く　"
+                dtLeft_Form_Menu(2) = "・Windowsのファイラーで開く　"
+                dtLeft_Form_Menu(3) = "・フォルダの削除　"
+                dtLeft_Form_Menu(4) = "・フォルダのコピー　"
+                dtLeft_Form_Menu(5) = "・フォルダのリネーム　"
+                dtLeft_Form_Menu(6) = "・フォルダの切り取り　"
+                dtLeft_Form_Menu(7) = "・フォルダ、ファイルの貼り付け　"
 
                 dtLeft_Form_Req_Top = CShort(Me.Top)
                 dtLeft_Form_Req_Left = CShort(Me.Left + 250)
@@ -511,11 +511,11 @@ Public Class Friend_Index_013_Form
 
                 dtLeft_Form_Req_Menu_Entry = 5
 
-                dtLeft_Form_Menu(0) = "・本サブメニューを閉じる" & ControlChars.FullWidthSpace
-                dtLeft_Form_Menu(1) = "・ファイルの削除" & ControlChars.FullWidthSpace
-                dtLeft_Form_Menu(2) = "・ファイルのコピー" & ControlChars.FullWidthSpace
-                dtLeft_Form_Menu(3) = "・ファイルのリネーム" & ControlChars.FullWidthSpace
-                dtLeft_Form_Menu(4) = "・ファイルの切り取り" & ControlChars.FullWidthSpace
+                dtLeft_Form_Menu(0) = "・本サブメニューを閉じる　"
+                dtLeft_Form_Menu(1) = "・ファイルの削除　"
+                dtLeft_Form_Menu(2) = "・ファイルのコピー　"
+                dtLeft_Form_Menu(3) = "・ファイルのリネーム　"
+                dtLeft_Form_Menu(4) = "・ファイルの切り取り　"
 
                 dtLeft_Form_Req_Top = CShort(Me.Top)
                 dtLeft_Form_Req_Left = CShort(Me.Left + 250)

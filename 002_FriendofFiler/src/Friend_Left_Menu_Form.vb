@@ -91,8 +91,8 @@ Public Class Friend_Left_Menu_Form
         ' is 0 and the start value is the panel's 20 pixels.
         dtLeft_Form_Height = Friend_Left_Title_Button.Top + Friend_Left_Title_Panel.Height
 
-        ' dtLeft_Form_Entry is shared state, not a local. It doubles as the loop counter, and the
-        ' KeyDown handler reads the value it holds after the loop.
+        ' dtLeft_Form_Entry is shared state, not a local. It doubles as the loop counter; the
+        ' KeyDown handler checks the requested count instead.
         For dtLeft_Form_Entry = 1 To dtLeft_Form_Max_Entry
             Select Case dtLeft_Form_Entry
 
@@ -443,7 +443,7 @@ Public Class Friend_Left_Menu_Form
     Private Sub Friend_Left_Menu_Form_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         '１
         If e.KeyCode = Keys.D1 And e.Alt = True Then
-            If dtLeft_Form_Entry >= 1 Then
+            If dtLeft_Form_Req_Menu_Entry >= 1 Then
                 dtLeft_Form_Select = 1
                 Me.Close()
                 Call MyBase.Dispose()
@@ -454,7 +454,7 @@ Public Class Friend_Left_Menu_Form
             End If
         '２
         ElseIf e.KeyCode = Keys.D2 And e.Alt = True Then
-            If dtLeft_Form_Entry >= 2 Then
+            If dtLeft_Form_Req_Menu_Entry >= 2 Then
                 dtLeft_Form_Select = 2
                 Me.Close()
                 Call MyBase.Dispose()
@@ -465,7 +465,7 @@ Public Class Friend_Left_Menu_Form
             End If
         '３
         ElseIf e.KeyCode = Keys.D3 And e.Alt = True Then
-            If dtLeft_Form_Entry >= 3 Then
+            If dtLeft_Form_Req_Menu_Entry >= 3 Then
                 dtLeft_Form_Select = 3
                 Me.Close()
                 Call MyBase.Dispose()
@@ -476,7 +476,7 @@ Public Class Friend_Left_Menu_Form
             End If
         '4
         ElseIf e.KeyCode = Keys.D4 And e.Alt = True Then
-            If dtLeft_Form_Entry >= 4 Then
+            If dtLeft_Form_Req_Menu_Entry >= 4 Then
                 dtLeft_Form_Select = 4
                 Me.Close()
                 Call MyBase.Dispose()
@@ -487,7 +487,7 @@ Public Class Friend_Left_Menu_Form
             End If
         '5
         ElseIf e.KeyCode = Keys.D5 And e.Alt = True Then
-            If dtLeft_Form_Entry >= 5 Then
+            If dtLeft_Form_Req_Menu_Entry >= 5 Then
                 dtLeft_Form_Select = 5
                 Me.Close()
                 Call MyBase.Dispose()
@@ -498,7 +498,7 @@ Public Class Friend_Left_Menu_Form
             End If
         '6
         ElseIf e.KeyCode = Keys.D6 And e.Alt = True Then
-            If dtLeft_Form_Entry >= 6 Then
+            If dtLeft_Form_Req_Menu_Entry >= 6 Then
                 dtLeft_Form_Select = 6
                 Me.Close()
                 Call MyBase.Dispose()
@@ -509,7 +509,7 @@ Public Class Friend_Left_Menu_Form
             End If
         '7
         ElseIf e.KeyCode = Keys.D7 And e.Alt = True Then
-            If dtLeft_Form_Entry >= 7 Then
+            If dtLeft_Form_Req_Menu_Entry >= 7 Then
                 dtLeft_Form_Select = 7
                 Me.Close()
                 Call MyBase.Dispose()
@@ -520,7 +520,7 @@ Public Class Friend_Left_Menu_Form
             End If
         '8
         ElseIf e.KeyCode = Keys.D8 And e.Alt = True Then
-            If dtLeft_Form_Entry >= 8 Then
+            If dtLeft_Form_Req_Menu_Entry >= 8 Then
                 dtLeft_Form_Select = 8
                 Me.Close()
                 Call MyBase.Dispose()
@@ -531,7 +531,7 @@ Public Class Friend_Left_Menu_Form
             End If
         '9
         ElseIf e.KeyCode = Keys.D9 And e.Alt = True Then
-            If dtLeft_Form_Entry >= 9 Then
+            If dtLeft_Form_Req_Menu_Entry >= 9 Then
                 dtLeft_Form_Select = 9
                 Me.Close()
                 Call MyBase.Dispose()
@@ -542,7 +542,7 @@ Public Class Friend_Left_Menu_Form
             End If
         '10
         ElseIf e.KeyCode = Keys.A And e.Alt = True Then
-            If dtLeft_Form_Entry >= 10 Then
+            If dtLeft_Form_Req_Menu_Entry >= 10 Then
                 dtLeft_Form_Select = 10
                 Me.Close()
                 Call MyBase.Dispose()
@@ -554,7 +554,7 @@ Public Class Friend_Left_Menu_Form
 
         '11
         ElseIf e.KeyCode = Keys.B And e.Alt = True Then
-            If dtLeft_Form_Entry >= 11 Then
+            If dtLeft_Form_Req_Menu_Entry >= 11 Then
                 dtLeft_Form_Select = 11
                 Me.Close()
                 Call MyBase.Dispose()
@@ -565,7 +565,7 @@ Public Class Friend_Left_Menu_Form
             End If
         '12
         ElseIf e.KeyCode = Keys.C And e.Alt = True Then
-            If dtLeft_Form_Entry >= 12 Then
+            If dtLeft_Form_Req_Menu_Entry >= 12 Then
                 dtLeft_Form_Select = 12
                 Me.Close()
                 Call MyBase.Dispose()
@@ -576,7 +576,7 @@ Public Class Friend_Left_Menu_Form
             End If
         '13
         ElseIf e.KeyCode = Keys.D And e.Alt = True Then
-            If dtLeft_Form_Entry >= 13 Then
+            If dtLeft_Form_Req_Menu_Entry >= 13 Then
                 dtLeft_Form_Select = 13
                 Me.Close()
                 Call MyBase.Dispose()
@@ -588,7 +588,7 @@ Public Class Friend_Left_Menu_Form
 
         '14
         ElseIf e.KeyCode = Keys.E And e.Alt = True Then
-            If dtLeft_Form_Entry >= 14 Then
+            If dtLeft_Form_Req_Menu_Entry >= 14 Then
                 dtLeft_Form_Select = 14
                 Me.Close()
                 Call MyBase.Dispose()
@@ -599,7 +599,7 @@ Public Class Friend_Left_Menu_Form
             End If
         '15
         ElseIf e.KeyCode = Keys.F And e.Alt = True Then
-            If dtLeft_Form_Entry >= 15 Then
+            If dtLeft_Form_Req_Menu_Entry >= 15 Then
                 dtLeft_Form_Select = 15
                 Me.Close()
                 Call MyBase.Dispose()

@@ -121,7 +121,7 @@ Partial Public Class Friend_Main_Filer_Form
                 dtDrop_Index_Entry = 1
                 dtDrop_Index_Mode = "P"c
                 dtDrop_Index_Path = dtWindows_File_Desktop
-                Call Friend_Main_Filer_Form.Friend_Main_Public_Sub_DragDrop_Proc_Sub()
+                Call Me.Friend_Main_Public_Sub_DragDrop_Proc_Sub()
             Case 3      'マイドキュメント
                 'マイドキュメントフォルダのパスを取得する
                 dtWindows_File_My_Documents = System.Environment.GetFolderPath(
@@ -130,13 +130,13 @@ Partial Public Class Friend_Main_Filer_Form
                 dtDrop_Index_Entry = 1
                 dtDrop_Index_Mode = "P"c
                 dtDrop_Index_Path = dtWindows_File_My_Documents
-                Call Friend_Main_Filer_Form.Friend_Main_Public_Sub_DragDrop_Proc_Sub()
+                Call Me.Friend_Main_Public_Sub_DragDrop_Proc_Sub()
             Case 4      'バックアップフォルダ
                 dtDrop_Index_Status = "N"c
                 dtDrop_Index_Entry = 1
                 dtDrop_Index_Mode = "P"c
                 dtDrop_Index_Path = dcProgram_BackUp_File_Dir
-                Call Friend_Main_Filer_Form.Friend_Main_Public_Sub_DragDrop_Proc_Sub()
+                Call Me.Friend_Main_Public_Sub_DragDrop_Proc_Sub()
             ' Selections 0 and 1 leave everything as it is.
             Case 0
             Case 1
@@ -147,7 +147,7 @@ Partial Public Class Friend_Main_Filer_Form
                 dtDrop_Index_Entry = 1
                 dtDrop_Index_Mode = "P"c
                 dtDrop_Index_Path = dtDrive(dtDrive_List_Entry - 1).Name
-                Call Friend_Main_Filer_Form.Friend_Main_Public_Sub_DragDrop_Proc_Sub()
+                Call Me.Friend_Main_Public_Sub_DragDrop_Proc_Sub()
         End Select
 
         Exit Sub

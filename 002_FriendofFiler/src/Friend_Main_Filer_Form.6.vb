@@ -220,6 +220,7 @@ Partial Public Class Friend_Main_Filer_Form
     '処理関数（ファイル名の降順）
     Private Sub _
         Friend_Filer_Sort_Name_Down_Proc()
+        dtFolder_Form_Button_Check = "Name D"
         ' Folders and files are sorted separately within their own ranges, so folders stay in
         ' their block ahead of or apart from files. A count of zero skips the loops.
         If dtFolder_Dir_Entry > 0 Then                    'フォルダ名のソート
@@ -269,6 +270,7 @@ Partial Public Class Friend_Main_Filer_Form
     '処理関数（ファイル名の昇順）
     Private Sub _
         Friend_Filer_Sort_Name_Up_Proc()
+        dtFolder_Form_Button_Check = "Name U"
         If dtFolder_Dir_Entry > 0 Then                    'フォルダ名のソート
             For dtFolder_Proc_Entry = dtFolder_Dir_Start_Entry To _
                                     dtFolder_Dir_Ended_Entry - 1
@@ -309,7 +311,7 @@ Partial Public Class Friend_Main_Filer_Form
     '処理関数（更新日時の降順）
     Private Sub _
         Friend_Filer_Sort_Date_Down_Proc()
-        dtFolder_Form_Button_Check = "Update"
+        dtFolder_Form_Button_Check = "Update D"
         '
         If dtFolder_Dir_Entry > 0 Then
             For dtFolder_Proc_Entry = dtFolder_Dir_Start_Entry To _
@@ -350,7 +352,7 @@ Partial Public Class Friend_Main_Filer_Form
     '処理関数（更新日時の昇順）
     Private Sub _
         Friend_Filer_Sort_Date_Up_Proc()
-        dtFolder_Form_Button_Check = "Update"
+        dtFolder_Form_Button_Check = "Update U"
         '
         If dtFolder_Dir_Entry > 0 Then
             For dtFolder_Proc_Entry = dtFolder_Dir_Start_Entry To _
@@ -391,6 +393,7 @@ Partial Public Class Friend_Main_Filer_Form
     '処理関数（拡張子の降順）
     Private Sub _
         Friend_Filer_Sort_Kaku_Down_Proc()
+        dtFolder_Form_Button_Check = "Kaku D"
         ' The extension sorts touch only the file range. Folders keep their current order.
         If dtFolder_File_Entry > 0 Then
             For dtFolder_Proc_Entry = dtFolder_File_Start_Entry To _
@@ -414,6 +417,7 @@ Partial Public Class Friend_Main_Filer_Form
     '処理関数（拡張子の昇順）
     Private Sub _
         Friend_Filer_Sort_Kaku_Up_Proc()
+        dtFolder_Form_Button_Check = "Kaku U"
         If dtFolder_File_Entry > 0 Then
             For dtFolder_Proc_Entry = dtFolder_File_Start_Entry To _
                                 dtFolder_File_Ended_Entry - 1

@@ -6,6 +6,7 @@ Partial Public Class Friend_Main_Filer_Form
     '　サイズの大きい方向へソート
     '########################################
     Private Sub Friend_Filer_Sort_Size_Down_Proc()
+        dtFolder_Form_Button_Check = "Size D"
 
         If dtFolder_File_Entry > 0 Then
             ' Entry numbers are 1-based while dtFolder_Data_Dmy is 0-based, hence every index is
@@ -31,6 +32,7 @@ Partial Public Class Friend_Main_Filer_Form
     '　サイズの小さい方向へソート
     '########################################
     Private Sub Friend_Filer_Sort_Size_Up_Proc()
+        dtFolder_Form_Button_Check = "Size U"
 
         If dtFolder_File_Entry > 0 Then
             For dtFolder_Proc_Entry = dtFolder_File_Start_Entry To dtFolder_File_Ended_Entry - 1

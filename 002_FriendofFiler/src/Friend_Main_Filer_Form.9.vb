@@ -353,7 +353,7 @@ Partial Public Class Friend_Main_Filer_Form
 
                     Case "F"
 
-                        dtPath_Form_Call_File_Name = System.IO.Path.GetFileName(dtFolder_Call_Path)
+                        dtPath_Form_Call_File_Name = System.IO.Path.GetFileName(dtPath_Form_Call_Path)
                         dtPath_Form_Mode = "Make"
                         Friend_File_Path_Form.ShowDialog()
 

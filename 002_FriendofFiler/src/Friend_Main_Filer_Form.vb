@@ -135,6 +135,7 @@ Partial Public Class Friend_Main_Filer_Form
         dcProgram_BackUp_File_Dir = dcProgram_Home_Dir & dcProgram_BackUp_Dir
         dcProgram_Temp_File_Dir = dcProgram_Home_Dir & dcProgram_Temp_Dir
         dcProgram_Watcher_File_Dir = dcProgram_Home_Dir & dcProgram_Watcher_Dir
+        Friend_Module_Etc_Sub_Temp_Dir_Check()
         If Directory.Exists(dcProgram_Watcher_File_Dir) Then
         Else
             ' This call also creates any missing parent folders.

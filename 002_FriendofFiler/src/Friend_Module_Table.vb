@@ -1829,7 +1829,7 @@ Module Friend_Module_Table
         ' It reads Now again rather than using Time_Now.
         dtOption_Proc_Date = Format(Now, "yyyyMMdd")
         '2019年6月30日
-        dcProgram_YyyyMmDd = Year(Time_Now) & "年" & Month(Time_Now) & "月" & Day(Time_Now) & "日"
+        dcProgram_YyyyMmDd = Year(Time_Now) & "年" & Month(Time_Now) & "月" & DateAndTime.Day(Time_Now) & "日"
         '曜日
         Day_Of_Week = Time_Now.DayOfWeek
         '0:日曜日 1:月曜日 2:火曜日 3:水曜日 4:木曜日 5:金曜日 6:土曜日

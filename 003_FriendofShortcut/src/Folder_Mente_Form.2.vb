@@ -91,7 +91,7 @@ Partial Public Class Folder_Mente_Form
         ' Groups are built before pages, and the page counts read below come from the tables these
         ' two calls fill.
         Call Friend_Module_Index_Page.Friend_Module_Index_Group()
-        Call Friend_Module_Index_Page.Friend_Module_Page_Make()
+        Call Friend_Module_Index_Page.Friend_Module_Index_Page()
         '
         Friend_Module_Table.dtMente_Page_Last_Entry = Friend_Module_Table.dtPage_Last_Entry
         '

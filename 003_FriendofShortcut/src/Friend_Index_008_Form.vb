@@ -403,7 +403,7 @@ Public Class Friend_Index_008_Form
                             Case 0
                                 '終了時の情報保存から起動
                                 Friend_Module_Table.dtOption_Folder_01 = Friend_Module_Table.dtIndex(Friend_Module_Table.dtIndex_Form_008_Entry - 1).Path
-                                Call Friend_Module_Registry.Friend_Module_Registry_Sub_Folder_Save()
+                                Call Friend_Module_Registry_Process.Friend_Module_Registry_Sub_Folder_Save()
                                 ProcessInfo_Shortcut.FileName = Friend_Module_Table.dcProgram_Home_Dir & "\Friend_of_Filer.exe"
                                 ProcessInfo_Shortcut.Arguments = "1" & " " & "REG"
                                 Try

@@ -386,7 +386,7 @@ Public Class Friend_Index_014_Form
                                 ' path is saved to the registry first, because the filer is
                                 ' started with only "1 REG" as its arguments.
                                 dtOption_Folder_01 = dtIndex(dtIndex_Form_014_Entry - 1).Path
-                                Friend_Module_Registry.Friend_Module_Registry_Sub_Folder_Save()     '   レジストリへの初期及び終了設定ファイルのフォルダーパスを格納する
+                                Friend_Module_Registry_Process.Friend_Module_Registry_Sub_Folder_Save()     '   レジストリへの初期及び終了設定ファイルのフォルダーパスを格納する
                                 buProcessStartInfo.FileName = dcProgram_Home_Dir & "\Friend_of_Filer.exe"
                                 buProcessStartInfo.Arguments = "1" & " " & "REG"
                                 Try

@@ -344,7 +344,7 @@ Public Class Friend_Index_015_Form
                                 ' The folder is saved to the registry before the launch; the
                                 ' launched program receives only "1 REG", not the path.
                                 dtOption_Folder_01 = dtIndex(dtIndex_Form_015_Entry - 1).Path
-                                Call Friend_Module_Registry.Friend_Module_Registry_Sub_Folder_Save()
+                                Call Friend_Module_Registry_Process.Friend_Module_Registry_Sub_Folder_Save()
                                 ptStart_Info.FileName = dcProgram_Home_Dir & "\Friend_of_Filer.exe"
                                 ptStart_Info.Arguments = "1 REG"
                                 Try

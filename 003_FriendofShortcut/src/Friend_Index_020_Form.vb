@@ -396,7 +396,7 @@ Public Class Friend_Index_020_Form
                                 ' is handed over through the saved folder setting, so the save
                                 ' must finish before Process.Start.
                                 Friend_Module_Table.dtOption_Folder_01 = Friend_Module_Table.dtIndex(Friend_Module_Table.dtIndex_Form_020_Entry - 1).Path
-                                Call Friend_Module_Registry.Friend_Module_Registry_Sub_Folder_Save()
+                                Call Friend_Module_Registry_Process.Friend_Module_Registry_Sub_Folder_Save()
                                 ptPinfo.FileName = Friend_Module_Table.dcProgram_Home_Dir + "\" + "Friend_of_Filer.exe"
                                 ptPinfo.Arguments = "1 " + "REG"
                                 Try

@@ -469,7 +469,7 @@ Public Class Friend_Index_038_Form
                                 ' saved registry option, not on the command line. The arguments
                                 ' are fixed.
                                 dtOption_Folder_01 = dtIndex(dtIndex_Form_038_Entry - 1).Path      'Ver.031
-                                Call Friend_Module_Registry.Friend_Module_Registry_Sub_Folder_Save()
+                                Call Friend_Module_Registry_Process.Friend_Module_Registry_Sub_Folder_Save()
                                 Path = dcProgram_Home_Dir & "\Friend_of_Filer.exe"
                                 myProcess.FileName = Path
                                 myProcess.Arguments = "1 REG"

@@ -69,6 +69,8 @@ Public Class Friend_Main_Form
         Friend_Module_Table.Folder_Friend_Module_Table_Sub_First_Initilaize()
 
         Friend_Module_Registry.Friend_Module_Registry_Initilaize()
+        ' 全オプションは上（004 と共用）で読み、フォルダKeyと LICENSE 状態は下（002 と共用）で設定する
+        Friend_Module_Registry_Process.Friend_Module_Registry_Initilaize()
 
         Friend_Module_Table.dcProgram_Msg_Title = "Friend of Shortcut Process Version " & Friend_Module_Table.dcProgram_Version & " - " & Friend_Module_Table.dcProgram_Revision & " ( " & Friend_Module_Table.dcProgram_key_Version & " - " & Friend_Module_Table.dcProgram_key_Number & " ) "
 
@@ -282,13 +284,13 @@ Public Class Friend_Main_Form
 
         Friend_Module_Table.dcLog_File_Dir = Friend_Module_Table.dcProgram_Temp_File_Dir
 
-        Friend_Module_ETC.Friend_Module_Etc_Sub_Temp_Dir_Check()
+        Friend_Module_ETC_Process.Friend_Module_Etc_Sub_Temp_Dir_Check()
 
         ' Option values are clamped to their ranges before the registry saves that follow, so no
         ' out-of-range value is written back.
         Friend_Main_Sub_Registry_Registry_SetUp()
 
-        Friend_Module_Registry.Friend_Module_Registry_Sub_Folder_Input()
+        Friend_Module_Registry_Process.Friend_Module_Registry_Sub_Folder_Input()
         Friend_Module_Registry.Friend_Module_Registry_Sub_Version_Save()
         Friend_Module_Registry.Friend_Module_Registry_Sub_Registry_Save()
 

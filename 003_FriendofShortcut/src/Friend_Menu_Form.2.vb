@@ -167,7 +167,7 @@ Partial Public Class Friend_Menu_Form
     Private Sub Friend_Menu_Index_Data_Make()
 
         Call Friend_Module_Index_Page.Friend_Module_Index_Group()
-        Call Friend_Module_Index_Page.Friend_Module_Index_Page_Make()
+        Call Friend_Module_Index_Page.Friend_Module_Index_Page()
 
         ' dtPage_Last_Entry is read only after both the group and page builds above have run.
         dtMenu_Page_Last_Entry = dtPage_Last_Entry

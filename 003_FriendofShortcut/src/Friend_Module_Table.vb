@@ -30,6 +30,7 @@ Module Friend_Module_Table
     Public drProgram_Version_OpenSubKey As String                       'Cas Folder open用退避
     Public drProgram_Option_OpenSubKey As String                        'オプションKey Folder open用退避
     Public drProgram_Folder_OpenSubKey As String                        'フォルダーKey Folder open用退避
+    Public drProgram_Cooperation_OpenSubKey As String
     ''' <summary>
     ''' Indexes 0 to 40, all filled by the setup sub.
     ''' </summary>
@@ -64,6 +65,32 @@ Module Friend_Module_Table
     Public dcProgram_Reg_Setup_Date As String = "yyyyMMdd"                      'プログラムインストール日'
     Public dcProgram_Reg_Mode As String = ""                                    'プログラムモード'
     Public dcProgram_Folder_Mode As String = ""                                 'フォルダーモード'
+    ' 以下は Friend_of_Filer と共用のモジュール（Registry_Process, ETC_Process）が使う
+    Public dcProgram_Cooperation_Mode As String = ""
+    Public drCooperation_Mode As Char = "N"
+    Public drCooperation_Entry As Short = 0
+    Public drCooperation_Data_01 As String = "Nothing"
+    Public drCooperation_Data_02 As String = "Nothing"
+    Public drCooperation_Data_03 As String = "Nothing"
+    Public drCooperation_Data_04 As String = "Nothing"
+    Public drCooperation_Data_05 As String = "Nothing"
+    Public drCooperation_Data_06 As String = "Nothing"
+    Public drCooperation_Data_07 As String = "Nothing"
+    Public drCooperation_Data_08 As String = "Nothing"
+    Public drCooperation_Data_09 As String = "Nothing"
+    Public drCooperation_Data_10 As String = "Nothing"
+    Public drCooperation_Data_11 As String = "Nothing"
+    Public drCooperation_Data_12 As String = "Nothing"
+    Public drCooperation_Data_13 As String = "Nothing"
+    Public drCooperation_Data_14 As String = "Nothing"
+    Public drCooperation_Data_15 As String = "Nothing"
+    Public drCooperation_Data_16 As String = "Nothing"
+    Public drCooperation_Data_17 As String = "Nothing"
+    Public drCooperation_Data_18 As String = "Nothing"
+    Public drCooperation_Data_19 As String = "Nothing"
+    Public drCooperation_Data_20 As String = "Nothing"
+    Public dtETC_Text_Count As Short
+    Public dtETC_Text_Width As Short
     Public dcProgram_key_Status As String = ""                                   'キー状態
     '*** レジストリー 保留KEY
     Public dcProgram_Reg_Master As Char = "0"
@@ -2355,7 +2382,7 @@ Module Friend_Module_Table
         ' This builds the display date in Japanese order, with 年, 月 and 日 after the numbers. Month
         ' and Day are plain integers, so a single-digit month or day appears with one digit,
         ' unlike the zero-padded dtOption_Proc_Date.
-        dcProgram_YyyyMmDd = Year(d) & "年" & Month(d) & "月" & Day(d) & "日"
+        dcProgram_YyyyMmDd = Year(d) & "年" & Month(d) & "月" & Microsoft.VisualBasic.Day(d) & "日"
         ' DayOfWeek runs from Sunday = 0 to Saturday = 6, which is the order of the cases below.
         ' Every value is covered, so a suffix is always appended. The suffix uses full-width
         ' parentheses, so a Monday ends the text with （月）.

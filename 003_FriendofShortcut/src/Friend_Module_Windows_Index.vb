@@ -377,6 +377,7 @@ Module Friend_Module_Windows_Index
         ' are not written and keep whatever they held, while a lower value leaves the later
         ' folders out.
         For dtWindows_File_Loop = 1 To dtWindows_File_Max_Entry
+            Try
 
             ' User and all-users folders come in pairs that share one option flag, so a single
             ' setting turns both buttons on or off.
@@ -388,7 +389,7 @@ Module Friend_Module_Windows_Index
                     dtWindows_File(dtWindows_File_Loop - 1).Type = "Desktop"
                     dtWindows_File(dtWindows_File_Loop - 1).Name = "* デスクトップ"
                     ' GetFolderPath returns "" when the folder is not present on this system. The
-                    ' Path and File calls below then get an empty path.
+                    ' Path calls below then throw, and the Catch marks the folder "N".
                     dtWindows_File_Path = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
                     dtWindows_File(dtWindows_File_Loop - 1).Path = dtWindows_File_Path
                     ' The fields are split from one path. "C:\Users\Public\Desktop" gives File
@@ -952,6 +953,9 @@ Module Friend_Module_Windows_Index
                     End If
 
             End Select
+            Catch ex As ArgumentException                    ' パスのないフォルダ（""）は一覧に出さない
+                dtWindows_File(dtWindows_File_Loop - 1).Status = "N"
+            End Try
 
         Next
 

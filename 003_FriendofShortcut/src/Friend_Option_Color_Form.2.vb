@@ -93,7 +93,7 @@ Partial Public Class Friend_Option_Color_Form
         ' open.
         dtColor_Form_Left = dtColor_Form_Call_Left
         'レジストリから色、フォントのデータを導入
-        Call Friend_Module_Registry_Sub_Registry_Input()
+        Call Friend_Module_Registry.Friend_Module_Registry_Sub_Registry_Input()
 
         ' This maps the stored background choice to a radio button: 0 is Dimgray, 1 Indigo, 2
         ' Purple, 3 Navy and 4 the "other" option. Any value outside 0 to 4 matches no case, so no

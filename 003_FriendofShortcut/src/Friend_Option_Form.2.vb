@@ -125,7 +125,7 @@ Partial Public Class Friend_Option_Form
     Private Sub Friend_Menu_Option_Close_Button_Click(sender As Object, e As EventArgs) Handles Friend_Menu_Option_Close_Button.Click
 
         'レジストリの書き込み
-        Call Friend_Module_Registry_Sub_Registry_Save()
+        Call Friend_Module_Registry.Friend_Module_Registry_Sub_Registry_Save()
 
         ' Once the status is "TERM", every NumericUpDown handler stops copying values, so changes
         ' raised while the form closes are not recorded.

@@ -29,7 +29,7 @@ Partial Public Class Friend_Option_Form
         ' This reads the stored settings that all checks below validate and show. The position,
         ' size and form colours above come from values held before this read. The panel and button
         ' colours below come from values after it.
-        Call Friend_Module_Registry_Sub_Registry_Input()
+        Call Friend_Module_Registry.Friend_Module_Registry_Sub_Registry_Input()
 
 
         'メニュー部の色設定表示

@@ -47,8 +47,8 @@ Public Class Friend_End_Contract_Form
             '画像ファイルを全て削除する（中のファイルを削除しないとフォルダは削除できない
             Friend_End_Image_Delete()
             ' ThrowIfDirectoryNonEmpty only succeeds because the helper above has just emptied the
-            ' folder. The helper removes top-level files only, so a leftover subfolder or file
-            ' makes this throw. The remaining folders and all registry cleanup are then skipped.
+            ' folder. The helper removes top-level files only; BackUp, which holds the filer's dated
+            ' subfolders, is therefore deleted with all its contents.
             My.Computer.FileSystem.DeleteDirectory(dcProgram_Image_File_Dir, Microsoft.VisualBasic.FileIO.DeleteDirectoryOption.ThrowIfDirectoryNonEmpty)
         End If
         If System.IO.Directory.Exists(dcProgram_Proc_File_Dir) Then
@@ -64,7 +64,7 @@ Public Class Friend_End_Contract_Form
         If System.IO.Directory.Exists(dcProgram_BackUp_File_Dir) Then
             'バックアップファイルを全て削除する（中のファイルを削除しないとフォルダは削除できない
             Friend_End_BackUp_Delete()
-            My.Computer.FileSystem.DeleteDirectory(dcProgram_BackUp_File_Dir, Microsoft.VisualBasic.FileIO.DeleteDirectoryOption.ThrowIfDirectoryNonEmpty)
+            My.Computer.FileSystem.DeleteDirectory(dcProgram_BackUp_File_Dir, Microsoft.VisualBasic.FileIO.DeleteDirectoryOption.DeleteAllContents)
         End If
         If System.IO.Directory.Exists(dcProgram_Watcher_File_Dir) Then
             'ウォッチャファイルを全て削除する（中のファイルを削除しないとフォルダは削除できない
@@ -101,7 +101,7 @@ Public Class Friend_End_Contract_Form
         'Shell レジストリキー検索 MNUファイル　共通
         dcProgram_Reg_Shell = dcProgram_Reg_DesktopBackground & dcProgram_Reg_Key_Exe_Command
         ' Opening writable doubles as an existence test, since OpenSubKey returns Nothing for a
-        ' missing key. Each of the five context-menu keys is checked and deleted on its own, so a
+        ' missing key. Each of the six context-menu keys is checked and deleted on its own, so a
         ' missing one does not stop the others.
         regKey = My.Computer.Registry.CurrentUser.OpenSubKey(dcProgram_Reg_Shell, True)
         '情報　：　レジストリキーは存在するのか
@@ -111,6 +111,7 @@ Public Class Friend_End_Contract_Form
             'オープン中のキーをクローズする
             regKey.Close()
         End If
+        My.Computer.Registry.CurrentUser.DeleteSubKeyTree(dcProgram_Reg_DesktopBackground & dcProgram_Reg_Key_Exe_Filer_Command, False)
 
         'Shell レジストリキー検索 MNUファイル　共通
         dcProgram_Reg_Shell = dcProgram_Reg_Directory & dcProgram_Reg_Key_Filer_Command

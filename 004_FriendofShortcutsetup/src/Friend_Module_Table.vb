@@ -2103,7 +2103,7 @@ Friend Module Friend_Module_Table
         ' sort in date order as text.
         dtOption_Proc_Date = Format(Now, "yyyyMMdd")
         'Today
-        dcProgram_YyyyMmDd = Year(dwYobi) & "年" & Month(dwYobi) & "月" & Day(dwYobi) & "日"
+        dcProgram_YyyyMmDd = Year(dwYobi) & "年" & Month(dwYobi) & "月" & Microsoft.VisualBasic.Day(dwYobi) & "日"
         ' DayOfWeek runs from Sunday = 0 to Saturday = 6, and every value has a case below, so a
         ' weekday in full-width brackets is always appended.
         wrk_week = CInt(dwYobi.DayOfWeek)
