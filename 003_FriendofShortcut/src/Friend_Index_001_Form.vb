@@ -778,7 +778,6 @@ Public Class Friend_Index_001_Form
 
             End Select
 
-            dtIndex(ptIndex_Entry - 1) = dtIndex_Drop(0)
             Call Folder_Mente_Form.Friend_Public_Sub_Index_Close_Reqest()
 
         Else
