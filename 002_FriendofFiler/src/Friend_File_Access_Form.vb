@@ -1353,8 +1353,9 @@ Public Class Friend_File_Access_Form
 
     ''' <summary>
     ''' The copy routines report through dtFile_IO_Status and dtFile_IO_Error and do not throw to
-    ''' the caller. ThrowException turns a cancel in the error dialog into an exception, so a
-    ''' cancelled copy is reported as E.
+    ''' the caller. Files are copied through FileIO.FileSystem, because Mono's My.Computer.FileSystem
+    ''' copies a file with these options as a folder and fails. ThrowException turns a cancel in the
+    ''' error dialog into an exception, so a cancelled copy is reported as E.
     ''' </summary>
     Private Sub Friend_File_Access_BackUp_Directory_Copy()
         dtFile_IO_Status = "N"
@@ -1369,7 +1370,7 @@ Public Class Friend_File_Access_Form
     Private Sub Friend_File_Access_BackUp_File_Copy()
         dtFile_IO_Status = "N"
         Try
-            My.Computer.FileSystem.CopyFile(dtFile_Org_Path, dtFile_BackUp_Path,
+            FileIO.FileSystem.CopyFile(dtFile_Org_Path, dtFile_BackUp_Path,
                     UIOption.OnlyErrorDialogs, UICancelOption.ThrowException)
         Catch ex As Exception
             dtFile_IO_Status = "E"
@@ -1389,7 +1390,7 @@ Public Class Friend_File_Access_Form
     Private Sub Friend_File_Access_ReName_File_Copy()
         dtFile_IO_Status = "N"
         Try
-            My.Computer.FileSystem.CopyFile(dtFile_Org_Path, dtFile_Copy_Path,
+            FileIO.FileSystem.CopyFile(dtFile_Org_Path, dtFile_Copy_Path,
                     UIOption.OnlyErrorDialogs, UICancelOption.ThrowException)
         Catch ex As Exception
             dtFile_IO_Status = "E"
@@ -1409,7 +1410,7 @@ Public Class Friend_File_Access_Form
     Private Sub Friend_File_Access_Paste_File_Copy()
         dtFile_IO_Status = "N"
         Try
-            My.Computer.FileSystem.CopyFile(dtFile_Org_Path, dtFile_Copy_Path,
+            FileIO.FileSystem.CopyFile(dtFile_Org_Path, dtFile_Copy_Path,
                     UIOption.OnlyErrorDialogs, UICancelOption.ThrowException)
         Catch ex As Exception
             dtFile_IO_Status = "E"

@@ -193,12 +193,8 @@ Partial Public Class Folder_Mente_Form
         dtTool_Msg_Request = "L"
         Call Friend_Mente_Short_Msg()
     End Sub
-    ''' <summary>
-    ''' A plain click ends maintenance and saves, the same as submenu choice 2. The submenu routine
-    ''' is not reached from here.
-    ''' </summary>
     Private Sub Mente_Menu_Button_Click(sender As Object, e As EventArgs) Handles Mente_Menu_Button.Click
-        Call Mente_Menu_Button_Click_Proc_End()
+        Call Mente_Menu_Button_Click_Proc()
     End Sub
     ''' <summary>
     ''' Shows the maintenance submenu as a modal list and acts on the choice. The returned selection
@@ -251,15 +247,12 @@ Partial Public Class Folder_Mente_Form
             dcLog_Data = "Mente Ended              "
             Call Friend_Module_Log_Sub_Memory_Data()
         End If
-        ' This routine alone sets dtMain_Form_Return. The other three exit routines set
-        ' dtMente_Call_Form_Return instead.
         dtMain_Form_Return = "MENU"             'In	： インデックスに関するリターンコード終了（メニュー選択）
         Me.Close()
         Me.Dispose()
     End Sub
     ''' <summary>
-    ''' Same as the routine above except that nothing is saved, and the return code is "END" in
-    ''' dtMente_Call_Form_Return.
+    ''' Same as the routine above except that nothing is saved.
     ''' </summary>
     Private Sub Mente_Menu_Button_Click_Proc_Ab_End()
         dtMente_Form_Control_Reqest = "T"       '	メンテ：終了要求中（ウェイクアップ）
@@ -268,7 +261,7 @@ Partial Public Class Folder_Mente_Form
             dcLog_Data = "Mente Ended              "
             Call Friend_Module_Log_Sub_Memory_Data()
         End If
-        dtMente_Call_Form_Return = "END"        'In		：　メンテナンス終了戻り（終了）
+        dtMain_Form_Return = "MENU"             'In		：　メンテナンス終了戻り（終了）
         Me.Close()
         Me.Dispose()
     End Sub
@@ -280,7 +273,7 @@ Partial Public Class Folder_Mente_Form
             dcLog_Data = "Mente Ended              "
             Call Friend_Module_Log_Sub_Memory_Data()
         End If
-        dtMente_Call_Form_Return = "TERM"       'In		：　メンテナンス終了戻り（終了）
+        dtMain_Form_Return = "TERM"             'In		：　メンテナンス終了戻り（終了）
         Me.Close()
         Me.Dispose()
     End Sub
@@ -295,7 +288,7 @@ Partial Public Class Folder_Mente_Form
             dcLog_Data = "Mente Ended              "
             Call Friend_Module_Log_Sub_Memory_Data()
         End If
-        dtMente_Call_Form_Return = "TERM"       'In		：　メンテナンス終了戻り（終了）
+        dtMain_Form_Return = "TERM"             'In		：　メンテナンス終了戻り（終了）
         Me.Close()
         Me.Dispose()
     End Sub

@@ -221,7 +221,7 @@ Module Friend_Module_Drop
                 dtParg_File_Len = Format((dtParg_File_Size / 1024) / 1024, "#.#0") & " MB"
             End If
             '
-            dtIndex_Mast(dtIndex_Entry - 1).Size = dtParg_File_Len
+            dtIndex_Param.Size = dtParg_File_Len
             '                                                               Access_Date
             dtIndex_Param.Access_Date = CStr(System.IO.File.GetLastAccessTime(dtIndex_Param.Path))
             '                                                               Write_Date

@@ -180,7 +180,7 @@ Partial Public Class Friend_Option_Form
         End If
     End Sub
 
-    Private Sub Friend_Option_Form_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub Friend_Option_Form_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
 
         Select Case e.KeyCode
             Case Keys.D1 And e.Alt

@@ -11,7 +11,7 @@ Partial Public Class Friend_Option_Form
     '------------------------------------------------------------------
     '   OPTION項目の選択時処理
     '------------------------------------------------------------------
-    Private Sub Friend_Option_Form_Load(sender As Object, e As EventArgs)
+    Private Sub Friend_Option_Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Me.Top = dtOption_Form_Top
         Me.Left = dtOption_Form_Left
