@@ -164,6 +164,8 @@ Partial Public Class Friend_Main_Filer_Form
                 Exit Sub
         End Select
 
+        Call Friend_Module_Historys_File_Output()       'アクセス履歴・テーブル出力
+        Call Friend_Main_Ended_File_Make()              '終了ファイル生成
         Me.Visible = False
         ' Disposing the tray icon before exiting removes it from the notification area right away
         ' instead of leaving it until the mouse passes over it.

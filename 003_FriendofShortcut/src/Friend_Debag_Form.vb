@@ -82,6 +82,11 @@ Public Class Friend_Debag_Form
 
     End Sub
 
+    Private Sub Friend_Debag_ログ出力_Button_Click(sender As Object, e As EventArgs) Handles Friend_Debag_ログ出力_Button.Click
+        '       ログ出力ボタンの制御
+        Call Friend_Module_Debag_Data_open()
+    End Sub
+
     ''' <summary>
     ''' Rebuilds the list in a fixed order: pages, groups, master index, history index, windows
     ''' index, then processes. Each table is walked from entry 1 to its own count.

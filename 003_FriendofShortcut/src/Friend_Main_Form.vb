@@ -1111,7 +1111,7 @@ Public Class Friend_Main_Form
 
             Friend_Main_Watcher = New FileSystemWatcher()
 
-            Friend_Main_Watcher.Path = Friend_Module_Table.dcProgram_Watcher_File_Dir
+            Friend_Main_Watcher.Path = Friend_Module_Table.dcProgram_Watcher_File_Dir.Replace("\", IO.Path.DirectorySeparatorChar)
 
             Friend_Main_Watcher.NotifyFilter = IO.NotifyFilters.LastWrite Or IO.NotifyFilters.LastAccess Or IO.NotifyFilters.FileName Or IO.NotifyFilters.DirectoryName
             ' An empty filter watches every file in the folder.
@@ -1200,7 +1200,7 @@ Public Class Friend_Main_Form
 
                 Friend_Main_Watcher = New FileSystemWatcher()
 
-                Friend_Main_Watcher.Path = Friend_Module_Table.dcProgram_Watcher_File_Dir
+                Friend_Main_Watcher.Path = Friend_Module_Table.dcProgram_Watcher_File_Dir.Replace("\", IO.Path.DirectorySeparatorChar)
 
                 Friend_Main_Watcher.NotifyFilter = IO.NotifyFilters.LastWrite Or IO.NotifyFilters.LastAccess Or IO.NotifyFilters.FileName Or IO.NotifyFilters.DirectoryName
                 Friend_Main_Watcher.Filter = ""
@@ -1322,7 +1322,7 @@ Public Class Friend_Main_Form
                 Select Case Friend_Module_Table.dtWatcher_Proc_File_Kaku
                     Case ".Add_Index"
 
-                        Friend_Module_Add_Index.Friend_Module_Add_Index_Check()
+                        Friend_Menu_Form.Friend_Menu_Friend_of_Filer_Mode()
 
                         ' Make, Over and Nothing each show a short message. Any other mode shows
                         ' none.

@@ -383,9 +383,6 @@ Partial Public Class Friend_Menu_Form
 
         End Select
 
-        ' The mode is reset only after a successful registration; early exits leave it as it was.
-        dcProgram_Add_File_Mode = "Nothing"
-
     End Sub
 
     Private Sub Friend_Menu_Hdr_PictureBox_Click(sender As Object, e As EventArgs) Handles Friend_Menu_Hdr_PictureBox.Click

@@ -5,14 +5,15 @@ Module Friend_Module_Watcher_Directory
         '■ディレクトリ
         Call Friend_Module_Watcher_Directory_Check()
 
-        ' Handles one file per pass and stops only when a scan finds the folder empty. Every
-        ' handled file has to leave the folder, or the next scan picks it again.
+        ' Handles one file per pass and stops when a scan finds the folder empty, or when the file
+        ' just handled stays (a .Msg, or an .Add_Index that could not be added), as the next scan
+        ' would pick it again.
         Do
             '■ファイル名
             Call Friend_Module_Watcher_Directory_Read()
 
             '読み取り固定ファイルあれば処理して次へ
-        Loop While dtWatcher_File_Count <> 0
+        Loop While dtWatcher_File_Count <> 0 And System.IO.File.Exists(dtWatcher_Proc_Path) = False
 
     End Sub
     '■処理概要：フォルダー存在確認
