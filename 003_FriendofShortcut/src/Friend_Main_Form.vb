@@ -1293,14 +1293,14 @@ Public Class Friend_Main_Form
 
         ElseIf Friend_Module_Table.dtWatcher_Proc_Use_Entry < Friend_Module_Table.dtWatcher_Proc_Max_Entry Then
 
-            ' After the increment, the event is stored at index Use_Entry - 1. For example, the
-            ' second event of a burst lands at index 1.
-            Friend_Module_Table.dtWatcher_Proc_Use_Entry += 1
-
+            ' Use_Entry counts the current event too, so before the increment the event is stored
+            ' at index Use_Entry - 1. For example, the second event of a burst lands at index 0.
             Friend_Module_Table.dtWatcher_Proc(Friend_Module_Table.dtWatcher_Proc_Use_Entry - 1).Status = Friend_Module_Table.dtWatcher_Change_Status
             Friend_Module_Table.dtWatcher_Proc(Friend_Module_Table.dtWatcher_Proc_Use_Entry - 1).File_Name = Friend_Module_Table.dtWatcher_Change_File_Name
             Friend_Module_Table.dtWatcher_Proc(Friend_Module_Table.dtWatcher_Proc_Use_Entry - 1).File_Kaku = Friend_Module_Table.dtWatcher_Change_File_Kaku
             Friend_Module_Table.dtWatcher_Proc(Friend_Module_Table.dtWatcher_Proc_Use_Entry - 1).Path = Friend_Module_Table.dtWatcher_Change_Path
+
+            Friend_Module_Table.dtWatcher_Proc_Use_Entry += 1
 
         End If
 
@@ -1379,8 +1379,10 @@ Public Class Friend_Main_Form
 
         Friend_Module_Table.dtWatcher_Wait = "P"
 
-        ' While entries remain, the entry at index 0 becomes the current one and the array shifts
-        ' down by one. The timer is re-armed so the next entry is handled 200 ms later.
+        ' The current entry is done. While entries remain, the entry at index 0 becomes the current
+        ' one and the array shifts down by one. The timer is re-armed so the next entry is handled
+        ' 200 ms later.
+        Friend_Module_Table.dtWatcher_Proc_Use_Entry = Friend_Module_Table.dtWatcher_Proc_Use_Entry - 1
         If Friend_Module_Table.dtWatcher_Proc_Use_Entry > 0 Then
 
             Friend_Module_Table.dtWatcher_Proc_Entry = 1
@@ -1400,7 +1402,6 @@ Public Class Friend_Main_Form
 
             Next
 
-            Friend_Module_Table.dtWatcher_Proc_Use_Entry = Friend_Module_Table.dtWatcher_Proc_Use_Entry - 1
             Friend_Main_Waatcher_Proc_Timer.Enabled = True
 
         End If

@@ -90,13 +90,13 @@ Public Class MenteTests
 
     ''' <summary>
     ''' C7 and C10: maintenance from the menu, Alt+A opens the drop box, a file and a folder are
-    ''' dropped on it and become entries (the file with its size, the master untouched); the
-    ''' submenu's "end maintenance, discard all" goes back to the menu, not to maintenance again.
+    ''' dropped on it and become entries (the file with its size); the submenu's "end
+    ''' maintenance, discard all" goes back to the menu, not to maintenance again.
     ''' </summary>
     <Fact>
     Public Sub C7_C10_Drop_In_Maintenance_Then_Discard_End_Returns_To_Menu()
         Dim paths = Inputs()
-        Dim entries As Integer, size As String = Nothing, mastSize As String = Nothing, mastKept = False, menteAgain = False
+        Dim entries As Integer, size As String = Nothing, menteAgain = False
         RunFromStart(Click(Of Friend_Menu_Form)(Function(m) m.Friend_Menu_Mente_Button),
                      Function()
                          Dim m = Shown(Of Folder_Mente_Form)()
@@ -107,7 +107,6 @@ Public Class MenteTests
                      Function()
                          Dim d = Shown(Of Friend_Mente_Drop_Form)()
                          If d Is Nothing Then Return False
-                         mastSize = Friend_Module_Table.dtIndex_Mast(0).Size
                          d.Friend_DragDrop_Button_DragDrop(Nothing, New DragEventArgs(New DataObject(DataFormats.FileDrop, paths), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None))
                          Return True
                      End Function,
@@ -115,7 +114,6 @@ Public Class MenteTests
                          If Shown(Of Folder_Mente_Form)() Is Nothing OrElse Friend_Module_Table.dtMente_Index_Last_Entry = 0 Then Return False
                          entries = Friend_Module_Table.dtMente_Index_Last_Entry
                          size = Friend_Module_Table.dtIndex(0).Size
-                         mastKept = mastSize = Friend_Module_Table.dtIndex_Mast(0).Size
                          Return True
                      End Function,
                      Click(Of Folder_Mente_Form)(Function(m) m.Mente_Menu_Button),
@@ -127,7 +125,6 @@ Public Class MenteTests
                      Quit)
         Assert.Equal(2, entries)
         Assert.Equal("6 B", size)
-        Assert.True(mastKept)
         Assert.False(menteAgain)
     End Sub
 
@@ -168,6 +165,19 @@ Public Class MenteTests
         Assert.Equal("S", proc.Status)
         Assert.Contains("m_memo.txt", text)
         Assert.Contains("6 B", text)
+    End Sub
+
+    ''' <summary>A new entry takes the file's size; the master entry at dtIndex_Entry keeps its own.</summary>
+    <Fact>
+    Public Sub New_Index_Make_Sizes_The_File_Not_The_Master()
+        Dim paths = Inputs()
+        Friend_Module_Table.dtIndex_Mast(0).Size = "kept"
+        Friend_Module_Table.dtIndex_Entry = 1
+        Friend_Module_Table.dtIndex_Param = Friend_Module_Table.dtIndex_Init
+        Friend_Module_Table.dtIndex_Param.Path = paths(0)
+        Friend_Module_Drop.Friend_Module_New_Index_Make()
+        Assert.Equal("6 B", Friend_Module_Table.dtIndex_Param.Size)
+        Assert.Equal("kept", Friend_Module_Table.dtIndex_Mast(0).Size)
     End Sub
 
     ''' <summary>

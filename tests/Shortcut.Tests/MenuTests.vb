@@ -44,34 +44,40 @@ Public Class MenuTests
         options()
         Friend_Module_Registry.Friend_Module_Registry_Sub_Version_Save()
         Friend_Module_Registry.Friend_Module_Registry_Sub_Registry_Save()
-        Dim q As New Form With {.Opacity = 0, .ShowInTaskbar = False}
-        AddHandler q.Shown, Sub() q.Close()
-        q.ShowDialog()  ' takes a quit left by an earlier run's Application.Exit
+        TakeQuit()
+        Friend_of_Shortcut.My.MyProject.Forms.Friend_Ended_Form = Nothing  ' an end form closed early elsewhere still saves on its timers
         Friend_Module_Table.dfMenu_Form_Mode = ""
-        Dim stepNo = 0, notice = False
+        Dim stepNo = 0, notice = False, sw = Diagnostics.Stopwatch.StartNew()
         Dim t As New Timer With {.Interval = 300}
         AddHandler t.Tick, Sub()
                                Dim ok = Shown(Of Friend_Messge_OK_Form)()
                                If ok IsNot Nothing AndAlso Not notice Then
                                    notice = True
                                    ok.Folder_Friend_Msg_OK_Button.PerformClick()
-                               ElseIf Shown(Of Friend_Ended_Form)() IsNot Nothing Then
-                                   Shown(Of Friend_Ended_Form)().Close()
                                ElseIf stepNo < steps.Length AndAlso Shown(Of Friend_Menu_Form)() IsNot Nothing AndAlso steps(stepNo)() Then
                                    stepNo += 1
+                               ElseIf sw.Elapsed.TotalSeconds > 60 AndAlso Menu() IsNot Nothing Then  ' a step that never came: end the run
+                                   Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso TypeOf f IsNot Friend_Menu_Form).ToList().ForEach(Sub(f) f.Close())
+                                   Quit()
                                End If
                            End Sub
         t.Start()
         Friend_of_Shortcut.My.MyProject.Forms.Friend_Main_Form.Show()
-        Dim sw = Diagnostics.Stopwatch.StartNew()
         Do While Friend_Module_Table.dfMenu_Form_Mode <> "TERM" AndAlso sw.Elapsed.TotalSeconds < 90
             Application.DoEvents()
             Threading.Thread.Sleep(20)
         Loop
         t.Dispose()
-        q.ShowDialog()
-        q.Dispose()
+        TakeQuit()
         Assert.Equal(steps.Length, stepNo)
+    End Sub
+
+    ''' <summary>A blank dialog takes the quit that the program's Application.Exit leaves for the next modal loop.</summary>
+    Private Shared Sub TakeQuit()
+        Using q As New Form With {.Opacity = 0, .ShowInTaskbar = False}
+            AddHandler q.Shown, Sub() q.Close()
+            q.ShowDialog()
+        End Using
     End Sub
 
     Private Shared Function Shown(Of T As Form)() As T
@@ -140,6 +146,7 @@ Public Class MenuTests
         Dim paths = Register({"c3_folder", "c3_memo.c3t", "c3_photo.c3x"})
         File.WriteAllText(Friend_Module_Table.dcProgram_Proc_File_Dir & Friend_Module_Table.dcProgram_Icon_File_Name,
                           "dtExe_Prog_Entry ,1" & vbCrLf & "dtExe_Prog_Kaku  ,*.c3t" & vbCrLf & "dtExe_Prog_Path  ," & Path.Combine(home, "viewer.exe") & vbCrLf)
+        Dim history As String() = Nothing
         Dim entry = Function(f As Form) CType(f.Controls.Find("Friend_Index_Button", True)(0), Button)
         RunFromStart(Sub() Friend_Module_Table.dtOption_Select_29 = 0,
                      OpenIndex,
@@ -149,7 +156,10 @@ Public Class MenuTests
                            End Function),
                      Click(Function() entry(Shown(Of Friend_Index_002_Form)())),
                      Click(Function() entry(Shown(Of Friend_Index_003_Form)())),
-                     Function() Friend_Module_Table.dtHistory_Use_Entry = 3,
+                     Function()
+                         history = Enumerable.Range(0, 3).Select(Function(i) Friend_Module_Table.dtHistory_Data(i).Path).ToArray()
+                         Return Friend_Module_Table.dtHistory_Use_Entry = 3
+                     End Function,
                      Quit)
 
         Dim started = File.ReadAllText(log)
@@ -157,7 +167,7 @@ Public Class MenuTests
         Assert.Contains("viewer.exe " & paths(1), started)
         Assert.Equal(paths(0), Friend_Module_Table.dtOption_Folder_01)
         Assert.Contains("EXPLORER.EXE " & paths(2), File.ReadAllText(StubLog))
-        Assert.Equal(paths, Enumerable.Range(0, 3).Select(Function(i) Friend_Module_Table.dtHistory_Data(i).Path).ToArray())
+        Assert.Equal(paths, history)
     End Sub
 
     <Fact>
@@ -245,19 +255,25 @@ Public Class MenuTests
     <Fact>
     Public Sub Drop_Onto_Anchored_Index_Button_Keeps_Anchor()
         Dim paths = Register({"d1_file.abc", "d1_new.abc"}, "A")
+        Dim before As String = Nothing, after As String = Nothing
         RunFromStart(Sub()
                      End Sub,
                      OpenIndex,
                      Function()
                          Dim f = Shown(Of Friend_Index_001_Form)()
                          If f Is Nothing Then Return False
+                         before = Friend_Module_Table.dtIndex(0).Anchor
                          Dim b = f.Controls.Find("Friend_Index_Button", True)(0)
                          b.GetType().GetMethod("OnDragDrop", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(b,
                              {New DragEventArgs(New DataObject(DataFormats.FileDrop, {paths(1)}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
                          Return True
                      End Function,
-                     Function() Friend_Module_Table.dtIndex(0).Path = paths(1),
+                     Function()
+                         after = Friend_Module_Table.dtIndex(0).Anchor
+                         Return Friend_Module_Table.dtIndex(0).Path = paths(1)
+                     End Function,
                      Quit)
-        Assert.Equal("A", Friend_Module_Table.dtIndex(0).Anchor)
+        Assert.Equal("A", before)
+        Assert.Equal("A", after)
     End Sub
 End Class
