@@ -76,7 +76,7 @@ Public Class Friend_Mente_Drop_Form
                 ' The limit is checked after every path, so the loop stops as soon as the count
                 ' reaches the maximum. Status "O" marks that any remaining paths were ignored.
                 If Friend_Module_Table.dtDrop_Index_Use_Entry >= Friend_Module_Table.dtDrop_Form_Max_Entry Then
-                    Friend_Module_Table.dtDrop_Index_Status = "O"
+                    Friend_Module_Table.dtDrop_Form_Status = "O"
                     Exit For
                 End If
             Next Sub_ArgX

@@ -11,6 +11,7 @@ Public Class MenuTests
 
     ''' <summary>Makes files under Data and saves them as the master, the way the program saves it at quit.</summary>
     Private Shared Function Register(names As IEnumerable(Of String), Optional anchorFirst As String = "N") As String()
+        Friend_of_Shortcut.My.MyProject.Forms.Friend_Ended_Form = Nothing  ' an end form closed early elsewhere still saves on its timers
         Dim paths = names.Select(Function(n) Path.Combine(Data, n)).ToArray()
         For Each p In paths
             If Path.GetExtension(p) = "" Then Directory.CreateDirectory(p) Else Directory.CreateDirectory(Data) : File.WriteAllText(p, "x")
@@ -45,7 +46,6 @@ Public Class MenuTests
         Friend_Module_Registry.Friend_Module_Registry_Sub_Version_Save()
         Friend_Module_Registry.Friend_Module_Registry_Sub_Registry_Save()
         TakeQuit()
-        Friend_of_Shortcut.My.MyProject.Forms.Friend_Ended_Form = Nothing  ' an end form closed early elsewhere still saves on its timers
         Friend_Module_Table.dfMenu_Form_Mode = ""
         Dim stepNo = 0, notice = False, sw = Diagnostics.Stopwatch.StartNew()
         Dim t As New Timer With {.Interval = 300}
