@@ -6,87 +6,20 @@ Imports Friend_of_Shortcut
 ''' each run from the program's start as a trial user. A Timer drives the forms one step a tick.
 ''' </summary>
 Public Class MenteTests
-    Private Shared ReadOnly Data As String = Path.Combine(Path.GetTempPath(), "mente_tests_" & Guid.NewGuid().ToString("N"))
+    Public Sub New()
+        NewHome()
+    End Sub
 
-    ''' <summary>Makes a 6-byte file and a folder under Data, and saves an empty master.</summary>
+    ''' <summary>Makes a 6-byte file and a folder in the home folder, and saves an empty master.</summary>
     Private Shared Function Inputs() As String()
-        Directory.CreateDirectory(Path.Combine(Data, "m_folder"))
-        File.WriteAllText(Path.Combine(Data, "m_memo.txt"), "hello" & vbLf)
-        Friend_Module_Table.dcProgram_Proc_File_Dir = Path.GetDirectoryName(Environment.GetCommandLineArgs(0)) & Friend_Module_Table.dcProgram_Proc_Dir
-        Directory.CreateDirectory(Friend_Module_Table.dcProgram_Proc_File_Dir)
+        Directory.CreateDirectory(Path.Combine(Home, "m_folder"))
+        File.WriteAllText(Path.Combine(Home, "m_memo.txt"), "hello" & vbLf)
         Friend_Module_Table.dtIndex_Mast_Last_Entry = 0
         Friend_Module_Table.dcProgram_Index_Proc_Mode = "Mast"
         Friend_Module_Param_Access.Friend_Module_Master_Param_Copy()
         Friend_Module_Param_Access.Friend_Module_Master_Param_Save()
-        Return {Path.Combine(Data, "m_memo.txt"), Path.Combine(Data, "m_folder")}
+        Return {Path.Combine(Home, "m_memo.txt"), Path.Combine(Home, "m_folder")}
     End Function
-
-    ''' <summary>
-    ''' Trial registry, then the program's start. Each tick runs the current step (True moves on);
-    ''' the last step quits the menu loop, and the run ends when the program has saved and ended.
-    ''' </summary>
-    Private Shared Sub RunFromStart(ParamArray steps As Func(Of Boolean)())
-        Friend_Module_Registry.Friend_Module_Registry_Initilaize()
-        Friend_Module_Table.dcProgram_Reg_Key_Version = Friend_Module_Table.dcProgram_key_Version
-        Friend_Module_Table.dcProgram_Reg_Key_Number = Friend_Module_Table.dcProgram_key_Number
-        Friend_Module_Registry.Friend_Module_Registry_Sub_Version_Save()
-        Friend_Module_Registry.Friend_Module_Registry_Sub_Registry_Save()
-        Dim q As New Form With {.Opacity = 0, .ShowInTaskbar = False}
-        AddHandler q.Shown, Sub() q.Close()
-        q.ShowDialog()  ' takes a quit left by an earlier run's Application.Exit
-        Friend_Module_Table.dfMenu_Form_Mode = ""
-        Dim stepNo = 0, notice = False
-        Dim t As New Timer With {.Interval = 300}
-        AddHandler t.Tick, Sub()
-                               Dim ok = Shown(Of Friend_Messge_OK_Form)()
-                               If ok IsNot Nothing AndAlso Not notice Then
-                                   notice = True
-                                   ok.Folder_Friend_Msg_OK_Button.PerformClick()
-                               ElseIf Shown(Of Friend_Ended_Form)() IsNot Nothing Then
-                                   Shown(Of Friend_Ended_Form)().Close()
-                               ElseIf notice AndAlso stepNo < steps.Length AndAlso steps(stepNo)() Then
-                                   stepNo += 1
-                               End If
-                           End Sub
-        t.Start()
-        Friend_of_Shortcut.My.MyProject.Forms.Friend_Main_Form.Show()
-        Dim sw = Diagnostics.Stopwatch.StartNew()
-        Do While Friend_Module_Table.dfMenu_Form_Mode <> "TERM" AndAlso sw.Elapsed.TotalSeconds < 90
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-        t.Dispose()
-        q.ShowDialog()
-        q.Dispose()
-        Assert.Equal(steps.Length, stepNo)
-    End Sub
-
-    Private Shared Function Shown(Of T As Form)() As T
-        Return Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
-    End Function
-
-    ''' <summary>A step that clicks a button of a shown form later, so a dialog it opens runs outside the tick.</summary>
-    Private Shared Function Click(Of T As Form)(b As Func(Of T, Button)) As Func(Of Boolean)
-        Return Function()
-                   Dim f = Shown(Of T)()
-                   If f Is Nothing Then Return False
-                   Dim x = b(f)
-                   x.BeginInvoke(Sub() x.PerformClick())
-                   Return True
-               End Function
-    End Function
-
-    ''' <summary>Raises a mouse or key event on a control the way the user's press does.</summary>
-    Private Shared Sub Raise(c As Control, name As String, e As EventArgs)
-        GetType(Control).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
-    End Sub
-
-    Private Shared ReadOnly Quit As Func(Of Boolean) = Function()
-                                                          If Shown(Of Friend_Menu_Form)() Is Nothing Then Return False
-                                                          Friend_Module_Table.dtMain_Form_Return = "TERM"
-                                                          Shown(Of Friend_Menu_Form)().Close()
-                                                          Return True
-                                                      End Function
 
     ''' <summary>
     ''' C7 and C10: maintenance from the menu, Alt+A opens the drop box, a file and a folder are
@@ -97,32 +30,32 @@ Public Class MenteTests
     Public Sub C7_C10_Drop_In_Maintenance_Then_Discard_End_Returns_To_Menu()
         Dim paths = Inputs()
         Dim entries As Integer, size As String = Nothing, menteAgain = False
-        RunFromStart(Click(Of Friend_Menu_Form)(Function(m) m.Friend_Menu_Mente_Button),
-                     Function()
-                         Dim m = Shown(Of Folder_Mente_Form)()
-                         If m Is Nothing Then Return False
-                         m.BeginInvoke(Sub() Raise(m, "OnKeyDown", New KeyEventArgs(Keys.A Or Keys.Alt)))
-                         Return True
-                     End Function,
-                     Function()
-                         Dim d = Shown(Of Friend_Mente_Drop_Form)()
-                         If d Is Nothing Then Return False
-                         d.Friend_DragDrop_Button_DragDrop(Nothing, New DragEventArgs(New DataObject(DataFormats.FileDrop, paths), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None))
-                         Return True
-                     End Function,
-                     Function()
-                         If Shown(Of Folder_Mente_Form)() Is Nothing OrElse Friend_Module_Table.dtMente_Index_Last_Entry = 0 Then Return False
-                         entries = Friend_Module_Table.dtMente_Index_Last_Entry
-                         size = Friend_Module_Table.dtIndex(0).Size
-                         Return True
-                     End Function,
-                     Click(Of Folder_Mente_Form)(Function(m) m.Mente_Menu_Button),
-                     Click(Of Friend_Left_Menu_Form)(Function(l) l.Friend_Menu_Button_003),
-                     Function()
-                         menteAgain = menteAgain OrElse Shown(Of Folder_Mente_Form)() IsNot Nothing
-                         Return Shown(Of Friend_Menu_Form)() IsNot Nothing
-                     End Function,
-                     Quit)
+        Run(Click(Function() Shown(Of Friend_Menu_Form)()?.Friend_Menu_Mente_Button),
+            Function()
+                Dim m = Shown(Of Folder_Mente_Form)()
+                If m Is Nothing Then Return False
+                m.BeginInvoke(Sub() Raise(m, "OnKeyDown", New KeyEventArgs(Keys.A Or Keys.Alt)))
+                Return True
+            End Function,
+            Function()
+                Dim d = Shown(Of Friend_Mente_Drop_Form)()
+                If d Is Nothing Then Return False
+                d.Friend_DragDrop_Button_DragDrop(Nothing, New DragEventArgs(New DataObject(DataFormats.FileDrop, paths), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None))
+                Return True
+            End Function,
+            Function()
+                If Shown(Of Folder_Mente_Form)() Is Nothing OrElse Friend_Module_Table.dtMente_Index_Last_Entry = 0 Then Return False
+                entries = Friend_Module_Table.dtMente_Index_Last_Entry
+                size = Friend_Module_Table.dtIndex(0).Size
+                Return True
+            End Function,
+            Click(Function() Shown(Of Folder_Mente_Form)()?.Mente_Menu_Button),
+            Click(Function() Shown(Of Friend_Left_Menu_Form)()?.Friend_Menu_Button_003),
+            Function()
+                menteAgain = menteAgain OrElse Shown(Of Folder_Mente_Form)() IsNot Nothing
+                Return Shown(Of Friend_Menu_Form)() IsNot Nothing
+            End Function,
+            Quit)
         Assert.Equal(2, entries)
         Assert.Equal("6 B", size)
         Assert.False(menteAgain)
@@ -137,31 +70,31 @@ Public Class MenteTests
     Public Sub C8_C9_Filer_Add_Index_Registered_And_Shown_In_Properties()
         Dim paths = Inputs()
         Dim watcher As String = Nothing, proc As Friend_Module_Table.Dummy_dtProcess = Nothing, text As String = Nothing
-        RunFromStart(Function()
-                         If Shown(Of Friend_Menu_Form)() Is Nothing Then Return False
-                         watcher = Friend_Module_Table.dcProgram_Watcher_File_Dir.Replace("\", "/")
-                         File.WriteAllText(Path.Combine(watcher, "Process_1.Start"), "Friend_of_Filer_Proc ,F1" & vbCrLf & "dtProcess_Process_No ,4242" & vbCrLf &
-                                           "dtProcess_Path       ," & Data & vbCrLf & "dtProcess_Start_Time ," & Now & vbCrLf)
-                         File.WriteAllText(Path.Combine(watcher, "Add_Index_1.Add_Index"), "dsIndex_Add_F," & paths(0) & vbCrLf & "dsIndex_Add_P," & paths(1) & vbCrLf)
-                         Return True
-                     End Function,
-                     Function() Friend_Module_Table.dtMenu_Index_Last_Entry = 2 AndAlso Directory.GetFiles(watcher).Length = 0,
-                     Click(Of Friend_Menu_Form)(Function(m) m.Friend_Menu_Index_Botton),
-                     Function()
-                         Dim f = Shown(Of Friend_Index_001_Form)()
-                         If f Is Nothing Then Return False
-                         proc = Friend_Module_Table.dtProcess_Proc.First(Function(p) p.Process_No = 4242)
-                         Raise(f.Friend_Index_Button, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
-                         Return True
-                     End Function,
-                     Function()
-                         Dim p = Shown(Of Friend_Property_Messge_Form)()
-                         If p Is Nothing Then Return False
-                         text = p.Friend_Property_TextBox.Text
-                         p.Close()
-                         Return True
-                     End Function,
-                     Quit)
+        Run(Function()
+            If Shown(Of Friend_Menu_Form)() Is Nothing Then Return False
+            watcher = Friend_Module_Table.dcProgram_Watcher_File_Dir.Replace("\", "/")
+            File.WriteAllText(Path.Combine(watcher, "Process_1.Start"), "Friend_of_Filer_Proc ,F1" & vbCrLf & "dtProcess_Process_No ,4242" & vbCrLf &
+                              "dtProcess_Path       ," & Home & vbCrLf & "dtProcess_Start_Time ," & Now & vbCrLf)
+            File.WriteAllText(Path.Combine(watcher, "Add_Index_1.Add_Index"), "dsIndex_Add_F," & paths(0) & vbCrLf & "dsIndex_Add_P," & paths(1) & vbCrLf)
+            Return True
+        End Function,
+        Function() Friend_Module_Table.dtMenu_Index_Last_Entry = 2 AndAlso Directory.GetFiles(watcher).Length = 0,
+        Click(Function() Shown(Of Friend_Menu_Form)()?.Friend_Menu_Index_Botton),
+        Function()
+            Dim f = Shown(Of Friend_Index_001_Form)()
+            If f Is Nothing Then Return False
+            proc = Friend_Module_Table.dtProcess_Proc.First(Function(p) p.Process_No = 4242)
+            Raise(f.Friend_Index_Button, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+            Return True
+        End Function,
+        Function()
+            Dim p = Shown(Of Friend_Property_Messge_Form)()
+            If p Is Nothing Then Return False
+            text = p.Friend_Property_TextBox.Text
+            p.Close()
+            Return True
+        End Function,
+        Quit)
         Assert.Equal("S", proc.Status)
         Assert.Contains("m_memo.txt", text)
         Assert.Contains("6 B", text)
@@ -186,9 +119,7 @@ Public Class MenteTests
     ''' </summary>
     <Fact>
     Public Sub Watcher_Scan_Ends_When_Files_Stay()
-        Dim dir = Path.Combine(Data, "Watcher")
-        Directory.CreateDirectory(dir)
-        Friend_Module_Table.dcProgram_Watcher_File_Dir = dir
+        Dim dir = Friend_Module_Table.dcProgram_Watcher_File_Dir
         Friend_Module_Table.dtIndex_Mast_Last_Entry = Friend_Module_Table.dtIndex_Mast_Max_Entry
         Dim scan = Function()
                        Dim t As New Threading.Thread(Sub() Friend_Module_Watcher_Directory.Friend_Module_Watcher_Directory_Proc())
@@ -199,7 +130,7 @@ Public Class MenteTests
                    End Function
         File.WriteAllText(Path.Combine(dir, "a.Msg"), "x")
         Dim msgEnded = scan()
-        File.WriteAllText(Path.Combine(dir, "b.Add_Index"), "dsIndex_Add_F," & Path.Combine(Data, "x.txt") & vbCrLf)
+        File.WriteAllText(Path.Combine(dir, "b.Add_Index"), "dsIndex_Add_F," & Path.Combine(Home, "x.txt") & vbCrLf)
         File.SetLastWriteTime(Path.Combine(dir, "b.Add_Index"), Now.AddMinutes(-1))
         Dim overEnded = scan()
         Friend_Module_Table.dtIndex_Mast_Last_Entry = 0

@@ -6,18 +6,18 @@ Imports Friend_of_Shortcut
 ''' from the program's start as a trial user. A Timer drives the forms one step a tick.
 ''' </summary>
 Public Class MenuTests
-    Private Shared ReadOnly Data As String = Path.Combine(Path.GetTempPath(), "menu_tests_" & Guid.NewGuid().ToString("N"))
     Private Shared ReadOnly StubLog As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "stubs.log")
 
-    ''' <summary>Makes files under Data and saves them as the master, the way the program saves it at quit.</summary>
+    Public Sub New()
+        NewHome()
+    End Sub
+
+    ''' <summary>Makes files in the home folder and saves them as the master, the way the program saves it at quit.</summary>
     Private Shared Function Register(names As IEnumerable(Of String), Optional anchorFirst As String = "N") As String()
-        Friend_of_Shortcut.My.MyProject.Forms.Friend_Ended_Form = Nothing  ' an end form closed early elsewhere still saves on its timers
-        Dim paths = names.Select(Function(n) Path.Combine(Data, n)).ToArray()
+        Dim paths = names.Select(Function(n) Path.Combine(Home, n)).ToArray()
         For Each p In paths
-            If Path.GetExtension(p) = "" Then Directory.CreateDirectory(p) Else Directory.CreateDirectory(Data) : File.WriteAllText(p, "x")
+            If Path.GetExtension(p) = "" Then Directory.CreateDirectory(p) Else File.WriteAllText(p, "x")
         Next
-        Friend_Module_Table.dcProgram_Proc_File_Dir = Path.GetDirectoryName(Environment.GetCommandLineArgs(0)) & Friend_Module_Table.dcProgram_Proc_Dir
-        Directory.CreateDirectory(Friend_Module_Table.dcProgram_Proc_File_Dir)
         For i = 0 To paths.Length - 1
             Friend_Module_Table.dtIndex_Param = Friend_Module_Table.dtIndex_Init
             Friend_Module_Table.dtIndex_Param.Path = paths(i)
@@ -34,68 +34,8 @@ Public Class MenuTests
         Return paths
     End Function
 
-    ''' <summary>
-    ''' Trial registry with the given options, then the program's start. Each tick hands the
-    ''' visible forms to the step in turn (True moves on); the last step quits the menu loop.
-    ''' </summary>
-    Private Shared Sub RunFromStart(options As Action, ParamArray steps As Func(Of Boolean)())
-        Friend_Module_Registry.Friend_Module_Registry_Initilaize()
-        Friend_Module_Table.dcProgram_Reg_Key_Version = Friend_Module_Table.dcProgram_key_Version
-        Friend_Module_Table.dcProgram_Reg_Key_Number = Friend_Module_Table.dcProgram_key_Number
-        options()
-        Friend_Module_Registry.Friend_Module_Registry_Sub_Version_Save()
-        Friend_Module_Registry.Friend_Module_Registry_Sub_Registry_Save()
-        TakeQuit()
-        Friend_Module_Table.dfMenu_Form_Mode = ""
-        Dim stepNo = 0, notice = False, sw = Diagnostics.Stopwatch.StartNew()
-        Dim t As New Timer With {.Interval = 300}
-        AddHandler t.Tick, Sub()
-                               Dim ok = Shown(Of Friend_Messge_OK_Form)()
-                               If ok IsNot Nothing AndAlso Not notice Then
-                                   notice = True
-                                   ok.Folder_Friend_Msg_OK_Button.PerformClick()
-                               ElseIf stepNo < steps.Length AndAlso Shown(Of Friend_Menu_Form)() IsNot Nothing AndAlso steps(stepNo)() Then
-                                   stepNo += 1
-                               ElseIf sw.Elapsed.TotalSeconds > 60 AndAlso Menu() IsNot Nothing Then  ' a step that never came: end the run
-                                   Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso TypeOf f IsNot Friend_Menu_Form).ToList().ForEach(Sub(f) f.Close())
-                                   Quit()
-                               End If
-                           End Sub
-        t.Start()
-        Friend_of_Shortcut.My.MyProject.Forms.Friend_Main_Form.Show()
-        Do While Friend_Module_Table.dfMenu_Form_Mode <> "TERM" AndAlso sw.Elapsed.TotalSeconds < 90
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-        t.Dispose()
-        TakeQuit()
-        Assert.Equal(steps.Length, stepNo)
-    End Sub
-
-    ''' <summary>A blank dialog takes the quit that the program's Application.Exit leaves for the next modal loop.</summary>
-    Private Shared Sub TakeQuit()
-        Using q As New Form With {.Opacity = 0, .ShowInTaskbar = False}
-            AddHandler q.Shown, Sub() q.Close()
-            q.ShowDialog()
-        End Using
-    End Sub
-
-    Private Shared Function Shown(Of T As Form)() As T
-        Return Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
-    End Function
-
     Private Shared Function Menu() As Friend_Menu_Form
         Return Shown(Of Friend_Menu_Form)()
-    End Function
-
-    ''' <summary>A step that clicks a button later, so a dialog it opens runs outside the tick.</summary>
-    Private Shared Function Click(b As Func(Of Button)) As Func(Of Boolean)
-        Return Function()
-                   Dim x = b()
-                   If x Is Nothing OrElse Not x.Visible Then Return False
-                   x.BeginInvoke(Sub() x.PerformClick())
-                   Return True
-               End Function
     End Function
 
     ''' <summary>Picks entry n of the main form's pop-up menu (Friend_Left_Menu_Form) once it shows.</summary>
@@ -106,61 +46,50 @@ Public Class MenuTests
                      End Function)
     End Function
 
-    Private Shared ReadOnly Quit As Func(Of Boolean) = Function()
-                                                          Friend_Module_Table.dtMain_Form_Return = "TERM"
-                                                          Menu().Close()
-                                                          Return True
-                                                      End Function
-
-    Private Shared ReadOnly OpenIndex As Func(Of Boolean) = Click(Function() Menu().Friend_Menu_Index_Botton)
+    Private Shared ReadOnly OpenIndex As Func(Of Boolean) = Click(Function() Menu()?.Friend_Menu_Index_Botton)
 
     <Fact>
     Public Sub C2_Index_Panel_Opens_Closes_And_Closes_When_Idle()
         Register({"c2_folder", "c2_file.abc"})
         Dim opened, closed As Boolean
-        RunFromStart(Sub() Friend_Module_Table.dtOption_Select_42 = 3,
-                     OpenIndex,
-                     Function() Friend_Module_Table.dtMenu_Form_Index_Mode = "Open" AndAlso Shown(Of Friend_Index_002_Form)() IsNot Nothing,
-                     Function()
-                         opened = True
-                         Menu().Friend_Menu_Index_Botton.PerformClick()
-                         closed = Friend_Module_Table.dtMenu_Form_Index_Mode = "Term" AndAlso Shown(Of Friend_Index_001_Form)() Is Nothing
-                         Menu().Friend_Menu_Index_Botton.PerformClick()
-                         Return Friend_Module_Table.dtMenu_Form_Index_Mode = "Open"
-                     End Function,
-                     Function() Friend_Module_Table.dtMenu_Form_Index_Mode = "Term" AndAlso Menu().Width = Friend_Module_Table.dtMenu_Form_Width_Close,
-                     Quit)
+        Friend_Module_Table.dtOption_Select_42 = 3
+        Run(OpenIndex,
+            Function() Friend_Module_Table.dtMenu_Form_Index_Mode = "Open" AndAlso Shown(Of Friend_Index_002_Form)() IsNot Nothing,
+            Function()
+                opened = True
+                Menu().Friend_Menu_Index_Botton.PerformClick()
+                closed = Friend_Module_Table.dtMenu_Form_Index_Mode = "Term" AndAlso Shown(Of Friend_Index_001_Form)() Is Nothing
+                Menu().Friend_Menu_Index_Botton.PerformClick()
+                Return Friend_Module_Table.dtMenu_Form_Index_Mode = "Open"
+            End Function,
+            Function() Friend_Module_Table.dtMenu_Form_Index_Mode = "Term" AndAlso Menu().Width = Friend_Module_Table.dtMenu_Form_Width_Close,
+            Quit)
         Assert.True(opened)
         Assert.True(closed)
     End Sub
 
     <Fact>
     Public Sub C3_Launch_Folder_Mapped_And_Unmapped_Files_Writes_History()
-        Dim home = Path.Combine(Data, "c3_home")
-        Directory.CreateDirectory(home)
-        Dim log = Path.Combine(home, "started.log")
+        Dim log = Path.Combine(Home, "started.log")
         For Each prog In {"Friend_of_Filer.exe", "viewer.exe"}
-            File.WriteAllText(Path.Combine(home, prog), "#!/bin/sh" & vbLf & "echo """ & prog & " $*"" >> """ & log & """" & vbLf)
-            Diagnostics.Process.Start("chmod", "+x " & Path.Combine(home, prog)).WaitForExit()
+            File.WriteAllText(Path.Combine(Home, prog), "#!/bin/sh" & vbLf & "echo """ & prog & " $*"" >> """ & log & """" & vbLf)
+            Diagnostics.Process.Start("chmod", "+x " & Path.Combine(Home, prog)).WaitForExit()
         Next
         Dim paths = Register({"c3_folder", "c3_memo.c3t", "c3_photo.c3x"})
         File.WriteAllText(Friend_Module_Table.dcProgram_Proc_File_Dir & Friend_Module_Table.dcProgram_Icon_File_Name,
-                          "dtExe_Prog_Entry ,1" & vbCrLf & "dtExe_Prog_Kaku  ,*.c3t" & vbCrLf & "dtExe_Prog_Path  ," & Path.Combine(home, "viewer.exe") & vbCrLf)
+                          "dtExe_Prog_Entry ,1" & vbCrLf & "dtExe_Prog_Kaku  ,*.c3t" & vbCrLf & "dtExe_Prog_Path  ," & Path.Combine(Home, "viewer.exe") & vbCrLf)
         Dim history As String() = Nothing
         Dim entry = Function(f As Form) CType(f.Controls.Find("Friend_Index_Button", True)(0), Button)
-        RunFromStart(Sub() Friend_Module_Table.dtOption_Select_29 = 0,
-                     OpenIndex,
-                     Click(Function()
-                               Friend_Module_Table.dcProgram_Home_Dir = home
-                               Return entry(Shown(Of Friend_Index_001_Form)())
-                           End Function),
-                     Click(Function() entry(Shown(Of Friend_Index_002_Form)())),
-                     Click(Function() entry(Shown(Of Friend_Index_003_Form)())),
-                     Function()
-                         history = Enumerable.Range(0, 3).Select(Function(i) Friend_Module_Table.dtHistory_Data(i).Path).ToArray()
-                         Return Friend_Module_Table.dtHistory_Use_Entry = 3
-                     End Function,
-                     Quit)
+        Friend_Module_Table.dtOption_Select_29 = 0
+        Run(OpenIndex,
+            Click(Function() entry(Shown(Of Friend_Index_001_Form)())),
+            Click(Function() entry(Shown(Of Friend_Index_002_Form)())),
+            Click(Function() entry(Shown(Of Friend_Index_003_Form)())),
+            Function()
+                history = Enumerable.Range(0, 3).Select(Function(i) Friend_Module_Table.dtHistory_Data(i).Path).ToArray()
+                Return Friend_Module_Table.dtHistory_Use_Entry = 3
+            End Function,
+            Quit)
 
         Dim started = File.ReadAllText(log)
         Assert.Contains("Friend_of_Filer.exe 1 REG", started)
@@ -174,79 +103,70 @@ Public Class MenuTests
     Public Sub C4_Page_Moves_Refused_In_Trial()
         Register(Enumerable.Range(1, 45).Select(Function(i) "c4_" & i & ".abc"))
         Dim pages As Integer
-        RunFromStart(Sub()
-                     End Sub,
-                     OpenIndex,
-                     Function()
-                         pages = Friend_Module_Table.dtMenu_Page_Last_Entry
-                         Menu().Friend_Menu_DOWN_Botton.PerformClick()
-                         Return True
-                     End Function,
-                     Function() Friend_Module_Table.dtShort_Msg.Contains("試用期間中の制限") AndAlso Friend_Module_Table.dtMenu_Page_Proc_Entry = 1,
-                     Quit)
+        Run(OpenIndex,
+            Function()
+                pages = Friend_Module_Table.dtMenu_Page_Last_Entry
+                Menu().Friend_Menu_DOWN_Botton.PerformClick()
+                Return True
+            End Function,
+            Function() Friend_Module_Table.dtShort_Msg.Contains("試用期間中の制限") AndAlso Friend_Module_Table.dtMenu_Page_Proc_Entry = 1,
+            Quit)
         Assert.Equal(2, pages)
     End Sub
 
     <Fact>
     Public Sub C5_Index_Kind_Switches_Shortcut_History_Windows()
         Dim paths = Register({"c5_file.abc"})
-        Friend_Module_Table.dcProgram_History_File_Dir = Path.GetDirectoryName(Environment.GetCommandLineArgs(0)) & Friend_Module_Table.dcProgram_History_Dir
-        Directory.CreateDirectory(Friend_Module_Table.dcProgram_History_File_Dir)
         Friend_Module_Table.dtHistory_Use_Entry = 1
         Friend_Module_Table.dtHistory_Data(0).Access_Date = Now
         Friend_Module_Table.dtHistory_Data(0).Type = "F"
-        Friend_Module_Table.dtHistory_Data(0).Path = Data
+        Friend_Module_Table.dtHistory_Data(0).Path = Home
         Friend_Module_Access_History.Friend_Module_History_File_Output()
         ' what the option form does when Windows folders are ticked
         Friend_Module_Table.dtOption_Windows_Documents = "Y"
         Friend_Module_Table.dtOption_Select_24 = 1
+        Friend_Module_Table.dtOption_Select_34 = 1
         Friend_Module_Windows_Index.Friend_Module_Windows_File_List_Make()
         Friend_Module_Windows_Index.Friend_Module_Master_Windows_File_Index_Check()
         Dim kind = Function(mode As String, p As String) Friend_Module_Table.dcProgram_Index_Proc_Mode = mode AndAlso
                        Shown(Of Friend_Index_001_Form)() IsNot Nothing AndAlso Friend_Module_Table.dtIndex(0).Path = p
-        Dim modeButton = Click(Function() Menu().Friend_Menu_Mode_Button)
-        RunFromStart(Sub()
-                         Friend_Module_Table.dtOption_Select_24 = 1
-                         Friend_Module_Table.dtOption_Select_34 = 1
-                     End Sub,
-                     OpenIndex, Function() kind("Mast", paths(0)),
-                     modeButton, Pick(3), Function() kind("History", Data),
-                     modeButton, Pick(4), Function() kind("Windows", Environment.GetFolderPath(Environment.SpecialFolder.Personal)),
-                     modeButton, Pick(2), Function() kind("Mast", paths(0)),
-                     Quit)
+        Dim modeButton = Click(Function() Menu()?.Friend_Menu_Mode_Button)
+        Run(OpenIndex, Function() kind("Mast", paths(0)),
+            modeButton, Pick(3), Function() kind("History", Home),
+            modeButton, Pick(4), Function() kind("Windows", Environment.GetFolderPath(Environment.SpecialFolder.Personal)),
+            modeButton, Pick(2), Function() kind("Mast", paths(0)),
+            Quit)
     End Sub
 
     <Fact>
     Public Sub C6_Main_Submenu_Control_Panel_Quit_Mode_Drop_Mode_User_Info_And_Quit()
         Register({"c6_file.abc"})
         If File.Exists(StubLog) Then File.Delete(StubLog)
-        Dim menuButton = Click(Function() Menu().Friend_Menu_Button)
+        Dim menuButton = Click(Function() Menu()?.Friend_Menu_Button)
         Dim info As String = Nothing
-        RunFromStart(Sub()
-                     End Sub,
-                     menuButton, Pick(3), Function() File.Exists(StubLog) AndAlso File.ReadAllText(StubLog).Contains("control.exe"),
-                     menuButton, Pick(4),
-                     Function()
-                         Dim q = Shown(Of Friend_Quit_Form)()
-                         If q Is Nothing OrElse Friend_Module_Table.dfMenu_Form_Quit_Mode <> "QUIT" Then Return False
-                         q.GetType().GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(q, {EventArgs.Empty})
-                         Return Friend_Module_Table.dfMenu_Form_Quit_Mode = ""
-                     End Function,
-                     menuButton, Pick(5),
-                     Function()
-                         Dim d = Shown(Of Friend_Mente_Drop_Form)()
-                         If d IsNot Nothing Then d.Close()
-                         Return d IsNot Nothing
-                     End Function,
-                     Function() Friend_Module_Table.dtShort_Msg = "*W インデックスに登録する情報がありません。",
-                     menuButton, Pick(6),
-                     Function()
-                         info = Friend_Module_Table.dsMsgDialog_Msg
-                         Dim ok = Shown(Of Friend_Messge_OK_Form)()
-                         If ok IsNot Nothing Then ok.Folder_Friend_Msg_OK_Button.PerformClick()
-                         Return ok IsNot Nothing
-                     End Function,
-                     menuButton, Pick(2))
+        Run(menuButton, Pick(3), Function() File.Exists(StubLog) AndAlso File.ReadAllText(StubLog).Contains("control.exe"),
+            menuButton, Pick(4),
+            Function()
+                Dim q = Shown(Of Friend_Quit_Form)()
+                If q Is Nothing OrElse Friend_Module_Table.dfMenu_Form_Quit_Mode <> "QUIT" Then Return False
+                Raise(q, "OnClick", EventArgs.Empty)
+                Return Friend_Module_Table.dfMenu_Form_Quit_Mode = ""
+            End Function,
+            menuButton, Pick(5),
+            Function()
+                Dim d = Shown(Of Friend_Mente_Drop_Form)()
+                If d IsNot Nothing Then d.Close()
+                Return d IsNot Nothing
+            End Function,
+            Function() Friend_Module_Table.dtShort_Msg = "*W インデックスに登録する情報がありません。",
+            menuButton, Pick(6),
+            Function()
+                info = Friend_Module_Table.dsMsgDialog_Msg
+                Dim ok = Shown(Of Friend_Messge_OK_Form)()
+                If ok IsNot Nothing Then ok.Folder_Friend_Msg_OK_Button.PerformClick()
+                Return ok IsNot Nothing
+            End Function,
+            menuButton, Pick(2))
         Assert.Contains("試用期間中", info)
         Assert.Equal("TERM", Friend_Module_Table.dtMain_Form_Return)
     End Sub
@@ -256,23 +176,20 @@ Public Class MenuTests
     Public Sub Drop_Onto_Anchored_Index_Button_Keeps_Anchor()
         Dim paths = Register({"d1_file.abc", "d1_new.abc"}, "A")
         Dim before As String = Nothing, after As String = Nothing
-        RunFromStart(Sub()
-                     End Sub,
-                     OpenIndex,
-                     Function()
-                         Dim f = Shown(Of Friend_Index_001_Form)()
-                         If f Is Nothing Then Return False
-                         before = Friend_Module_Table.dtIndex(0).Anchor
-                         Dim b = f.Controls.Find("Friend_Index_Button", True)(0)
-                         b.GetType().GetMethod("OnDragDrop", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(b,
-                             {New DragEventArgs(New DataObject(DataFormats.FileDrop, {paths(1)}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
-                         Return True
-                     End Function,
-                     Function()
-                         after = Friend_Module_Table.dtIndex(0).Anchor
-                         Return Friend_Module_Table.dtIndex(0).Path = paths(1)
-                     End Function,
-                     Quit)
+        Run(OpenIndex,
+            Function()
+                Dim f = Shown(Of Friend_Index_001_Form)()
+                If f Is Nothing Then Return False
+                before = Friend_Module_Table.dtIndex(0).Anchor
+                Dim b = f.Controls.Find("Friend_Index_Button", True)(0)
+                Raise(b, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, {paths(1)}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+                Return True
+            End Function,
+            Function()
+                after = Friend_Module_Table.dtIndex(0).Anchor
+                Return Friend_Module_Table.dtIndex(0).Path = paths(1)
+            End Function,
+            Quit)
         Assert.Equal("A", before)
         Assert.Equal("A", after)
     End Sub

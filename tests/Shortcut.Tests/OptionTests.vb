@@ -7,53 +7,25 @@ Imports Friend_of_Shortcut
 ''' </summary>
 Public Class OptionTests
 
-    ''' <summary>The program ends with Application.Exit, whose quit ends the next modal loop: a blank dialog takes it.</summary>
-    Private Shared Sub TakeQuit()
-        Dim q As New Form With {.Opacity = 0, .ShowInTaskbar = False}
-        AddHandler q.Shown, Sub() q.Close()
-        q.ShowDialog()
-        q.Dispose()
+    Public Sub New()
+        NewHome()
     End Sub
 
-    Private Shared Sub Drive(show As Action, tick As Action(Of Form), Optional done As Func(Of Boolean) = Nothing)
-        TakeQuit()
-        Dim t As New Timer With {.Interval = 300}
-        AddHandler t.Tick, Sub()
-                               Dim f = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso x.Modal)
-                               If f IsNot Nothing Then tick(f)
-                           End Sub
-        t.Start()
-        show()
-        Dim sw = Diagnostics.Stopwatch.StartNew()
-        Do While done IsNot Nothing AndAlso Not done() AndAlso sw.Elapsed.TotalSeconds < 90
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-        t.Dispose()
-    End Sub
-
-    ''' <summary>The program's start after a trial setup, as StartTests does; ends when the program has.</summary>
-    Private Shared Sub RunFromStart(tick As Action(Of Form))
-        Friend_Module_Registry.Friend_Module_Registry_Initilaize()
-        Friend_Module_Table.dcProgram_Reg_Key_Version = Friend_Module_Table.dcProgram_key_Version
-        Friend_Module_Table.dcProgram_Reg_Key_Number = Friend_Module_Table.dcProgram_key_Number
-        Friend_Module_Registry.Friend_Module_Registry_Sub_Version_Save()
-        Friend_Module_Registry.Friend_Module_Registry_Sub_Registry_Save()
-        Friend_Module_Table.dfMenu_Form_Mode = ""
-        Drive(Sub() Friend_of_Shortcut.My.MyProject.Forms.Friend_Main_Form.Show(),
-              Sub(f)
-                  If TypeOf f Is Friend_Messge_OK_Form Then
-                      CType(f, Friend_Messge_OK_Form).Folder_Friend_Msg_OK_Button.PerformClick()
-                  Else
-                      tick(f)
-                  End If
-              End Sub,
-              Function() Friend_Module_Table.dfMenu_Form_Mode = "TERM")
-        TakeQuit()
-    End Sub
+    ''' <summary>One step for the whole run: each tick hands the top modal form to tick (message boxes get OK) until the end form shows.</summary>
+    Private Shared Function EachTick(tick As Action(Of Form)) As Func(Of Boolean)
+        Return Function()
+                   Dim f = Top()
+                   If TypeOf f Is Friend_Messge_OK_Form Then
+                       CType(f, Friend_Messge_OK_Form).Folder_Friend_Msg_OK_Button.PerformClick()
+                   ElseIf f IsNot Nothing AndAlso TypeOf f IsNot Friend_Ended_Form Then
+                       tick(f)
+                   End If
+                   Return TypeOf f Is Friend_Ended_Form
+               End Function
+    End Function
 
     Private Shared Sub Key(f As Form, k As Keys)
-        f.BeginInvoke(Sub() f.GetType().GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {New KeyEventArgs(k)}))
+        f.BeginInvoke(Sub() Raise(f, "OnKeyDown", New KeyEventArgs(k)))
     End Sub
 
     <Fact>
@@ -63,13 +35,13 @@ Public Class OptionTests
         Friend_Module_Registry.Friend_Module_Registry_Sub_Registry_Save()
         Friend_Module_Table.dtOption_Select_22 = 0
         Dim readOnOpen As Boolean
-        Drive(Sub() Call New Friend_Option_Form().ShowDialog(),
-              Sub(f)
-                  Dim o = CType(f, Friend_Option_Form)
-                  readOnOpen = o.Friend_Menu_Knock_2_RadioButton.Checked
-                  o.Friend_Menu_Knock_1_RadioButton.Checked = True
-                  o.Friend_Menu_Option_Close_Button.PerformClick()
-              End Sub)
+        ShowDialog(New Friend_Option_Form(),
+                   Sub(f)
+                       Dim o = CType(f, Friend_Option_Form)
+                       readOnOpen = o.Friend_Menu_Knock_2_RadioButton.Checked
+                       o.Friend_Menu_Knock_1_RadioButton.Checked = True
+                       o.Friend_Menu_Option_Close_Button.PerformClick()
+                   End Sub)
 
         Friend_Module_Table.dtOption_Select_22 = 9
         Friend_Module_Registry.Friend_Module_Registry_Sub_Registry_Input()
@@ -82,22 +54,22 @@ Public Class OptionTests
         Friend_Module_Table.Folder_Friend_Module_Table_Sub_First_Initilaize()
         Friend_Module_Registry.Friend_Module_Registry_Initilaize()
         Dim picked As Boolean
-        Drive(Sub() Call New Friend_Option_Color_Form().ShowDialog(),
-              Sub(f)
-                  If TypeOf f Is Friend_Option_Color_Sub_Form Then
-                      Dim s = CType(f, Friend_Option_Color_Sub_Form)
-                      s.Friend_Color_Control_Select_CheckBox.Checked = True
-                      s.Friend_Color_Control_Color_ComboBox.SelectedIndex = 3
-                      picked = True
-                      s.Friend_Color_確定_Button.PerformClick()
-                  ElseIf Not picked Then
-                      Dim c = CType(f, Friend_Option_Color_Form)
-                      c.Friend_Back_RadioButton_Navy.Checked = True
-                      c.BeginInvoke(Sub() c.Friend_Color_Index_Folder_Update_Button.PerformClick())
-                  Else
-                      CType(f, Friend_Option_Color_Form).Friend_Menu_反映_Button.PerformClick()
-                  End If
-              End Sub)
+        ShowDialog(New Friend_Option_Color_Form(),
+                   Sub(f)
+                       If TypeOf f Is Friend_Option_Color_Sub_Form Then
+                           Dim s = CType(f, Friend_Option_Color_Sub_Form)
+                           s.Friend_Color_Control_Select_CheckBox.Checked = True
+                           s.Friend_Color_Control_Color_ComboBox.SelectedIndex = 3
+                           picked = True
+                           s.Friend_Color_確定_Button.PerformClick()
+                       ElseIf Not picked Then
+                           Dim c = CType(f, Friend_Option_Color_Form)
+                           c.Friend_Back_RadioButton_Navy.Checked = True
+                           c.BeginInvoke(Sub() c.Friend_Color_Index_Folder_Update_Button.PerformClick())
+                       Else
+                           CType(f, Friend_Option_Color_Form).Friend_Menu_反映_Button.PerformClick()
+                       End If
+                   End Sub)
 
         Friend_Module_Table.dtOption_Select_01 = 0
         Friend_Module_Registry.Friend_Module_Registry_Sub_Registry_Input()
@@ -107,22 +79,22 @@ Public Class OptionTests
     End Sub
 
     Private Shared Function ExeFormAdd(kaku As String, pick As Boolean) As String
-        Dim dir = Path.Combine(Path.GetTempPath(), "hG_c13_" & Guid.NewGuid().ToString("N"))
+        Dim dir = Path.Combine(Home, Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Path.Combine(dir, "prog"))
         File.Copy(GetType(Friend_Main_Form).Assembly.Location, Path.Combine(dir, "prog", "viewer.exe"))
         Friend_Module_Table.dcProgram_Proc_File_Dir = dir
         Friend_Module_Table.dtExe_Prog_Last_Entry = 0
         Dim msg As String = Nothing
-        Drive(Sub() Call New Friend_Menu_Exe_Icon_Form().ShowDialog(),
-              Sub(f)
-                  Dim x = CType(f, Friend_Menu_Exe_Icon_Form)
-                  x.Friend_Menu_Exe_DirListBox.Path = Path.Combine(dir, "prog")
-                  If pick Then x.Friend_Menu_Exe_FileListBox.SelectedIndex = 0
-                  x.Friend_Menu_Exe_Kaku_TextBox.Text = kaku
-                  x.Friend_Menu_Exe_Add_Button.PerformClick()
-                  msg = x.Friend_Menu_Exe_Msg_Label.Text
-                  x.Friend_Menu_Exe_Term_Button.PerformClick()
-              End Sub)
+        ShowDialog(New Friend_Menu_Exe_Icon_Form(),
+                   Sub(f)
+                       Dim x = CType(f, Friend_Menu_Exe_Icon_Form)
+                       x.Friend_Menu_Exe_DirListBox.Path = Path.Combine(dir, "prog")
+                       If pick Then x.Friend_Menu_Exe_FileListBox.SelectedIndex = 0
+                       x.Friend_Menu_Exe_Kaku_TextBox.Text = kaku
+                       x.Friend_Menu_Exe_Add_Button.PerformClick()
+                       msg = x.Friend_Menu_Exe_Msg_Label.Text
+                       x.Friend_Menu_Exe_Term_Button.PerformClick()
+                   End Sub)
         Return msg
     End Function
 
@@ -147,81 +119,68 @@ Public Class OptionTests
 
     <Fact>
     Public Sub C14_Help_Starts_Key_Help_Program_And_Warns_On_Missing_Help()
-        Dim dir = Path.Combine(Path.GetTempPath(), "hG_c14_" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(dir)
-        Dim fake = Path.Combine(dir, "Friend_of_Shortcut_Key_Help.exe")
-        File.WriteAllText(fake, "#!/bin/sh" & vbLf & "touch """ & dir & "/started""" & vbLf)
+        Dim fake = Path.Combine(Home, "Friend_of_Shortcut_Key_Help.exe")
+        File.WriteAllText(fake, "#!/bin/sh" & vbLf & "touch """ & Home & "/started""" & vbLf)
         Diagnostics.Process.Start("chmod", "+x " & fake).WaitForExit()
         Dim stepNo As Integer, warning As String = Nothing
-        RunFromStart(Sub(f)
-                         If TypeOf f Is Friend_Menu_Form Then
-                             Dim m = CType(f, Friend_Menu_Form)
-                             Select Case stepNo
-                                 Case 0, 2
-                                     Friend_Module_Table.dcProgram_Home_Dir = dir
-                                     stepNo += 1
-                                     m.BeginInvoke(Sub() m.Friend_Menu_Help_Button.PerformClick())
-                                 Case 4
-                                     warning = Friend_Module_Table.dtShort_Msg
-                                     stepNo += 1
-                                     Friend_Module_Table.dtMain_Form_Return = "TERM"
-                                     m.Close()
-                             End Select
-                         ElseIf TypeOf f Is Friend_Left_Menu_Form Then
-                             Dim l = CType(f, Friend_Left_Menu_Form)
-                             stepNo += 1
-                             If stepNo = 2 Then l.Friend_Menu_Button_004.PerformClick() Else l.Friend_Menu_Button_002.PerformClick()
-                         ElseIf TypeOf f Is Friend_Ended_Form Then
-                             f.Close()
-                         End If
-                     End Sub)
+        Run(EachTick(Sub(f)
+                     If TypeOf f Is Friend_Menu_Form Then
+                         Dim m = CType(f, Friend_Menu_Form)
+                         Select Case stepNo
+                             Case 0, 2
+                                 stepNo += 1
+                                 m.BeginInvoke(Sub() m.Friend_Menu_Help_Button.PerformClick())
+                             Case 4
+                                 warning = Friend_Module_Table.dtShort_Msg
+                                 stepNo += 1
+                                 Friend_Module_Table.dtMain_Form_Return = "TERM"
+                                 m.Close()
+                         End Select
+                     ElseIf TypeOf f Is Friend_Left_Menu_Form Then
+                         Dim l = CType(f, Friend_Left_Menu_Form)
+                         stepNo += 1
+                         If stepNo = 2 Then l.Friend_Menu_Button_004.PerformClick() Else l.Friend_Menu_Button_002.PerformClick()
+                     End If
+                 End Sub))
 
         Dim sw = Diagnostics.Stopwatch.StartNew()
-        Do Until File.Exists(Path.Combine(dir, "started")) OrElse sw.Elapsed.TotalSeconds > 10
+        Do Until File.Exists(Path.Combine(Home, "started")) OrElse sw.Elapsed.TotalSeconds > 10
             Threading.Thread.Sleep(100)
         Loop
-        Assert.True(File.Exists(Path.Combine(dir, "started")))
+        Assert.True(File.Exists(Path.Combine(Home, "started")))
         Assert.Contains("操作ヘルプにアクセスできません", warning)
     End Sub
 
     <Fact>
     Public Sub C15_Debug_View_Offered_When_Marker_File_Exists()
-        Dim marker = Path.GetDirectoryName(Environment.GetCommandLineArgs(0)) & "/Proc/Friend_of_Shortcut_Debag_Mode.txt"
-        Directory.CreateDirectory(Path.GetDirectoryName(marker))
-        File.WriteAllText(marker, "")
+        File.WriteAllText(Friend_Module_Table.dcProgram_Proc_File_Dir & Friend_Module_Table.dcProgram_Debag_Mode_File, "")
         Dim entries As Integer, listed As Integer, stepNo As Integer, logged As Boolean
-        Try
-            RunFromStart(Sub(f)
-                             If TypeOf f Is Friend_Menu_Form Then
-                                 Dim m = CType(f, Friend_Menu_Form)
-                                 If stepNo = 0 Then
-                                     stepNo = 1
-                                     m.BeginInvoke(Sub() m.Friend_Menu_Help_Button.PerformClick())
-                                 ElseIf stepNo = 3 Then
-                                     stepNo = 4
-                                     Friend_Module_Table.dtMain_Form_Return = "TERM"
-                                     m.Close()
-                                 End If
-                             ElseIf TypeOf f Is Friend_Left_Menu_Form Then
-                                 entries = Friend_Module_Table.dtLeft_Form_Req_Menu_Entry
-                                 stepNo = 2
-                                 CType(f, Friend_Left_Menu_Form).Friend_Menu_Button_007.PerformClick()
-                             ElseIf TypeOf f Is Friend_Debag_Form Then
-                                 Dim d = CType(f, Friend_Debag_Form)
-                                 d.Friend_Debag_Registry_Button.PerformClick()
-                                 listed = d.Friend_Debag_ListBox.Items.Count
-                                 File.Delete(Friend_Module_Table.dcLog_File_Dir & Friend_Module_Table.dcLog_File_Name)
-                                 d.Friend_Debag_ログ出力_Button.PerformClick()
-                                 logged = File.ReadAllText(Friend_Module_Table.dcLog_File_Dir & Friend_Module_Table.dcLog_File_Name).Contains("Registry_Sub_Version")
-                                 stepNo = 3
-                                 d.Friend_Debag_閉じる_Button.PerformClick()
-                             ElseIf TypeOf f Is Friend_Ended_Form Then
-                                 f.Close()
-                             End If
-                         End Sub)
-        Finally
-            File.Delete(marker)
-        End Try
+        Run(EachTick(Sub(f)
+                     If TypeOf f Is Friend_Menu_Form Then
+                         Dim m = CType(f, Friend_Menu_Form)
+                         If stepNo = 0 Then
+                             stepNo = 1
+                             m.BeginInvoke(Sub() m.Friend_Menu_Help_Button.PerformClick())
+                         ElseIf stepNo = 3 Then
+                             stepNo = 4
+                             Friend_Module_Table.dtMain_Form_Return = "TERM"
+                             m.Close()
+                         End If
+                     ElseIf TypeOf f Is Friend_Left_Menu_Form Then
+                         entries = Friend_Module_Table.dtLeft_Form_Req_Menu_Entry
+                         stepNo = 2
+                         CType(f, Friend_Left_Menu_Form).Friend_Menu_Button_007.PerformClick()
+                     ElseIf TypeOf f Is Friend_Debag_Form Then
+                         Dim d = CType(f, Friend_Debag_Form)
+                         d.Friend_Debag_Registry_Button.PerformClick()
+                         listed = d.Friend_Debag_ListBox.Items.Count
+                         File.Delete(Friend_Module_Table.dcLog_File_Dir & Friend_Module_Table.dcLog_File_Name)
+                         d.Friend_Debag_ログ出力_Button.PerformClick()
+                         logged = File.ReadAllText(Friend_Module_Table.dcLog_File_Dir & Friend_Module_Table.dcLog_File_Name).Contains("Registry_Sub_Version")
+                         stepNo = 3
+                         d.Friend_Debag_閉じる_Button.PerformClick()
+                     End If
+                 End Sub))
 
         Assert.Equal(7, entries)
         Assert.True(listed > 0)
@@ -231,24 +190,22 @@ Public Class OptionTests
     <Fact>
     Public Sub C16_Menu_Bar_Keys_Open_Submenu_Close_Open_And_End()
         Dim title As String = Nothing, closedWidth As Integer = -1, openWidth As Integer = -1, stepNo As Integer
-        RunFromStart(Sub(f)
-                         If TypeOf f Is Friend_Menu_Form Then
-                             Dim m = CType(f, Friend_Menu_Form)
-                             stepNo += 1
-                             Select Case stepNo
-                                 Case 1 : Key(m, Keys.Alt Or Keys.O)
-                                 Case 3 : Key(m, Keys.Alt Or Keys.W)
-                                 Case 4 : closedWidth = m.Width : Key(m, Keys.Alt Or Keys.F1)
-                                 Case 5 : openWidth = m.Width : Key(m, Keys.Alt Or Keys.T)
-                             End Select
-                         ElseIf TypeOf f Is Friend_Left_Menu_Form Then
-                             title = CType(f, Friend_Left_Menu_Form).Friend_Title_TextBox.Text
-                             stepNo = 2
-                             Key(f, Keys.Alt Or Keys.D1)
-                         ElseIf TypeOf f Is Friend_Ended_Form Then
-                             f.Close()
-                         End If
-                     End Sub)
+        Run(EachTick(Sub(f)
+                     If TypeOf f Is Friend_Menu_Form Then
+                         Dim m = CType(f, Friend_Menu_Form)
+                         stepNo += 1
+                         Select Case stepNo
+                             Case 1 : Key(m, Keys.Alt Or Keys.O)
+                             Case 3 : Key(m, Keys.Alt Or Keys.W)
+                             Case 4 : closedWidth = m.Width : Key(m, Keys.Alt Or Keys.F1)
+                             Case 5 : openWidth = m.Width : Key(m, Keys.Alt Or Keys.T)
+                         End Select
+                     ElseIf TypeOf f Is Friend_Left_Menu_Form Then
+                         title = CType(f, Friend_Left_Menu_Form).Friend_Title_TextBox.Text
+                         stepNo = 2
+                         Key(f, Keys.Alt Or Keys.D1)
+                     End If
+                 End Sub))
 
         Assert.Equal("オプションのサブメニュー", title)
         Assert.Equal(CInt(Friend_Module_Table.dtMenu_Form_Width_Close), closedWidth)
@@ -259,16 +216,17 @@ Public Class OptionTests
     <Fact>
     Public Sub C17_Quit_Saves_Index_History_Icon_Map_And_Registry()
         Dim started = DateTime.Now.AddSeconds(-1), stepNo As Integer
-        RunFromStart(Sub(f)
-                         If TypeOf f Is Friend_Menu_Form AndAlso stepNo = 0 Then
-                             Dim m = CType(f, Friend_Menu_Form)
-                             stepNo = 1
-                             Friend_Module_Table.dtOption_Select_51 = 2
-                             m.BeginInvoke(Sub() m.Friend_Menu_Button.PerformClick())
-                         ElseIf TypeOf f Is Friend_Left_Menu_Form Then
-                             CType(f, Friend_Left_Menu_Form).Friend_Menu_Button_002.PerformClick()
-                         End If
-                     End Sub)
+        KeepEndForm = True
+        Run(EachTick(Sub(f)
+                     If TypeOf f Is Friend_Menu_Form AndAlso stepNo = 0 Then
+                         Dim m = CType(f, Friend_Menu_Form)
+                         stepNo = 1
+                         Friend_Module_Table.dtOption_Select_51 = 2
+                         m.BeginInvoke(Sub() m.Friend_Menu_Button.PerformClick())
+                     ElseIf TypeOf f Is Friend_Left_Menu_Form Then
+                         CType(f, Friend_Left_Menu_Form).Friend_Menu_Button_002.PerformClick()
+                     End If
+                 End Sub))
 
         Assert.Equal("TERM", Friend_Module_Table.dsEnded_Proc_Mode)
         For Each p In {Friend_Module_Table.dcProgram_Proc_File_Dir & Friend_Module_Table.dcProgram_Icon_File_Name,
