@@ -93,7 +93,6 @@ Public Class Friend_Help_Key_Form
         Me.Top = dcWindows_Max_Height - (Me.Height + 56 + 56)
         Me.Left = dcWindows_Max_Width - Me.Width
         dtHelp_Key_After_Mode = "N"
-        ' Only Load turns TopMost on; neither restore path sets it again after shrinking.
         Me.TopMost = False
     End Sub
 
@@ -111,6 +110,7 @@ Public Class Friend_Help_Key_Form
             Me.Left = dtHelp_Key_Form_Left
         End If
         Friend_Help_Key_NotifyIcon.Visible = True
+        Me.TopMost = True
         Me.Visible = True
     End Sub
 
@@ -126,6 +126,7 @@ Public Class Friend_Help_Key_Form
             Me.Left = dtHelp_Key_Form_Left
         End If
         Friend_Help_Key_NotifyIcon.Visible = True
+        Me.TopMost = True
         Me.Visible = True
     End Sub
 

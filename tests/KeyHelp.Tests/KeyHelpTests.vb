@@ -39,7 +39,7 @@ Public Class KeyHelpTests
     End Sub
 
     <Fact>
-    Public Sub K3_Shrinks_To_A_Strip_And_Restores()
+    Public Sub K3_Shrinks_To_A_Strip_And_Restores_On_Top()
         Dim f = Open()
         Dim h = f.Height, t = f.Top
         f.Friend_Help_Key_Form_Mini_Button.PerformClick()
@@ -49,6 +49,11 @@ Public Class KeyHelpTests
         f.Friend_Help_Key_Form_Max_Button.PerformClick()
         Assert.Equal(h, f.Height)
         Assert.Equal(t, f.Top)
+        Assert.True(f.TopMost)
+        f.Friend_Help_Key_Form_Mini_Button.PerformClick()
+        Raise(f.Friend_Help_Key_NotifyIcon, "OnClick", EventArgs.Empty)
+        Assert.Equal(h, f.Height)
+        Assert.True(f.TopMost)
         f.Close()
     End Sub
 
