@@ -35,6 +35,7 @@ Partial Class Friend_Main_Form
         Me.Friend_Exe_ImageList = New System.Windows.Forms.ImageList(Me.components)
         Me.Friend_Main_Waatcher_Proc_Timer = New System.Windows.Forms.Timer(Me.components)
         Me.Friend_Main_Watcher_Timer = New System.Windows.Forms.Timer(Me.components)
+        Me.Friend_Main_Add_Index_Timer = New System.Windows.Forms.Timer(Me.components)
         Me.SuspendLayout()
         '
         'Friend_Main_Start_Timer
@@ -188,6 +189,11 @@ Partial Class Friend_Main_Form
         'Friend_Main_Watcher_Timer
         '
         '
+        'Friend_Main_Add_Index_Timer
+        '
+        Me.Friend_Main_Add_Index_Timer.Enabled = True
+        Me.Friend_Main_Add_Index_Timer.Interval = 200
+        '
         'Friend_Main_Form
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
@@ -218,4 +224,5 @@ Partial Class Friend_Main_Form
     Public WithEvents Friend_Exe_ImageList As ImageList
     Friend WithEvents Friend_Main_Waatcher_Proc_Timer As Timer
     Friend WithEvents Friend_Main_Watcher_Timer As Timer
+    Friend WithEvents Friend_Main_Add_Index_Timer As Timer
 End Class

@@ -1083,7 +1083,11 @@ Public Class Friend_Main_Form
 
     End Sub
 
-    Private Sub Friend_Main_Add_Index_Timer_Tick(sender As Object, e As EventArgs)
+    ''' <summary>
+    ''' An .Add_Index file that was waiting in Watcher when the menu pass began (mode "Copy") is
+    ''' checked and merged once the menu is up, as the watcher tick does for one that arrives.
+    ''' </summary>
+    Private Sub Friend_Main_Add_Index_Timer_Tick(sender As Object, e As EventArgs) Handles Friend_Main_Add_Index_Timer.Tick
         Select Case Friend_Module_Table.dcProgram_Add_File_Mode
             Case "Copy"
                 Friend_Menu_Form.Friend_Menu_Friend_of_Filer_Mode()

@@ -74,8 +74,9 @@ Public Class Friend_Mente_Drop_Form
                     End If
                 End If
                 ' The limit is checked after every path, so the loop stops as soon as the count
-                ' reaches the maximum. Status "O" marks that any remaining paths were ignored.
-                If Friend_Module_Table.dtDrop_Index_Use_Entry >= Friend_Module_Table.dtDrop_Form_Max_Entry Then
+                ' reaches the caller's free count or the table size, whichever is less. Status "O"
+                ' marks that any remaining paths were ignored.
+                If Friend_Module_Table.dtDrop_Index_Use_Entry >= Math.Min(Friend_Module_Table.dtDrop_Form_Call_Entry, Friend_Module_Table.dtDrop_Form_Max_Entry) Then
                     Friend_Module_Table.dtDrop_Form_Status = "O"
                     Exit For
                 End If

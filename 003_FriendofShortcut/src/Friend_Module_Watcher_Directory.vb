@@ -6,7 +6,7 @@ Module Friend_Module_Watcher_Directory
         Call Friend_Module_Watcher_Directory_Check()
 
         ' Handles one file per pass and stops when a scan finds the folder empty, or when the file
-        ' just handled stays (a .Msg, or an .Add_Index that could not be added), as the next scan
+        ' just handled stays (a .Msg, or an .Add_Index left for the menu to add), as the next scan
         ' would pick it again.
         Do
             '■ファイル名
@@ -78,8 +78,8 @@ Module Friend_Module_Watcher_Directory
             Select Case dtWatcher_Proc_File_Kaku
 
                 Case ".Add_Index" 'オプション用
-                    '追加（個別）
-                    Call Friend_Module_Add_Index.Friend_Module_Add_Index_Check()
+                    '追加（個別）: メニュー表示後に Friend_Main_Add_Index_Timer が登録する
+                    dcProgram_Add_File_Mode = "Copy"
 
                 Case ".Msg"
 

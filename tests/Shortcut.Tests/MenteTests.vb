@@ -10,11 +10,18 @@ Public Class MenteTests
         NewHome()
     End Sub
 
-    ''' <summary>Makes a 6-byte file and a folder in the home folder, and saves an empty master.</summary>
-    Private Shared Function Inputs() As String()
+    ''' <summary>Makes a 6-byte file and a folder in the home folder, and saves a master of n entries of the folder.</summary>
+    Private Shared Function Inputs(Optional n As Short = 0) As String()
         Directory.CreateDirectory(Path.Combine(Home, "m_folder"))
         File.WriteAllText(Path.Combine(Home, "m_memo.txt"), "hello" & vbLf)
-        Friend_Module_Table.dtIndex_Mast_Last_Entry = 0
+        Friend_Module_Table.dtIndex_Param = Friend_Module_Table.dtIndex_Init
+        Friend_Module_Table.dtIndex_Param.Path = Path.Combine(Home, "m_folder")
+        Friend_Module_Drop.Friend_Module_New_Index_Make()
+        For i As Short = 1 To n
+            Friend_Module_Table.dtIndex_Mast(i - 1) = Friend_Module_Table.dtIndex_Param
+            Friend_Module_Table.dtIndex_Mast(i - 1).Entry = i
+        Next
+        Friend_Module_Table.dtIndex_Mast_Last_Entry = n
         Friend_Module_Table.dcProgram_Index_Proc_Mode = "Mast"
         Friend_Module_Param_Access.Friend_Module_Master_Param_Copy()
         Friend_Module_Param_Access.Friend_Module_Master_Param_Save()
@@ -59,6 +66,45 @@ Public Class MenteTests
         Assert.Equal(2, entries)
         Assert.Equal("6 B", size)
         Assert.False(menteAgain)
+    End Sub
+
+    ''' <summary>
+    ''' C7: a trial user with 148 of 150 entries drops 3 paths on the menu's drop box (Alt+A): only
+    ''' 2 are taken, the index stops at the trial's 150 and the "O" notice is due.
+    ''' </summary>
+    <Fact>
+    Public Sub C7_Drop_Stops_At_The_Trial_Limit()
+        Dim paths = Inputs(148)
+        Dim status As String = Nothing
+        Run(Function()
+                Dim m = Shown(Of Friend_Menu_Form)()
+                If m Is Nothing Then Return False
+                m.BeginInvoke(Sub() Raise(m, "OnKeyDown", New KeyEventArgs(Keys.A Or Keys.Alt)))
+                Return True
+            End Function,
+            Function()
+                Dim d = Shown(Of Friend_Mente_Drop_Form)()
+                If d Is Nothing Then Return False
+                d.Friend_DragDrop_Button_DragDrop(Nothing, New DragEventArgs(New DataObject(DataFormats.FileDrop, {paths(0), paths(1), paths(0)}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None))
+                status = Friend_Module_Table.dtDrop_Form_Status
+                Return True
+            End Function,
+            Function() Shown(Of Friend_Mente_Drop_Form)() Is Nothing AndAlso Shown(Of Friend_Menu_Form)() IsNot Nothing,
+            Quit)
+        Assert.Equal(150, CInt(Friend_Module_Table.dtIndex_Last_Entry))
+        Assert.Equal("O", status)
+    End Sub
+
+    ''' <summary>
+    ''' C8: an .Add_Index file already waiting in Watcher when the launcher starts is registered
+    ''' once the menu is up.
+    ''' </summary>
+    <Fact>
+    Public Sub C8_Waiting_Add_Index_Registered_From_Start()
+        Dim paths = Inputs()
+        Dim watcher = Friend_Module_Table.dcProgram_Watcher_File_Dir.Replace("\", "/")
+        File.WriteAllText(Path.Combine(watcher, "Add_Index_1.Add_Index"), "dsIndex_Add_F," & paths(0) & vbCrLf & "dsIndex_Add_P," & paths(1) & vbCrLf)
+        Run(Function() Friend_Module_Table.dtMenu_Index_Last_Entry = 2 AndAlso Directory.GetFiles(watcher).Length = 0, Quit)
     End Sub
 
     ''' <summary>
@@ -115,12 +161,11 @@ Public Class MenteTests
 
     ''' <summary>
     ''' The start-up scan of the Watcher folder ends although a .Msg file and an .Add_Index file
-    ''' that cannot be added (entries full) stay in it.
+    ''' (left for the menu to add) stay in it.
     ''' </summary>
     <Fact>
     Public Sub Watcher_Scan_Ends_When_Files_Stay()
         Dim dir = Friend_Module_Table.dcProgram_Watcher_File_Dir
-        Friend_Module_Table.dtIndex_Mast_Last_Entry = Friend_Module_Table.dtIndex_Mast_Max_Entry
         Dim scan = Function()
                        Dim t As New Threading.Thread(Sub() Friend_Module_Watcher_Directory.Friend_Module_Watcher_Directory_Proc())
                        t.Start()
@@ -133,10 +178,9 @@ Public Class MenteTests
         File.WriteAllText(Path.Combine(dir, "b.Add_Index"), "dsIndex_Add_F," & Path.Combine(Home, "x.txt") & vbCrLf)
         File.SetLastWriteTime(Path.Combine(dir, "b.Add_Index"), Now.AddMinutes(-1))
         Dim overEnded = scan()
-        Friend_Module_Table.dtIndex_Mast_Last_Entry = 0
         Assert.True(msgEnded)
         Assert.True(overEnded)
-        Assert.Equal("Over", Friend_Module_Table.dcProgram_Add_File_Mode)
+        Assert.Equal("Copy", Friend_Module_Table.dcProgram_Add_File_Mode)
         Assert.Equal(2, Directory.GetFiles(dir).Length)
     End Sub
 End Class
