@@ -396,6 +396,12 @@ Public Class Friend_Menu_Exe_Icon_Form
 
                 End If
 
+                For dtExe_Prog_Entry = 1 To dtExe_Prog_Last_Entry      ' 拡張子の重複チェック（ホールド・削除済も含む）
+
+                    If dtExe_Prog(dtExe_Prog_Entry - 1).Kaku = Friend_Menu_Exe_Kaku_TextBox.Text Then dtExe_Prog_Status = "Kaku Name"
+
+                Next dtExe_Prog_Entry
+
             Else
 
                 dtExe_Prog_Status = "Kaku Error"

@@ -83,7 +83,6 @@ Public Class OptionTests
         Directory.CreateDirectory(Path.Combine(dir, "prog"))
         File.Copy(GetType(Friend_Main_Form).Assembly.Location, Path.Combine(dir, "prog", "viewer.exe"))
         Friend_Module_Table.dcProgram_Proc_File_Dir = dir
-        Friend_Module_Table.dtExe_Prog_Last_Entry = 0
         Dim msg As String = Nothing
         ShowDialog(New Friend_Menu_Exe_Icon_Form(),
                    Sub(f)
@@ -111,10 +110,12 @@ Public Class OptionTests
     End Sub
 
     <Fact>
-    Public Sub C13_Add_Refuses_Bad_Extension_And_Missing_Program()
+    Public Sub C13_Add_Refuses_Bad_Extension_Missing_Program_And_Registered_Extension()
         Assert.Equal("*W 不正な拡張子です。", ExeFormAdd("hgx", True))
         Assert.Equal("*W 不正なアプリケーションです。", ExeFormAdd("*.hgx", False))
-        Assert.Equal(0, CInt(Friend_Module_Table.dtExe_Prog_Last_Entry))
+        ExeFormAdd("*.hgx", True)
+        Assert.Equal("*W 登録済の拡張子です。", ExeFormAdd("*.hgx", True))
+        Assert.Equal(1, CInt(Friend_Module_Table.dtExe_Prog_Last_Entry))
     End Sub
 
     <Fact>
