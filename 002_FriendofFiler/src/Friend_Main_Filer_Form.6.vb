@@ -308,7 +308,7 @@ Partial Public Class Friend_Main_Filer_Form
         End If
     End Sub
 
-    '処理関数（更新日時の降順）
+    '処理関数（アクセス日時の降順）
     Private Sub _
         Friend_Filer_Sort_Date_Down_Proc()
         dtFolder_Form_Button_Check = "Update D"
@@ -349,7 +349,7 @@ Partial Public Class Friend_Main_Filer_Form
         '
     End Sub
 
-    '処理関数（更新日時の昇順）
+    '処理関数（アクセス日時の昇順）
     Private Sub _
         Friend_Filer_Sort_Date_Up_Proc()
         dtFolder_Form_Button_Check = "Update U"
@@ -359,10 +359,10 @@ Partial Public Class Friend_Main_Filer_Form
                                     dtFolder_Dir_Ended_Entry - 1
                 For dtFolder_Loop_Entry = dtFolder_Proc_Entry + 1 To _
                                     dtFolder_Dir_Ended_Entry
-                    ' The key here is UP_Date. Swapping when the earlier value is smaller leaves
+                    ' The key here is Ac_Date. Swapping when the earlier value is smaller leaves
                     ' the latest value first.
-                    If dtFolder_Data_Dmy(dtFolder_Proc_Entry - 1).UP_Date < _
-                        dtFolder_Data_Dmy(dtFolder_Loop_Entry - 1).UP_Date Then
+                    If dtFolder_Data_Dmy(dtFolder_Proc_Entry - 1).Ac_Date < _
+                        dtFolder_Data_Dmy(dtFolder_Loop_Entry - 1).Ac_Date Then
                         dtFolder_00_Dmy = dtFolder_Data_Dmy(dtFolder_Proc_Entry - 1)
                         dtFolder_Data_Dmy(dtFolder_Proc_Entry - 1) = _
                                     dtFolder_Data_Dmy(dtFolder_Loop_Entry - 1)
@@ -377,8 +377,8 @@ Partial Public Class Friend_Main_Filer_Form
                                     dtFolder_File_Ended_Entry - 1
                 For dtFolder_Loop_Entry = dtFolder_Proc_Entry + 1 To _
                                     dtFolder_File_Ended_Entry
-                    If dtFolder_Data_Dmy(dtFolder_Proc_Entry - 1).UP_Date < _
-                        dtFolder_Data_Dmy(dtFolder_Loop_Entry - 1).UP_Date Then
+                    If dtFolder_Data_Dmy(dtFolder_Proc_Entry - 1).Ac_Date < _
+                        dtFolder_Data_Dmy(dtFolder_Loop_Entry - 1).Ac_Date Then
                         dtFolder_00_Dmy = dtFolder_Data_Dmy(dtFolder_Proc_Entry - 1)
                         dtFolder_Data_Dmy(dtFolder_Proc_Entry - 1) = _
                                     dtFolder_Data_Dmy(dtFolder_Loop_Entry - 1)

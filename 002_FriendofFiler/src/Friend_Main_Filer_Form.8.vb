@@ -254,7 +254,7 @@ Partial Public Class Friend_Main_Filer_Form
 
         If dtFolder_Data_Ended_Entry <= 0 Then
             dtShort_Mag_Top = Me.Top + Me.Height
-            dtShort_Msg_Left = Me.Left + Me.Width
+            dtShort_Msg_Left = Me.Left + Friend_Filer_Image_Panel.Width
             dtShort_Msg_Width = 350
             dtShort_Mag = "*W インデックスのショートカットモード" + vbCrLf _
                         + "有効なインデックスが登録されてません。"
@@ -272,7 +272,7 @@ Partial Public Class Friend_Main_Filer_Form
             Friend_Shortcut_Index_Proc_Request()
 
             dtShort_Mag_Top = Me.Top + Me.Height
-            dtShort_Msg_Left = Me.Left + Me.Width
+            dtShort_Msg_Left = Me.Left + Friend_Filer_Image_Panel.Width
             dtShort_Msg_Width = 350
             dtShort_Mag = "*I インデックスのショートカットモード" + vbCrLf _
                         + "先頭インデックスを選択しました。"
@@ -286,7 +286,7 @@ Partial Public Class Friend_Main_Filer_Form
             dtFolder_Form_Filer_Mode = "Close"
 
             dtShort_Mag_Top = Me.Top + Me.Height
-            dtShort_Msg_Left = Me.Left + Me.Width
+            dtShort_Msg_Left = Me.Left + Friend_Filer_Image_Panel.Width
             dtShort_Msg_Width = 350
             dtShort_Mag = "*I インデックスのショートカットモード" + vbCrLf _
                         + "インデックス操作を終了しました。"
@@ -311,7 +311,7 @@ Partial Public Class Friend_Main_Filer_Form
 
         ElseIf dtFolder_Index_Start_Entry = dtFolder_Form_Filer_Index_Entry Then
             dtShort_Mag_Top = Me.Top + Me.Height
-            dtShort_Msg_Left = Me.Left + Me.Width
+            dtShort_Msg_Left = Me.Left + Friend_Filer_Image_Panel.Width
             dtShort_Msg_Width = 350
             dtShort_Mag = "*W インデックスのショートカットモード" + vbCrLf _
                         + "先頭インデックスを操作してます。"
@@ -335,7 +335,7 @@ Partial Public Class Friend_Main_Filer_Form
 
         ElseIf dtFolder_Index_Ended_Entry = dtFolder_Form_Filer_Index_Entry Then
             dtShort_Mag_Top = Me.Top + Me.Height
-            dtShort_Msg_Left = Me.Left + Me.Width
+            dtShort_Msg_Left = Me.Left + Friend_Filer_Image_Panel.Width
             dtShort_Msg_Width = 350
             dtShort_Mag = "*W インデックスのショートカットモード" + vbCrLf _
                         + "最終インデックスを操作してます。"
@@ -369,7 +369,7 @@ Partial Public Class Friend_Main_Filer_Form
                     Friend_Shortcut_Index_Proc_Request()
 
                     dtShort_Mag_Top = Me.Top + Me.Height
-                    dtShort_Msg_Left = Me.Left + Me.Width
+                    dtShort_Msg_Left = Me.Left + Friend_Filer_Image_Panel.Width
                     dtShort_Msg_Width = 350
                     dtShort_Mag = "*I インデックスのショートカットモード" + vbCrLf _
                                 + "選択インデックスをチェック解除しました。"
@@ -380,7 +380,7 @@ Partial Public Class Friend_Main_Filer_Form
                     Friend_Shortcut_Index_Proc_Request()
 
                     dtShort_Mag_Top = Me.Top + Me.Height
-                    dtShort_Msg_Left = Me.Left + Me.Width
+                    dtShort_Msg_Left = Me.Left + Friend_Filer_Image_Panel.Width
                     dtShort_Msg_Width = 350
                     dtShort_Mag = "*I インデックスのショートカットモード" + vbCrLf _
                                 + "選択インデックスをチェックしました。"
@@ -404,7 +404,7 @@ Partial Public Class Friend_Main_Filer_Form
             Friend_Shortcut_Index_Proc_Request()
 
             dtShort_Mag_Top = Me.Top + Me.Height
-            dtShort_Msg_Left = Me.Left + Me.Width
+            dtShort_Msg_Left = Me.Left + Friend_Filer_Image_Panel.Width
             dtShort_Msg_Width = 350
             dtShort_Mag = "*I インデックスのショートカットモード" + vbCrLf _
                         + "選択インデックスを起動しました。"

@@ -597,7 +597,7 @@ Partial Public Class Friend_Main_Filer_Form
     End Sub
 
     ''' <summary>
-    ''' Builds the access error notice for dtFolder_Call_Path, with a reason line chosen by
+    ''' Builds the access error notice for dtPath_Form_Call_Path, with a reason line chosen by
     ''' dtPath_Form_Sub_Return.
     ''' </summary>
     Private Sub Friend_Filer_Accsess_Error_File()
@@ -608,7 +608,7 @@ Partial Public Class Friend_Main_Filer_Form
         '############################################
         'ディレクト出力
         '############################################
-        wkMsg = "    起動フォルダ ：  " & dtFolder_Call_Path
+        wkMsg = "    起動フォルダ ：  " & dtPath_Form_Call_Path
         ' dcProgram_Dir_Msg is both the input and the output of
         ' Friend_File_Access_Form_Msg_File_Dir. It must be set right before the call and read
         ' right after it.

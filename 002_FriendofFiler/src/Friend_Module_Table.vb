@@ -598,8 +598,8 @@ Module Friend_Module_Table
         Public File_Name As String
         Public Name As String
         Public File_Kaku As String
-        Public UP_Date As String
-        Public Ac_Date As String
+        Public UP_Date As Date
+        Public Ac_Date As Date
         Public Line As Short
         Public Button_Text As String
     End Structure

@@ -196,10 +196,31 @@ Public Class FilerTests
     End Sub
 
     <Fact>
+    Public Sub F3_Sort_By_Access_Date_Compares_Dates()
+        Dim dates = {#6/1/2025#, #5/20/2026#, #6/9/2026#}
+        For i = 1 To 3
+            File.SetLastWriteTime(Path.Combine(Folder, "f" & i & ".txt"), dates(3 - i))
+            File.SetLastAccessTime(Path.Combine(Folder, "f" & i & ".txt"), dates(i - 1))
+        Next
+        Dim filer = Start()
+        Run(AddressOf filer.Friend_Filer_Sort_Button.PerformClick, Function() dtFolder_Form_Button_Check = "Update U", Pick(5))
+        Assert.Equal({"f3.txt", "f2.txt", "f1.txt"}, Enumerable.Range(dtFolder_File_Start_Entry - 1, 3).Select(Function(i) dtFolder_Data_Dmy(i).File_Name))
+    End Sub
+
+    <Fact>
     Public Sub F4_Drive_Menu_Opens_The_Backup_Folder()
         Dim filer = Start()
         Run(AddressOf filer.Friend_Filer_Menu_Button.PerformClick, Function() dtFolder_Call_Path.EndsWith("BackUp"), Pick(4))
         Assert.Equal(dcProgram_BackUp_File_Dir, dtFolder_Call_Path)
+    End Sub
+
+    <Fact>
+    Public Sub F4_Drive_Menu_Names_The_Desktop_It_Cannot_Open()
+        Dim desk = Path.Combine(Home, "Desktop")
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", desk)
+        Dim filer = Start()
+        Run(AddressOf filer.Friend_Filer_Menu_Button.PerformClick, Function() dtPath_Form_Return = "Access", Pick(2))
+        Assert.Contains("起動フォルダ ：  " & desk & vbCrLf, dsMsgDialog_Msg)
     End Sub
 
     <Fact>
@@ -319,6 +340,14 @@ Public Class FilerTests
         Assert.Equal("Close", dtFolder_Form_Filer_Mode)
         Key(filer, Keys.Alt Or Keys.K)
         Assert.True(TabsOpen())
+    End Sub
+
+    <Fact>
+    Public Sub F9_Index_Mode_Messages_Show_On_The_Screen()
+        Dim filer = Start()
+        Dim msg As Friend_Short_Msg_Form = F.Friend_Short_Msg_Form
+        Run(Sub() Key(filer, Keys.Alt Or Keys.I), Function() msg.Friend_Msg_Button.Text.Contains("先頭インデックス"))
+        Assert.InRange(msg.Left, 0, dcWindows_Max_Width - msg.Width)
     End Sub
 
     <Fact>
