@@ -141,10 +141,12 @@ Public Class Friend_Main_Form
 
                         Friend_Messge_OK_Form.ShowDialog()
                         Friend_Messge_OK_Form.Dispose()
-                        ' In this branch a zero does not end the program. Only the save mode is
-                        ' set, and startup continues.
+                        ' As in the VERSION branch, a zero quits right after the notice.
                         If Friend_Module_Table.dtOption_Select_60 = 0 Then
                             Friend_Module_Table.dsEnded_Form_Mode_Save = "SAVE"
+                            Application.Exit()
+                            Console.WriteLine("Exit")
+                            Return
                         Else
                             Friend_Module_Table.dsEnded_Form_Mode_Save = "SAVE"
                             Friend_SetUp_Form.ShowDialog()

@@ -248,12 +248,12 @@ Partial Public Class Friend_Option_Form
                 End If
 
             ElseIf dtWindows_File(dtWindows_List_Entry - 1).Type = "Documents" Then
-                If Friend_Windows_CheckBox_Favorites.Checked = True Then
+                If Friend_Windows_CheckBox_Documents.Checked = True Then
                     dtWindows_File(dtWindows_List_Entry - 1).Status = "A"c
-                    dtOption_Windows_Favorites = "Y"c
+                    dtOption_Windows_Documents = "Y"c
                 Else
                     dtWindows_File(dtWindows_List_Entry - 1).Status = "N"c
-                    dtOption_Windows_Favorites = "N"c
+                    dtOption_Windows_Documents = "N"c
                 End If
 
             ElseIf dtWindows_File(dtWindows_List_Entry - 1).Type = "Music" Then
@@ -351,6 +351,8 @@ Partial Public Class Friend_Option_Form
                     dtOption_Windows_Tools = "N"c
                 End If
             End If
+            ' パスのないフォルダ（""）は、どの項目を選んでも一覧に出さない
+            If dtWindows_File(dtWindows_List_Entry - 1).Path = "" Then dtWindows_File(dtWindows_List_Entry - 1).Status = "N"c
         Next
 
     End Sub

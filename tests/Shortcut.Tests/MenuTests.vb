@@ -138,6 +138,33 @@ Public Class MenuTests
             Quit)
     End Sub
 
+    ''' <summary>C5: デスクトップ and ドキュメント関連 ticked in the function options give the Windows index those folders that have a path here.</summary>
+    <Fact>
+    Public Sub C5_Windows_Folders_Ticked_In_Options_Fill_Windows_Index()
+        Register({"c5_file.abc"})
+        Dim listed As String() = Nothing
+        Run(Click(Function() Menu()?.Eriend_Menu_Option_Button), Pick(2),
+            Function()
+                Dim o = Shown(Of Friend_Option_Form)()
+                If o Is Nothing Then Return False
+                o.Friend_Index_Windows_File_CheckBox.Checked = True
+                o.Friend_Windows_CheckBox_Desktop.Checked = True
+                o.Friend_Windows_CheckBox_Documents.Checked = True
+                o.Friend_Menu_Option_Close_Button.PerformClick()
+                Return True
+            End Function,
+            Click(Function() Menu()?.Friend_Menu_Mode_Button), Pick(4),
+            Function()
+                If Friend_Module_Table.dcProgram_Index_Proc_Mode <> "Windows" OrElse Shown(Of Friend_Index_001_Form)() Is Nothing Then Return False
+                listed = Friend_Module_Table.dtIndex.Take(Friend_Module_Table.dtIndex_Windows_Last_Entry).Select(Function(i) i.Path).ToArray()
+                Return True
+            End Function,
+            Quit)
+        Assert.Contains(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory), listed)
+        Assert.Contains(Environment.GetFolderPath(Environment.SpecialFolder.Personal), listed)
+        Assert.DoesNotContain("", listed)
+    End Sub
+
     <Fact>
     Public Sub C6_Main_Submenu_Control_Panel_Quit_Mode_Drop_Mode_User_Info_And_Quit()
         Register({"c6_file.abc"})

@@ -47,14 +47,15 @@ Friend Module ProgramRun
     ''' <summary>
     ''' Saves the trial registry, then the program's start. Each tick answers the trial notice, then
     ''' runs the current step (True moves on), and closes the end form unless KeepEndForm. Ends when
-    ''' the program has; past 60 s the run is ended through its quit path.
+    ''' the program has (TERM, or Application.Exit has disposed the main form); past 60 s the run is
+    ''' ended through its quit path.
     ''' </summary>
     Friend Sub Run(ParamArray steps As Func(Of Boolean)())
         Friend_Module_Registry.Friend_Module_Registry_Sub_Version_Save()
         Friend_Module_Registry.Friend_Module_Registry_Sub_Registry_Save()
-        Dim stepNo = 0
+        Dim stepNo = 0, main = Friend_of_Shortcut.My.MyProject.Forms.Friend_Main_Form
         Try
-            Pump(Sub() Friend_of_Shortcut.My.MyProject.Forms.Friend_Main_Form.Show(),
+            Pump(Sub() main.Show(),
                  Sub()
                      Dim ok = Shown(Of Friend_Messge_OK_Form)()
                      If ok IsNot Nothing AndAlso Notice Is Nothing Then
@@ -66,7 +67,7 @@ Friend Module ProgramRun
                          Shown(Of Friend_Ended_Form)().Close()
                      End If
                  End Sub,
-                 Function() Friend_Module_Table.dfMenu_Form_Mode = "TERM")
+                 Function() Friend_Module_Table.dfMenu_Form_Mode = "TERM" OrElse main.IsDisposed)
         Finally
             Using q As New Form With {.Opacity = 0, .ShowInTaskbar = False}  ' takes the quit that the program's Application.Exit leaves for the next modal loop
                 AddHandler q.Shown, Sub() q.Close()

@@ -25,4 +25,12 @@ Public Class StartTests
         Assert.True(menuShown)
         Assert.Equal(1, trialLimit)
     End Sub
+
+    ''' <summary>C1: with no setup for this user (no version section), the start shows the not-set-up notice and ends.</summary>
+    <Fact>
+    Public Sub C1_Not_Set_Up_Start_Shows_Notice_Then_Ends()
+        Friend_Module_Table.dcProgram_Reg_Key &= "_" & Guid.NewGuid().ToString("N")  ' the start reads a key no setup has written
+        Run()
+        Assert.Contains("初期設定が未実施です", Notice)
+    End Sub
 End Class
