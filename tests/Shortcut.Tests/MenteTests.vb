@@ -28,6 +28,26 @@ Public Class MenteTests
         Return {Path.Combine(Home, "m_memo.txt"), Path.Combine(Home, "m_folder")}
     End Function
 
+    ''' <summary>A step that presses Alt+A, which opens the drop box, on the shown form of type T.</summary>
+    Private Shared Function AltA(Of T As Form)() As Func(Of Boolean)
+        Return Function()
+                   Dim f = Shown(Of T)()
+                   If f Is Nothing Then Return False
+                   f.BeginInvoke(Sub() Raise(f, "OnKeyDown", New KeyEventArgs(Keys.A Or Keys.Alt)))
+                   Return True
+               End Function
+    End Function
+
+    ''' <summary>A step that drops the paths on the drop box as the user's drag does.</summary>
+    Private Shared Function Drop(paths As String()) As Func(Of Boolean)
+        Return Function()
+                   Dim d = Shown(Of Friend_Mente_Drop_Form)()
+                   If d Is Nothing Then Return False
+                   d.Friend_DragDrop_Button_DragDrop(Nothing, New DragEventArgs(New DataObject(DataFormats.FileDrop, paths), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None))
+                   Return True
+               End Function
+    End Function
+
     ''' <summary>
     ''' C7 and C10: maintenance from the menu, Alt+A opens the drop box, a file and a folder are
     ''' dropped on it and become entries (the file with its size); the submenu's "end
@@ -38,18 +58,8 @@ Public Class MenteTests
         Dim paths = Inputs()
         Dim entries As Integer, size As String = Nothing, menteAgain = False
         Run(Click(Function() Shown(Of Friend_Menu_Form)()?.Friend_Menu_Mente_Button),
-            Function()
-                Dim m = Shown(Of Folder_Mente_Form)()
-                If m Is Nothing Then Return False
-                m.BeginInvoke(Sub() Raise(m, "OnKeyDown", New KeyEventArgs(Keys.A Or Keys.Alt)))
-                Return True
-            End Function,
-            Function()
-                Dim d = Shown(Of Friend_Mente_Drop_Form)()
-                If d Is Nothing Then Return False
-                d.Friend_DragDrop_Button_DragDrop(Nothing, New DragEventArgs(New DataObject(DataFormats.FileDrop, paths), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None))
-                Return True
-            End Function,
+            AltA(Of Folder_Mente_Form)(),
+            Drop(paths),
             Function()
                 If Shown(Of Folder_Mente_Form)() Is Nothing OrElse Friend_Module_Table.dtMente_Index_Last_Entry = 0 Then Return False
                 entries = Friend_Module_Table.dtMente_Index_Last_Entry
@@ -75,24 +85,12 @@ Public Class MenteTests
     <Fact>
     Public Sub C7_Drop_Stops_At_The_Trial_Limit()
         Dim paths = Inputs(148)
-        Dim status As String = Nothing
-        Run(Function()
-                Dim m = Shown(Of Friend_Menu_Form)()
-                If m Is Nothing Then Return False
-                m.BeginInvoke(Sub() Raise(m, "OnKeyDown", New KeyEventArgs(Keys.A Or Keys.Alt)))
-                Return True
-            End Function,
-            Function()
-                Dim d = Shown(Of Friend_Mente_Drop_Form)()
-                If d Is Nothing Then Return False
-                d.Friend_DragDrop_Button_DragDrop(Nothing, New DragEventArgs(New DataObject(DataFormats.FileDrop, {paths(0), paths(1), paths(0)}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None))
-                status = Friend_Module_Table.dtDrop_Form_Status
-                Return True
-            End Function,
+        Run(AltA(Of Friend_Menu_Form)(),
+            Drop({paths(0), paths(1), paths(0)}),
             Function() Shown(Of Friend_Mente_Drop_Form)() Is Nothing AndAlso Shown(Of Friend_Menu_Form)() IsNot Nothing,
             Quit)
         Assert.Equal(150, CInt(Friend_Module_Table.dtIndex_Last_Entry))
-        Assert.Equal("O", status)
+        Assert.Equal("O", Friend_Module_Table.dtDrop_Form_Status)  ' set only by the drop box, which no later step opens
     End Sub
 
     ''' <summary>
