@@ -170,6 +170,7 @@ Public Class Friend_File_Access_Form
                                 Call Friend_File_Access_Menu_Index_Delete_Proc()
                             Case "F", "P"
                                 Call Friend_File_Access_Menu_Folder_Delete_Proc()
+                                dtFolder_Data_Dmy(dtFile_Call_Folder_Entry - 1) = dtFile_Folder
                         End Select
                         If dtFile_IO_Status = "N" Then
                             dtFile_Access_Mode = "TERM"
@@ -1418,8 +1419,8 @@ Public Class Friend_File_Access_Form
         End Try
     End Sub
     ''' <summary>
-    ''' DoNothing means a cancel in the error dialog raises no exception, so a cancelled delete
-    ''' still leaves the status at N. Items go to the recycle bin rather than being removed for
+    ''' ThrowException turns a cancel in the error dialog into an exception, so a cancelled delete
+    ''' is reported as E. Items go to the recycle bin rather than being removed for
     ''' good.
     ''' </summary>
     Private Sub Friend_File_Access_Org_Directory_Delete()
@@ -1427,10 +1428,10 @@ Public Class Friend_File_Access_Form
         Try
             If dtFolder_Call_Mode = "U" Then
                 My.Computer.FileSystem.DeleteDirectory(dtFile_Org_Path,
-                UIOption.OnlyErrorDialogs, RecycleOption.SendToRecycleBin, UICancelOption.DoNothing)
+                UIOption.OnlyErrorDialogs, RecycleOption.SendToRecycleBin, UICancelOption.ThrowException)
             Else
                 My.Computer.FileSystem.DeleteDirectory(dtFile_Org_Path,
-                UIOption.OnlyErrorDialogs, RecycleOption.SendToRecycleBin, UICancelOption.DoNothing)
+                UIOption.OnlyErrorDialogs, RecycleOption.SendToRecycleBin, UICancelOption.ThrowException)
             End If
         Catch ex As Exception
             dtFile_IO_Status = "E"
@@ -1442,10 +1443,10 @@ Public Class Friend_File_Access_Form
         Try
             If dtFolder_Call_Mode = "U" Then
                 My.Computer.FileSystem.DeleteFile(dtFile_Org_Path,
-                UIOption.OnlyErrorDialogs, RecycleOption.SendToRecycleBin, UICancelOption.DoNothing)
+                UIOption.OnlyErrorDialogs, RecycleOption.SendToRecycleBin, UICancelOption.ThrowException)
             Else
                 My.Computer.FileSystem.DeleteFile(dtFile_Org_Path,
-                UIOption.OnlyErrorDialogs, RecycleOption.SendToRecycleBin, UICancelOption.DoNothing)
+                UIOption.OnlyErrorDialogs, RecycleOption.SendToRecycleBin, UICancelOption.ThrowException)
             End If
         Catch ex As Exception
             dtFile_IO_Status = "E"
