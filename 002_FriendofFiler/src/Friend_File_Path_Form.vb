@@ -24,7 +24,7 @@ Public Class Friend_File_Path_Form
     Dim ptFolder_Dir_Max_Entry As Short = 900
 
     Dim ptFolder_File_Status As Char
-    Dim ptFolder_File_Entry As Short
+    Dim ptFolder_File_Entry As Integer
     Dim ptFolder_File_Start_Entry As Short
     Dim ptFolder_File_Ended_Entry As Short
     Dim ptFolder_File_Max_Entry As Short
