@@ -231,7 +231,7 @@ Public Class Friend_Folder_Form
 
     Private Sub Friend_Folder_Image_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Folder_Image_Button.MouseHover
         Friend_Folder_Tool_Timer.Enabled = False
-        Friend_Folder_Tool_Timer.Dispose()
+        Friend_Folder_Tool_Timer.Stop()
         dtTool_Mouse_Select = "Friend_Folder_Image_Button"
         dtTool_Mouse_Point = New Point(System.Windows.Forms.Cursor.Position.X, System.Windows.Forms.Cursor.Position.Y)
         Friend_Folder_Tool_Timer.Interval = dtTool_Mag_Interval_Time
@@ -245,7 +245,7 @@ Public Class Friend_Folder_Form
     ''' </summary>
     Private Sub Friend_Folder_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Folder_Button.MouseHover
         Friend_Folder_Tool_Timer.Enabled = False
-        Friend_Folder_Tool_Timer.Dispose()
+        Friend_Folder_Tool_Timer.Stop()
         dtTool_Mouse_Select = "Friend_Folder_Button"
         dtTool_Mouse_Point = New Point(System.Windows.Forms.Cursor.Position.X, System.Windows.Forms.Cursor.Position.Y)
         Friend_Folder_Tool_Timer.Interval = dtTool_Mag_Interval_Time
@@ -254,7 +254,7 @@ Public Class Friend_Folder_Form
 
     Private Sub Friend_Folder_Tool_Timer_Tick(sender As Object, e As EventArgs) Handles Friend_Folder_Tool_Timer.Tick
         Friend_Folder_Tool_Timer.Enabled = False
-        Friend_Folder_Tool_Timer.Dispose()
+        Friend_Folder_Tool_Timer.Stop()
         ' The tooltip appears only if the cursor has not moved during the delay. The timer is
         ' one-shot because it is stopped on the first tick.
         If dtTool_Mouse_Point = New Point(System.Windows.Forms.Cursor.Position.X, System.Windows.Forms.Cursor.Position.Y) Then
