@@ -514,7 +514,7 @@ Public Class Friend_Index_001_Form
                                 Try
 
                                     ' 外部プログラムを実行
-                                    System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                    System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, Chr(34) & dtIndex(pvIndex_Entry - 1).Path & Chr(34))
 
                                     ' 履歴データの更新
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
