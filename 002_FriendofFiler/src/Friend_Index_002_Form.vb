@@ -6,6 +6,8 @@ Public Class Friend_Index_002_Form
 #Region "インデックスコントロール変数定義"
     Private pvIndex_Entry As Integer
     Private pvIndex_Mode As Char
+    Private pvButton_Font As Font
+    Private pvImage_Font As Font
 
 #End Region
 
@@ -123,6 +125,10 @@ Public Class Friend_Index_002_Form
                 Friend_Index_Button.Font = New Font(wk_Org_Button_Font.FontFamily, 9, FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New Font(wk_Org_Image_Font.FontFamily, 7.25)
+        If pvButton_Font IsNot Nothing AndAlso pvButton_Font IsNot Friend_Index_Button.Font Then pvButton_Font.Dispose()
+        If pvImage_Font IsNot Nothing AndAlso pvImage_Font IsNot Friend_Index_Image_Button.Font Then pvImage_Font.Dispose()
+        pvButton_Font = Friend_Index_Button.Font
+        pvImage_Font = Friend_Index_Image_Button.Font
 
         ' カラーの設定
         Select Case dtIndex(pvIndex_Entry - 1).Status
@@ -302,7 +308,7 @@ Color_Skip:
                     Case "P"
                         dtParg_Icon_Entry = dtIndex(pvIndex_Entry - 1).Image_Number
                         Try
-                            System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                            System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
                             dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                             Call Friend_Module_History_Data_Update()
                         Catch ex As Exception
