@@ -114,6 +114,13 @@ Public Class Friend_Index_003_Form
         pvFont_New_Image = New Font(pvFont_Older_Image.FontFamily, 7.25)
         Friend_Index_Image_Button.Font = pvFont_New_Image
 
+        If pvFont_Older IsNot Friend_Index_Button.Parent.Font AndAlso pvFont_Older IsNot Friend_Index_Button.Font Then
+            pvFont_Older.Dispose()
+        End If
+        If pvFont_Older_Image IsNot Friend_Index_Image_Button.Parent.Font AndAlso pvFont_Older_Image IsNot Friend_Index_Image_Button.Font Then
+            pvFont_Older_Image.Dispose()
+        End If
+
 
         ' Only statuses A, D and H draw anything. Any other status jumps to Skip_Proc and leaves
         ' the previous text, colours and icon in place.
