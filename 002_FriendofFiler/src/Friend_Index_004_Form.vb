@@ -100,6 +100,8 @@ EndPROC:
                 Friend_Index_Button.Font = New Font(CTRLFont.FontFamily, 9, FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New Font(IMGFont.FontFamily, 7.25)
+        If CTRLFont IsNot Friend_Index_Button.Parent?.Font AndAlso CTRLFont IsNot Friend_Index_Button.Font Then CTRLFont.Dispose()
+        If IMGFont IsNot Friend_Index_Image_Button.Parent?.Font AndAlso IMGFont IsNot Friend_Index_Image_Button.Font Then IMGFont.Dispose()
 
         ' Only status A, D or H gets text, colours and icon. Any other status returns here and
         ' leaves all three as they were.
@@ -238,7 +240,7 @@ EndPROC:
                             Case "P"
                                 dtParg_Icon_Entry = dtIndex(pvIndex_Entry - 1).Image_Number
                                 Try
-                                    System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                    System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Call Friend_Module_History_Data_Update()
                                 Catch ex As Exception
