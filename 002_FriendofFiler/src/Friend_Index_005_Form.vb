@@ -84,8 +84,10 @@ Public Class Friend_Index_005_Form
                 dtOption_Select_25 = 0
                 Friend_Index_Button.Font = New Font(pvSU25.FontFamily, 9, FontStyle.Bold)
         End Select
+        If pvSU25 IsNot Me.Font AndAlso pvSU25 IsNot Friend_Index_Button.Font Then pvSU25.Dispose()
         ' The icon button font is fixed at 7.25 points whatever the option says.
         Friend_Index_Image_Button.Font = New Font(pvSU251.FontFamily, 7.25)
+        If pvSU251 IsNot Me.Font AndAlso pvSU251 IsNot Friend_Index_Image_Button.Font Then pvSU251.Dispose()
         ' Only statuses A, D and H are drawn. For any other status the text, colours and icon stay
         ' as they were.
         Select Case dtIndex(pvIndex_Entry - 1).Status
@@ -251,7 +253,7 @@ Public Class Friend_Index_005_Form
                                     ' The registered program from dtParg_Icon is started with this
                                     ' entry's path as its argument. dtParg_Icon_Entry is a shared
                                     ' value overwritten here.
-                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, ControlChars.Quote & dtIndex(pvIndex_Entry - 1).Path & ControlChars.Quote)
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Call Friend_Module_History_Data_Update()
                                 Catch ex As Exception
