@@ -117,6 +117,8 @@ Public Class Friend_Index_007_Form
 
         End Select
         Me.Friend_Index_Image_Button.Font = New Font(objimgType.FontFamily, 7.25)
+        If objfntType IsNot Me.Friend_Index_Button.Parent.Font AndAlso objfntType IsNot Me.Friend_Index_Button.Font Then objfntType.Dispose()
+        If objimgType IsNot Me.Friend_Index_Image_Button.Parent.Font AndAlso objimgType IsNot Me.Friend_Index_Image_Button.Font Then objimgType.Dispose()
 
         ' Text is built only for status A, D or H. Any other status leaves here, so the previous
         ' text, colours and image stay.
@@ -320,7 +322,7 @@ Public Class Friend_Index_007_Form
                                     ' For Image_ID "P" the file is passed as an argument to the
                                     ' program stored at that icon entry. Other entries go to
                                     ' Explorer.
-                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Call Friend_Module_History_Data_Update()
                                 Catch ex As Exception
