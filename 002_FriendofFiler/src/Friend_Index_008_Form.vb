@@ -5,6 +5,8 @@
 Public Class Friend_Index_008_Form
 	Dim pvIndex_Entry As Integer	'共通インデックス位置ポインタ
 	Dim pvIndex_Mode As Char		'パラメータの要求内容
+	Dim pvButton_Font As Font
+	Dim pvImage_Button_Font As Font
 
 	Private Sub Friend_Index_008_Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 		'-------------------------------------------------------
@@ -136,6 +138,10 @@ Public Class Friend_Index_008_Form
 			End Select
 			' The icon button always gets 7.25 point, whatever the option.
 			Friend_Index_Image_Button.Font = New Font(fontSample_Image.FontFamily, 7.25)
+			If pvButton_Font IsNot Nothing AndAlso pvButton_Font IsNot .Font Then pvButton_Font.Dispose()
+			pvButton_Font = .Font
+			If pvImage_Button_Font IsNot Nothing AndAlso pvImage_Button_Font IsNot Friend_Index_Image_Button.Font Then pvImage_Button_Font.Dispose()
+			pvImage_Button_Font = Friend_Index_Image_Button.Font
 		End With
 		' Only statuses A, D and H are drawn. For any other status the fonts above are still
 		' applied, but text, colours and icon keep whatever they held before.
@@ -340,7 +346,7 @@ Friend_Image_SetUP_Exit:
 								Try
 									' Runs the program registered in dtParg_Icon with the file
 									' path as its argument. Image_Number is 1-based there too.
-									Call System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+									Call System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
 									'-------------------------------------------------------
 									'アクセス履歴の登録
 									'-------------------------------------------------------
