@@ -110,6 +110,8 @@ Public Class Friend_Index_010_Form
                 Friend_Index_Button.Font = New Font((Control_Font.FontFamily), 9, FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New Font((Image_Font.FontFamily), 7.25)                 'マニュアルIndex時のSeriesボタンフォント設定
+        If Control_Font IsNot Me.Font AndAlso Control_Font IsNot Friend_Index_Button.Font Then Control_Font.Dispose()
+        If Image_Font IsNot Me.Font AndAlso Image_Font IsNot Friend_Index_Image_Button.Font Then Image_Font.Dispose()
         '**********************************
         '　ボタンの表示文字・カラー設定
         '*****************************************
@@ -286,7 +288,7 @@ Public Class Friend_Index_010_Form
                         Try
                             ' The entry's icon number also selects the program, from dtParg_Icon,
                             ' that opens the stored path.
-                            System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                            System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
                             dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                             Call Friend_Module_Access_History.Friend_Module_History_Data_Update()
                         Catch ex As Exception
