@@ -103,6 +103,12 @@ Public Class Friend_Index_011_Form
                 Friend_Index_Button.Font = New System.Drawing.Font(dFnt.FontFamily, 9, System.Drawing.FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New System.Drawing.Font(dFntImg.FontFamily, 7.25)
+        If dFnt IsNot Font AndAlso dFnt IsNot Friend_Index_Button.Font Then
+            dFnt.Dispose()
+        End If
+        If dFntImg IsNot Font AndAlso dFntImg IsNot dFnt AndAlso dFntImg IsNot Friend_Index_Image_Button.Font Then
+            dFntImg.Dispose()
+        End If
 
         ' Only statuses A, D and H update text, colour and icon. Any other status leaves the
         ' button as it was.
@@ -274,7 +280,7 @@ Public Class Friend_Index_011_Form
                                 ' 1-based.
                                 dtParg_Icon_Entry = dtIndex(pvIndex_Entry - 1).Image_Number
                                 Try
-                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Call Friend_Module_History_Data_Update()
                                 Catch ex As Exception
