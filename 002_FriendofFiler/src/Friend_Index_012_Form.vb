@@ -115,6 +115,13 @@ Public Class Friend_Index_012_Form
 
         Friend_Index_Image_Button.Font = New Font(wkText_Font.FontFamily, 7.25)
 
+        If wkButton_Font IsNot Me.Font AndAlso wkButton_Font IsNot Control.DefaultFont AndAlso wkButton_Font IsNot Friend_Index_Button.Font Then
+            wkButton_Font.Dispose()
+        End If
+        If wkText_Font IsNot Me.Font AndAlso wkText_Font IsNot Control.DefaultFont AndAlso wkText_Font IsNot Friend_Index_Image_Button.Font Then
+            wkText_Font.Dispose()
+        End If
+
         ' Only statuses D, H and A are drawn. Any other status jumps past text, colour and icon,
         ' leaving whatever the tile showed before.
         Select Case dtIndex(pvIndex_Entry - 1).Status
@@ -270,7 +277,7 @@ Label_012A:
                                 Try
                                     ' The path is passed as the argument to the program stored in
                                     ' the dtParg_Icon entry chosen by Image_Number.
-                                    Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                    Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Friend_Module_History_Data_Update()
                                 Catch ex As Exception
