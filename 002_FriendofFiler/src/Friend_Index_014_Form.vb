@@ -4,6 +4,8 @@ Public Class Friend_Index_014_Form
     ''' </summary>
     Dim pvIndex_Entry As Integer
     Dim pvIndex_Mode As Char
+    Dim pvButton_Font As Font
+    Dim pvImage_Font As Font
     Private Sub Friend_Index_014_Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The entry and mode are copied from the shared values. Later click handlers use these
         ' fields, read here or in Friend_Index_014_Control.
@@ -98,6 +100,10 @@ Public Class Friend_Index_014_Form
                 Friend_Index_Button.Font = New Font(F1.FontFamily, 9, FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New Font(F2.FontFamily, 7.25)
+        If pvButton_Font IsNot Nothing AndAlso pvButton_Font IsNot Friend_Index_Button.Font Then pvButton_Font.Dispose()
+        pvButton_Font = Friend_Index_Button.Font
+        If pvImage_Font IsNot Nothing AndAlso pvImage_Font IsNot Friend_Index_Image_Button.Font Then pvImage_Font.Dispose()
+        pvImage_Font = Friend_Index_Image_Button.Font
         '
         '   通常の倉庫の場合
         '
@@ -342,7 +348,7 @@ Public Class Friend_Index_014_Form
                         Try
                             ' The registered application is started with the item path as its
                             ' argument. dtParg_Icon_Entry is one-based, like Image_Number.
-                            Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                            Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
                             '   ファイルアクセス記録専用フロー
                             dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                             Friend_Module_History_Data_Update()
