@@ -5,6 +5,8 @@
 Public Class Friend_Index_019_Form
     Dim pvIndex_Entry As Integer
     Dim pvIndex_Mode As Char
+    Dim pvSetUP_Font1 As Font
+    Dim pvSetUP_Font2 As Font
 
     Private Sub Friend_Index_019_Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The shared request values are copied into fields. Every handler keeps using this slot
@@ -105,6 +107,12 @@ Public Class Friend_Index_019_Form
         End Select
 
         Friend_Index_Image_Button.Font = New Font(svBase_fszie2.FontFamily, 7.25)
+
+        ' Fonts created by the previous run are released once the buttons hold the new ones.
+        If pvSetUP_Font1 IsNot Nothing AndAlso pvSetUP_Font1 IsNot Friend_Index_Button.Font Then pvSetUP_Font1.Dispose()
+        If pvSetUP_Font2 IsNot Nothing AndAlso pvSetUP_Font2 IsNot Friend_Index_Image_Button.Font Then pvSetUP_Font2.Dispose()
+        pvSetUP_Font1 = Friend_Index_Button.Font
+        pvSetUP_Font2 = Friend_Index_Image_Button.Font
 
         'インデックスタイトル表示設定
         Select Case dtIndex(pvIndex_Entry - 1).Status
@@ -266,7 +274,7 @@ Public Class Friend_Index_019_Form
                                     ' Launches the program registered in dtParg_Icon with this
                                     ' entry's path as its argument. Image_Number is 1-based, and
                                     ' it is also left behind in the shared dtParg_Icon_Entry.
-                                    System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                    System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Call Friend_Module_Access_History.Friend_Module_History_Data_Update()
                                 Catch ex As Exception
