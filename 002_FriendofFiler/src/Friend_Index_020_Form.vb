@@ -127,6 +127,8 @@ Public Class Friend_Index_020_Form
                 Friend_Index_Button.Font = New System.Drawing.Font(wkFont_Button.FontFamily, 9, FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New System.Drawing.Font(wkFont_Image_Button.FontFamily, 7.25)
+        If wkFont_Button IsNot Me.Font AndAlso wkFont_Button IsNot Friend_Index_Button.Font Then wkFont_Button.Dispose()
+        If wkFont_Image_Button IsNot Me.Font AndAlso wkFont_Image_Button IsNot Friend_Index_Image_Button.Font Then wkFont_Image_Button.Dispose()
 
         ' Only status A, D or H is drawn. Any other status leaves the text, colours and icon
         ' untouched, which on first load means the designer's "I".
@@ -307,7 +309,7 @@ NEXT_REC:
                         dtParg_Icon_Entry = dtIndex(pvIndex_Entry - 1).Image_Number
                         Try
                             System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path,
-                                                             dtIndex(pvIndex_Entry - 1).Path)
+                                                             """" & dtIndex(pvIndex_Entry - 1).Path & """")
                             dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                             Call Friend_Module_History_Data_Update()
                         Catch ex As Exception
