@@ -293,7 +293,7 @@ Public Class Friend_Index_021_Form
                                 Try
                                     ' The registered program at dtParg_Icon(Image_Number - 1).Path
                                     ' is run with the entry path as its argument.
-                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
                                     'ヒストリー処理
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path                                         'ヒストリーファイルパスのコピー
                                     Call Friend_Module_History_Data_Update()                                                      'ヒストリーデータ処理
