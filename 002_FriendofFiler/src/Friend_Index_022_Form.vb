@@ -281,7 +281,7 @@ Edit_Exit:
                             ' With Image_ID "P", the entry's path is passed as the argument to the
                             ' program stored in dtParg_Icon at Image_Number. Any other Image_ID
                             ' opens the path in Explorer.
-                            Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                            Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
 
                             dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                             Call Friend_Module_History_Data_Update()
