@@ -6,6 +6,8 @@
 Public Class Friend_Index_023_Form
     Private pvIndex_Entry As Integer
     Private pvIndex_Mode As Char
+    Private pvButton_Font As Font
+    Private pvImage_Font As Font
 
     Private Sub Friend_Index_023_Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The entry number is 1-based. Every dtIndex access uses pvIndex_Entry - 1, so an entry of
@@ -121,6 +123,10 @@ Public Class Friend_Index_023_Form
                 Friend_Index_Button.Font = New Font(bufFont.FontFamily, 9, FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New Font(bufImageFont.FontFamily, 7.25)
+        If pvButton_Font IsNot Nothing AndAlso pvButton_Font IsNot Friend_Index_Button.Font Then pvButton_Font.Dispose()
+        If pvImage_Font IsNot Nothing AndAlso pvImage_Font IsNot Friend_Index_Image_Button.Font Then pvImage_Font.Dispose()
+        pvButton_Font = Friend_Index_Button.Font
+        pvImage_Font = Friend_Index_Image_Button.Font
 
         Select Case dtIndex(pvIndex_Entry - 1).Status
             Case = "A", "D", "H"
@@ -276,7 +282,7 @@ Public Class Friend_Index_023_Form
                                 ' its argument.
                                 dtParg_Icon_Entry = dtIndex(pvIndex_Entry - 1).Image_Number
                                 Try
-                                    System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                    System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Call Friend_Module_History_Data_Update()
                                 Catch ex As Exception
