@@ -111,6 +111,8 @@ Public Class Friend_Index_026_Form
                 Me.Friend_Index_Button.Font = New Font(pvF1.FontFamily, 9.0!, FontStyle.Bold)
         End Select
         Me.Friend_Index_Image_Button.Font = New Font(pvF2.FontFamily, 7.25!)
+        If pvF1 IsNot Me.Font AndAlso pvF1 IsNot Me.Friend_Index_Button.Font Then pvF1.Dispose()
+        If pvF2 IsNot Me.Font AndAlso pvF2 IsNot pvF1 AndAlso pvF2 IsNot Me.Friend_Index_Image_Button.Font Then pvF2.Dispose()
         wkStatus = dtIndex(pvIndex_Entry - 1).Status
         ' Text is set only for status D, A or H and a known Index_Type. Otherwise the button keeps
         ' its previous text, which on first load is the designer's "I". Lines are joined with
@@ -288,7 +290,7 @@ Exit_Friend_Set_Image:
                                     ' Runs the program registered in dtParg_Icon with the entry's
                                     ' path as its argument.
                                     p = Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path,
-                                                      dtIndex(pvIndex_Entry - 1).Path)          'Associate and Exec
+                                                      """" & dtIndex(pvIndex_Entry - 1).Path & """")          'Associate and Exec
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Call Friend_Module_History_Data_Update()                       '履歴Update
                                 Catch ex As Exception
