@@ -301,7 +301,7 @@ Public Class Friend_Index_027_Form
                     Case "P"
                         dtParg_Icon_Entry = dtIndex(Me.pvIndex_Entry - 1).Image_Number
                         Try
-                            Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(Me.pvIndex_Entry - 1).Path)
+                            Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(Me.pvIndex_Entry - 1).Path & """")
                             dtHistory_Add_Path = dtIndex(Me.pvIndex_Entry - 1).Path
                             Friend_Module_History_Data_Update()
                         Catch ex As Exception
