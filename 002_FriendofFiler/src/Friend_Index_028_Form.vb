@@ -259,7 +259,7 @@ Public Class Friend_Index_028_Form
                                     ' Runs the registered program for this entry with the index
                                     ' path as its argument. dtParg_Icon_Entry is left set to that
                                     ' program's 1-based number.
-                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, Chr(34) & dtIndex(pvIndex_Entry - 1).Path & Chr(34))
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Call Friend_Module_History_Data_Update()
                                 Catch ex As Exception
