@@ -294,7 +294,7 @@ Public Class Friend_Index_029_Form
                                 Try
                                     ' The program registered at dtParg_Icon(Image_Number - 1) is
                                     ' started with the entry path as its argument.
-                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, ControlChars.Quote & dtIndex(pvIndex_Entry - 1).Path & ControlChars.Quote)
 
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Friend_Module_History_Data_Update()
