@@ -297,7 +297,7 @@ Public Class Friend_Index_030_Form
                                     ' registered in dtParg_Icon. Image_Number is 1-based into that
                                     ' table.
                                     Call System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path,
-                                                                   dtIndex(pvIndex_Entry - 1).Path)
+                                                                   ControlChars.Quote & dtIndex(pvIndex_Entry - 1).Path & ControlChars.Quote)
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Call Friend_Module_History_Data_Update()
                                 Catch ex As Exception
