@@ -379,7 +379,7 @@ Public Class Friend_Index_031_Form
                         If Friend_Module_Table.dtIndex(pvIndex_Entry - 1).Image_ID = "P" Then
                             Friend_Module_Table.dtParg_Icon_Entry = Friend_Module_Table.dtIndex(pvIndex_Entry - 1).Image_Number
                             Try
-                                Process.Start(Friend_Module_Table.dtParg_Icon(Friend_Module_Table.dtParg_Icon_Entry - 1).Path, Friend_Module_Table.dtIndex(pvIndex_Entry - 1).Path)
+                                Process.Start(Friend_Module_Table.dtParg_Icon(Friend_Module_Table.dtParg_Icon_Entry - 1).Path, Chr(34) & Friend_Module_Table.dtIndex(pvIndex_Entry - 1).Path & Chr(34))
                                 ' History Process
                                 Friend_Module_Table.dtHistory_Add_Path = Friend_Module_Table.dtIndex(pvIndex_Entry - 1).Path
                                 Friend_Module_Access_History.Friend_Module_History_Data_Update()
