@@ -1,6 +1,8 @@
 Public Class Friend_Index_032_Form
     Dim pvIndex_Entry As Integer
     Dim pvIndex_Mode As Char
+    Dim pvMade_Font As Font
+    Dim pvMade_Font_Image As Font
 
     Private Sub Friend_Index_032_Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Entry and mode come from shared fields that the caller sets before showing the form.
@@ -93,6 +95,10 @@ Public Class Friend_Index_032_Form
                 Friend_Index_Button.Font = New Font(pvOld_Font.FontFamily, 9.0, FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New Font(pvOld_Font_Image.FontFamily, 7.25)
+        If pvMade_Font IsNot Nothing AndAlso pvMade_Font IsNot Friend_Index_Button.Font Then pvMade_Font.Dispose()
+        pvMade_Font = Friend_Index_Button.Font
+        If pvMade_Font_Image IsNot Nothing AndAlso pvMade_Font_Image IsNot Friend_Index_Image_Button.Font Then pvMade_Font_Image.Dispose()
+        pvMade_Font_Image = Friend_Index_Image_Button.Font
         ' Only statuses "A", "D" and "H" are drawn. Any other status leaves text, colours and icon
         ' exactly as they were.
         Select Case dtIndex(pvIndex_Entry - 1).Status
@@ -244,7 +250,7 @@ Public Class Friend_Index_032_Form
                             Case "P"
                                 dtParg_Icon_Entry = dtIndex(pvIndex_Entry - 1).Image_Number
                                 Try
-                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Call Friend_Module_History_Data_Update()
                                 Catch ex As Exception
