@@ -139,7 +139,11 @@ Public Class Friend_Index_034_Form
 
         End Select
 
+        If dtFont_Template IsNot Friend_Index_Button.Parent.Font AndAlso dtFont_Template IsNot Friend_Index_Button.Font Then dtFont_Template.Dispose()
+
         Friend_Index_Image_Button.Font = New Font(dtFont_Template_2.FontFamily, 7.25)
+
+        If dtFont_Template_2 IsNot Friend_Index_Image_Button.Parent.Font AndAlso dtFont_Template_2 IsNot Friend_Index_Image_Button.Font Then dtFont_Template_2.Dispose()
 
         ' Only statuses A, D and H are drawn. For any other status the text, colours and icon keep
         ' what they held before, which on first load is the designer text "I" and no icon.
@@ -405,7 +409,7 @@ EndSub:
                                 dtParg_Icon_Entry = dtIndex(pvIndex_Entry - 1).Image_Number
 
                                 Try
-                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
 
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Call Friend_Module_History_Data_Update()
