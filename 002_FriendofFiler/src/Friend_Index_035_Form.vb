@@ -12,6 +12,7 @@ Public Class Friend_Index_035_Form
     ''' </summary>
     Dim pvIndex_Entry As Integer
     Dim pvIndex_Mode As Char
+    Dim pvFont_Created As Boolean
 
     Private Sub Friend_Index_035_Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
@@ -148,6 +149,12 @@ Public Class Friend_Index_035_Form
         End Select
 
         Friend_Index_Image_Button.Font = New Font(pvImage_Font.FontFamily, 7.25)
+
+        If pvFont_Created Then
+            If pvButton_Font IsNot Friend_Index_Button.Font Then pvButton_Font.Dispose()
+            If pvImage_Font IsNot Friend_Index_Image_Button.Font Then pvImage_Font.Dispose()
+        End If
+        pvFont_Created = True
 
         Select Case dtIndex(pvIndex_Entry - 1).Status
 
@@ -412,7 +419,7 @@ Public Class Friend_Index_035_Form
 
                                 Try
                                     System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path,
-                                                                     dtIndex(pvIndex_Entry - 1).Path)
+                                                                     """" & dtIndex(pvIndex_Entry - 1).Path & """")
 
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
 
