@@ -267,7 +267,7 @@ Public Class Friend_Index_036_Form
                                 ' 1-based dtParg_Icon entry. Other entries open through Explorer.
                                 dtParg_Icon_Entry = dtIndex(pvIndex_Entry - 1).Image_Number
                                 Try
-                                    Dim p As System.Diagnostics.Process = System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                    Dim p As System.Diagnostics.Process = System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
 
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Call Friend_Module_History_Data_Update()
@@ -355,7 +355,7 @@ Public Class Friend_Index_036_Form
         Select Case dtFile_Call_Index_ID
             Case Is = "F"
                 dtLeft_Form_Req_Menu_Entry = 5
-                ' No title is set here. The one from the last menu use stays.
+                ' No title is set here, so the menu shows its default title.
                 dtLeft_Form_Menu(0) = "・本サブメニューを閉じる　"
                 dtLeft_Form_Menu(1) = "・ファイルの削除　"
                 dtLeft_Form_Menu(2) = "・ファイルのコピー　"
