@@ -103,6 +103,8 @@ Public Class Friend_Index_037_Form
         End Select
         '
         Friend_Index_Image_Button.Font = New Font(pvImg_Font.FontFamily, 7.25)
+        If pvBut_Font IsNot Friend_Index_Button.Parent.Font AndAlso pvBut_Font IsNot Friend_Index_Button.Font Then pvBut_Font.Dispose()
+        If pvImg_Font IsNot Friend_Index_Image_Button.Parent.Font AndAlso pvImg_Font IsNot Friend_Index_Image_Button.Font Then pvImg_Font.Dispose()
         '
         Select Case dtIndex(pvIndex_Entry - 1).Status
             ' Text is rebuilt only for statuses A, D and H. Other statuses keep the previous
