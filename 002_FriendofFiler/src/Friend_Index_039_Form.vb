@@ -99,6 +99,9 @@ Public Class Friend_Index_039_Form
 
         Me.Friend_Index_Image_Button.Font = New Font(wcFont_2.FontFamily, 7.25)
 
+        If wcFont IsNot Me.Font AndAlso wcFont IsNot Me.Friend_Index_Button.Font Then wcFont.Dispose()
+        If wcFont_2 IsNot Me.Font AndAlso wcFont_2 IsNot Me.Friend_Index_Image_Button.Font Then wcFont_2.Dispose()
+
         Select Case dtIndex(pvIndex_Entry - 1).Status
             Case "D", "H", "A"
 
@@ -280,7 +283,7 @@ Public Class Friend_Index_039_Form
                                     ' A file whose icon is a registered program opens in that
                                     ' program, with the entry path as its argument. Other files go
                                     ' to Explorer.
-                                    System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                    System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
                                     ' File History
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Call Friend_Module_History_Data_Update()
