@@ -271,7 +271,7 @@ Public Class Friend_Index_040_Form
                                     ' The program path from the icon table is started, and the
                                     ' entry path is passed to it as the argument.
                                     Diagnostics.Process.Start(
-                                        dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                        dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Call Friend_Module_History_Data_Update()
                                 Catch ex As Exception
