@@ -6,6 +6,8 @@
 Public Class Friend_Index_041_Form
     Private pvIndex_Entry As Integer
     Private pvIndex_Mode As Char
+    Private pvFont_Index As Font
+    Private pvFont_Image As Font
 
     ''' <summary>
     ''' The entry number and mode come from shared globals, so the caller must set
@@ -100,9 +102,13 @@ Public Class Friend_Index_041_Form
             Case Else : dtOption_Select_25 = 0
                 Friend_Index_Button.Font = New Font(mxFont41.FontFamily, 9.0, FontStyle.Bold)
         End Select
+        If pvFont_Index IsNot Nothing AndAlso pvFont_Index IsNot Friend_Index_Button.Font Then pvFont_Index.Dispose()
+        pvFont_Index = Friend_Index_Button.Font
 
         mxFont41 = Friend_Index_Image_Button.Font
         Friend_Index_Image_Button.Font = New Font(mxFont41.FontFamily, 7.25)
+        If pvFont_Image IsNot Nothing AndAlso pvFont_Image IsNot Friend_Index_Image_Button.Font Then pvFont_Image.Dispose()
+        pvFont_Image = Friend_Index_Image_Button.Font
 
         ' Only statuses A, D and H are drawn; any other status leaves the buttons as they were.
         Select Case dtIndex(pvIndex_Entry - 1).Status
@@ -253,7 +259,7 @@ Public Class Friend_Index_041_Form
                                 Try
                                     ' Starts the program registered at Image_Number in dtParg_Icon
                                     ' and passes the entry path as its argument.
-                                    System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                    System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, Chr(34) & dtIndex(pvIndex_Entry - 1).Path & Chr(34))
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Call Friend_Module_History_Data_Update()
                                 Catch ex As Exception
