@@ -5,6 +5,7 @@
 Public Class Friend_Index_042_Form
     Private pvIndex_Entry As Integer
     Private pvIndex_Mode As Char
+    Private pvFont_Created As Boolean
 
     Private Sub Friend_Index_042_Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
@@ -122,6 +123,12 @@ Next_10:
         Friend_Index_Button.Font = pvFile_Button_Font
         pvX_Button_Font = New Font(pvIMG_Button_Font.FontFamily, 7.25)
         Friend_Index_Image_Button.Font = pvX_Button_Font
+        ' From the second call on, the fonts being replaced were created here, so they are released.
+        If pvFont_Created Then
+            If pvFolder_Button_Font IsNot Friend_Index_Button.Font Then pvFolder_Button_Font.Dispose()
+            If pvIMG_Button_Font IsNot Friend_Index_Image_Button.Font Then pvIMG_Button_Font.Dispose()
+        End If
+        pvFont_Created = True
 
         Select Case dtIndex(pvIndex_Entry - 1).Status
             Case Is = "A", "D", "H"
