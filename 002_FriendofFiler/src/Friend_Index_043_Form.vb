@@ -322,7 +322,7 @@ Public Class Friend_Index_043_Form
                                 ' image opens the path in Explorer.
                                 dtParg_Icon_Entry = dtIndex(pvIndex_Entry - 1).Image_Number
                                 Try
-                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, Chr(34) & dtIndex(pvIndex_Entry - 1).Path & Chr(34))
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path    '
                                     Call Friend_Module_History_Data_Update()
                                 Catch ex As Exception
