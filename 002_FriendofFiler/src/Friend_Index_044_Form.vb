@@ -6,6 +6,7 @@ Public Class Friend_Index_044_Form
 
     Dim pvIndex_Entry As Integer
     Dim pvIndex_Mode As Char
+    Dim pvFont_Created As Boolean
 
     Private Sub Friend_Index_044_Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
@@ -100,6 +101,11 @@ Public Class Friend_Index_044_Form
                 Friend_Index_Button.Font = New Font(pvButton_Font.FontFamily, 9, System.Drawing.FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New Font(pvImage_Button_Font.FontFamily, 7.25)
+        If pvFont_Created Then
+            If pvButton_Font IsNot Friend_Index_Button.Font Then pvButton_Font.Dispose()
+            If pvImage_Button_Font IsNot Friend_Index_Image_Button.Font Then pvImage_Button_Font.Dispose()
+        End If
+        pvFont_Created = True
 
         ' Only status A, D or H is drawn. Any other status returns here with the text, colours and
         ' icon unchanged.
@@ -267,7 +273,7 @@ Public Class Friend_Index_044_Form
                                 Try
                                     ' The program stored for the icon is started with the entry
                                     ' path as its argument.
-                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
 
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Friend_Module_History_Data_Update()
