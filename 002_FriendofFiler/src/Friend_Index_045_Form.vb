@@ -5,6 +5,8 @@
 Public Class Friend_Index_045_Form
     Private pvIndex_Entry As Integer
     Private pvIndex_Mode As Char
+    Private pvIndex_Font As Font
+    Private pvImage_Font As Font
 
     ''' <summary>
     ''' The shared entry number and mode are copied into fields; the handlers below use these copies
@@ -104,6 +106,10 @@ Public Class Friend_Index_045_Form
         End Select
 
         Friend_Index_Image_Button.Font = New Font(pvFont_02.FontFamily, 7.25)
+        If pvIndex_Font IsNot Nothing AndAlso pvIndex_Font IsNot Friend_Index_Button.Font Then pvIndex_Font.Dispose()
+        pvIndex_Font = Friend_Index_Button.Font
+        If pvImage_Font IsNot Nothing AndAlso pvImage_Font IsNot Friend_Index_Image_Button.Font Then pvImage_Font.Dispose()
+        pvImage_Font = Friend_Index_Image_Button.Font
 
         ' Label text is built only for statuses A, D and H; any other status or Index_Type keeps
         ' the current text. Lines join with CRLF, so type "M" with both flags "Y" gives four
@@ -270,7 +276,7 @@ Public Class Friend_Index_045_Form
                                     ' Type "D" with a "P" icon runs the program registered for
                                     ' that icon with the entry path as its argument; other "D"
                                     ' entries are handed to Explorer.
-                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Call Friend_Module_Access_History.Friend_Module_History_Data_Update()
                                 Catch exc As Exception
