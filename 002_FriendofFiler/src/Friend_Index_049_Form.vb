@@ -109,6 +109,8 @@ Public Class Friend_Index_049_Form
                 Friend_Index_Button.Font = New System.Drawing.Font(WorkFont1.FontFamily, 9.0!, System.Drawing.FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New System.Drawing.Font(Workfont2.FontFamily, 7.25!)
+        If WorkFont1 IsNot Me.Font AndAlso WorkFont1 IsNot Friend_Index_Button.Font Then WorkFont1.Dispose()
+        If Workfont2 IsNot Me.Font AndAlso Workfont2 IsNot Friend_Index_Image_Button.Font Then Workfont2.Dispose()
         '
         Select Case dtIndex(pvIndex_Entry - 1).Status
             ' Only statuses A, D and H get text, colours and icon. Any other status leaves the
@@ -261,7 +263,7 @@ Public Class Friend_Index_049_Form
                                 ' whose Path is the program that opens the entry.
                                 dtParg_Icon_Entry = dtIndex(pvIndex_Entry - 1).Image_Number
                                 Try
-                                    System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                    System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
                                     '
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Call Friend_Module_History_Data_Update()
