@@ -5,6 +5,8 @@
 Public Class Friend_Index_050_Form
     Dim pvIndex_Entry As Integer
     Dim pvIndex_Mode As Char
+    Dim pvIndex_Font As Font
+    Dim pvImage_Font As Font
     ''' <summary>
     ''' The caller sets dtIndex_Form_050_Entry and dtIndex_Form_050_Mode before the form loads. Load
     ''' copies them into this form's fields.
@@ -83,16 +85,16 @@ Public Class Friend_Index_050_Form
         ' shared option as 0, so the setting itself is repaired, not just this tile.
         Select Case dtOption_Select_25
             Case 0
-                Friend_Index_Button.Font = New Font(dmyFont.FontFamily, 9, FontStyle.Bold)
+                pvIndex_Font = Friend_Font_Swap(Friend_Index_Button, New Font(dmyFont.FontFamily, 9, FontStyle.Bold), pvIndex_Font)
             Case 1
-                Friend_Index_Button.Font = New Font(dmyFont.FontFamily, 9.5, FontStyle.Bold)
+                pvIndex_Font = Friend_Font_Swap(Friend_Index_Button, New Font(dmyFont.FontFamily, 9.5, FontStyle.Bold), pvIndex_Font)
             Case 2
-                Friend_Index_Button.Font = New Font(dmyFont.FontFamily, 10, FontStyle.Bold)
+                pvIndex_Font = Friend_Font_Swap(Friend_Index_Button, New Font(dmyFont.FontFamily, 10, FontStyle.Bold), pvIndex_Font)
             Case Else
                 dtOption_Select_25 = 0
-                Friend_Index_Button.Font = New Font(dmyFont.FontFamily, 9, FontStyle.Bold)
+                pvIndex_Font = Friend_Font_Swap(Friend_Index_Button, New Font(dmyFont.FontFamily, 9, FontStyle.Bold), pvIndex_Font)
         End Select
-        Friend_Index_Image_Button.Font = New Font(dmyFontImg.FontFamily, 7.25)
+        pvImage_Font = Friend_Font_Swap(Friend_Index_Image_Button, New Font(dmyFontImg.FontFamily, 7.25), pvImage_Font)
         Select Case dtIndex(pvIndex_Entry - 1).Status ' Status
             Case "A", "D", "H"
                 Select Case dtIndex(pvIndex_Entry - 1).Index_Type
@@ -187,6 +189,16 @@ Public Class Friend_Index_050_Form
         End Select
     End Sub
 
+    Private Function Friend_Font_Swap(ctl As Control, newFont As Font, oldOwned As Font) As Font
+        ctl.Font = newFont
+        If ctl.Font IsNot newFont Then
+            newFont.Dispose()
+            Return oldOwned
+        End If
+        If oldOwned IsNot Nothing Then oldOwned.Dispose()
+        Return newFont
+    End Function
+
     Private Sub Friend_Index_Button_Click(sender As Object, e As EventArgs) Handles Friend_Index_Button.Click
         Call Friend_Index_Button_Click_Proc_Menu()
     End Sub
@@ -235,7 +247,7 @@ Public Class Friend_Index_050_Form
                                     ' The entry's path is passed as the argument to the program
                                     ' registered in dtParg_Icon.
                                     Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path,
-                                              dtIndex(pvIndex_Entry - 1).Path)
+                                              """" & dtIndex(pvIndex_Entry - 1).Path & """")
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Call Friend_Module_History_Data_Update()
                                 Catch ex As Exception
