@@ -212,7 +212,7 @@ Partial Public Class Friend_Main_Filer_Form
         Dim strFiles_Log As String
 
         ' Each log routine appends to the same temp file, using the system's ANSI code page.
-        Dim swStreamWriter As New System.IO.StreamWriter(dcProgram_Temp_File_Dir & "\" & dcProgram_Temp_File,
+        Using swStreamWriter As New System.IO.StreamWriter(dcProgram_Temp_File_Dir & "\" & dcProgram_Temp_File,
                                                                                    True, Encoding.Default)
         Dim strArray As Char() = ","
 
@@ -238,13 +238,14 @@ Partial Public Class Friend_Main_Filer_Form
             swStreamWriter.Dispose()
             '
         End If
+        End Using
 
     End Sub
     Public Sub Friend_Filer_Log_Folder_Output()
 
         Dim strFiles_Log As String
 
-        Dim swStreamWriter As New System.IO.StreamWriter(dcProgram_Temp_File_Dir & "\" & dcProgram_Temp_File,
+        Using swStreamWriter As New System.IO.StreamWriter(dcProgram_Temp_File_Dir & "\" & dcProgram_Temp_File,
                                                                                    True, Encoding.Default)
         Dim strArray As Char() = ","
 
@@ -255,6 +256,7 @@ Partial Public Class Friend_Main_Filer_Form
             swStreamWriter.WriteLine(strFiles_Log)
             strFiles_Log = dcProgram_Now_Time & "  Proc Start  " & dtFolder_Start_Folder_Entry & "  Ended  " & dtFolder_Ended_Folder_Entry &
                                                   "  Stock  " & dtFolder_Stock_Folder_Entry
+            swStreamWriter.WriteLine(strFiles_Log)
 
             ' dtFolder_Entry is a shared field used as the loop variable, so after the loop it
             ' holds dtFolder_Data_Ended_Entry + 1.
@@ -287,13 +289,14 @@ Partial Public Class Friend_Main_Filer_Form
             swStreamWriter.Dispose()
             '
         End If
+        End Using
 
     End Sub
     Public Sub Friend_Filer_Log_Index_Output()
 
         Dim strFiles_Log As String
 
-        Dim swStreamWriter As New System.IO.StreamWriter(dcProgram_Temp_File_Dir & "\" & dcProgram_Temp_File,
+        Using swStreamWriter As New System.IO.StreamWriter(dcProgram_Temp_File_Dir & "\" & dcProgram_Temp_File,
                                                                                    True, Encoding.Default)
         Dim strArray As Char() = ","
 
@@ -336,11 +339,12 @@ Partial Public Class Friend_Main_Filer_Form
             swStreamWriter.Dispose()
             '
         End If
+        End Using
 
     End Sub
     Public Sub Friend_Filer_Log_Memory_Output()
 
-        Dim swStreamWriter As New System.IO.StreamWriter(dcProgram_Temp_File_Dir & "\" & dcProgram_Temp_File,
+        Using swStreamWriter As New System.IO.StreamWriter(dcProgram_Temp_File_Dir & "\" & dcProgram_Temp_File,
                                                                                    True, Encoding.Default)
         Dim strArray As Char() = ","
         Dim strFiles_Log As String
@@ -362,6 +366,7 @@ Partial Public Class Friend_Main_Filer_Form
             swStreamWriter.Dispose()
             '
         End If
+        End Using
         '
     End Sub
     ''' <summary>
