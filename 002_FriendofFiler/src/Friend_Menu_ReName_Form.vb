@@ -48,6 +48,8 @@ Public Class Friend_Menu_ReName_Form
             vsMain_Error = "N"c                                                                             ' リネーム名NULLエラー        　
         ElseIf Friend_Menu_ReName_TextBox.Text = dtFile_Call_ReName_File_Name Then                          ' リネーム名が同名の場合      　
             vsMain_Error = "S"c                                                                             ' リネーム名が同名エラー      　
+        ElseIf Friend_Menu_ReName_TextBox.Text.IndexOfAny("\/:*?""<>|".ToCharArray()) >= 0 Then            ' 禁止文字を含む場合          　
+            vsMain_Error = "E"c                                                                             ' リネーム失敗エラー          　
         ElseIf Strings.Left(Friend_Menu_ReName_TextBox.Text, 1) = " " Then                                  ' 先頭文字が 空白 の場合      　
             vsMain_Error = "E"c                                                                             ' リネーム失敗エラー          　
         ElseIf Strings.Left(Friend_Menu_ReName_TextBox.Text, 1) = "\" Then                                  ' 先頭文字が \ の場合         　
