@@ -11,8 +11,8 @@ Module Friend_Module_ETC_Process
         ' 現在時刻取得
         dcProgram_Time_Now = DateTime.Now
         sysTimeSpan = dcProgram_Time_Now.Subtract(dcProgram_Time_Start)
-        If sysTimeSpan.Hours > 0 Then
-            dcProgram_Time_Msg = " 経過時刻 " & sysTimeSpan.Hours & "時" & sysTimeSpan.Minutes & "分" & sysTimeSpan.Seconds & "秒"
+        If sysTimeSpan.Days * 24 + sysTimeSpan.Hours > 0 Then
+            dcProgram_Time_Msg = " 経過時刻 " & (sysTimeSpan.Days * 24 + sysTimeSpan.Hours) & "時" & sysTimeSpan.Minutes & "分" & sysTimeSpan.Seconds & "秒"
         Else
             If sysTimeSpan.Minutes > 0 Then
                 dcProgram_Time_Msg = " 経過時刻 " & sysTimeSpan.Minutes & "分" & sysTimeSpan.Seconds & "秒"
