@@ -47,10 +47,9 @@ Module Friend_Module_Icon_Process
                     dtIcon_Image_Entry += 1
                 Loop
                 If dtIcon_Image_Entry <= dtIcon_Image_Last_Entry Then
-                    ' Select Case compares case-sensitively, so only all-lower or all-upper
-                    ' extensions are accepted; ".Png" falls to Case Else and sets the slot back to
-                    ' "N".
-                    Select Case Temp_File_Extent
+                    ' Select Case compares the lower-cased extension, so ".Png" is accepted as well;
+                    ' any other extension falls to Case Else and sets the slot back to "N".
+                    Select Case Temp_File_Extent.ToLower()
                         Case ".bmp", ".BMP"
                             dtIcon_Image(dtIcon_Image_Entry - 1).Status = "S"
                             dtIcon_Image(dtIcon_Image_Entry - 1).Type = "B"
@@ -93,7 +92,9 @@ Module Friend_Module_Icon_Process
                     Temp_File_Path = dtIcon_Image(dtIcon_Image_Entry - 1).Path
                     ' Image.FromFile throws OutOfMemoryException on a file that is not a valid
                     ' image. It keeps the file locked while the Image lives.
-                    Friend_Main_Filer_Form.Friend_Image_ImageList.Images.Add(Image.FromFile(Temp_File_Path))
+                    Using Temp_Source_Image As Image = Image.FromFile(Temp_File_Path)
+                        Friend_Main_Filer_Form.Friend_Image_ImageList.Images.Add(New Bitmap(Temp_Source_Image))
+                    End Using
                 Else
                     ' An unmatched slot is keyed by Names, which is "" from the reset above.
                     Friend_Main_Filer_Form.Friend_Image_ImageList.Images.Add(dtIcon_Image(dtIcon_Image_Entry - 1).Names, Friend_Main_Filer_Form.Friend_Control_ImageList.Images.Item(6))
@@ -102,7 +103,7 @@ Module Friend_Module_Icon_Process
             Loop
             dtIcon_Image_Entry = 1
             Do Until dtIcon_Image_Entry > dtImage_Last_Entry
-                dtImage(dtIcon_Image_Entry - 1).Image = Friend_Main_Filer_Form.Friend_Image_ImageList.Images.Item(dtIcon_Image_Entry - 1)
+                dtImage(dtIcon_Image_Entry - 1).Image = Friend_Main_Filer_Form.Friend_Image_ImageList.Images.Item(dtImage(dtIcon_Image_Entry - 1).Entry - 1)
                 dtIcon_Image_Entry += 1
             Loop
         End If
@@ -163,8 +164,9 @@ Module Friend_Module_Icon_Process
                 Exit Sub
             End If
         End If
-        ' With no programs read, dtParg_Icon_Last_Entry keeps its previous value.
+        ' dtParg_Icon is emptied here, so with no programs read it holds no entries.
         dtParg_Icon_Entry = 0
+        dtParg_Icon_Last_Entry = 0
         If dtExe_Prog_Last_Entry > 0 Then
             Dim Temp_Exe_Icon As Icon
             Dim Temp_Exe_Bmap As Bitmap
@@ -226,6 +228,7 @@ Module Friend_Module_Icon_Process
             dtIcon_Prog_Entry += 1
         Loop
         dtIcon_Prog_Entry = 0
+        dtIcon_Prog_Last_Entry = 0
     End Sub
     ''' <summary>
     ''' Adds the program given in the dtIcon_Prog_* globals to dtIcon_Prog and dtParg_Icon unless it
@@ -235,8 +238,8 @@ Module Friend_Module_Icon_Process
         Dim Temp_Prog_Icon As Icon
         Dim Temp_Prog_Bmap As Bitmap
         ' dtIcon_Prog_Entry is the index left by the previous call, or 0 right after initialize.
-        ' Both the capacity check and skipping the duplicate search rest on it.
-        If dtIcon_Prog_Entry < dtIcon_Prog_Max_Entry Then
+        ' Skipping the duplicate search rests on it; the capacity check uses dtIcon_Prog_Last_Entry.
+        If dtIcon_Prog_Last_Entry < dtIcon_Prog_Max_Entry Then
             If dtIcon_Prog_Entry > 0 Then
                 dtIcon_Prog_Entry = 1
                 Do Until dtIcon_Prog_Entry > dtIcon_Prog_Last_Entry
