@@ -56,7 +56,7 @@ Module Friend_Module_Index_Process
                     End If
                     ' Reaching dcWindows_Max_Height ends the page; the next page resumes at the
                     ' following entry.
-                    If dcWindows_Max_Height <= dtFolder_Data_Dmy(dtFolder_Proc_Entry - 1).Height + dtPage_Next_Top Then
+                    If dcWindows_Max_Height <= dtFolder_Data_Dmy(dtFolder_Entry).Height + dtPage_Next_Top Then
                         dtFolder_Proc_Entry = dtFolder_Entry + 1
                         Exit For
                     End If
