@@ -31,7 +31,7 @@ Module Friend_Module_Param_Process
             ' Unused slots take their size from the dtIndex_Not_Use template and get no
             ' Text_Count.
             dtIndex_Param.Height = dtIndex_Not_Use.Index_Height
-            dtIndex_Param.Button_Width = dtIndex_Not_Use.Index_Width
+            dtIndex_Param.Button_Width = dtIndex_Not_Use.Index_Button_Width
             ' The slot width is always the button width plus 24.
             dtIndex_Param.Width = dtIndex_Param.Button_Width + 24
         Else
@@ -124,7 +124,7 @@ Module Friend_Module_Param_Process
                 dtOption_Select_25 = 0
                 dtOption_Select_05 = 44 ' 小さいサイズ（ 100％）
                 dtOption_Select_06 = 56 ' 中間サイズ（ 125％）
-                dtOption_Select_07 = 70 ' 大きいサイズ（ 150％）
+                dtOption_Select_07 = 68 ' 大きいサイズ（ 150％）
         End Select
 
     End Sub
