@@ -80,6 +80,7 @@ Module Friend_Module_Registry_Process
             dcProgram_Reg_Master = CChar(drMyRegistry.GetValue("dcProgram_Reg_Master", dcProgram_Reg_Master))
             dcProgram_Reg_Master_Key = CStr(drMyRegistry.GetValue("dcProgram_Reg_Master_Key", dcProgram_Reg_Master_Key))
             dcProgram_Reg_Setup_Date = CStr(drMyRegistry.GetValue("dcProgram_Reg_Setup_Date", dcProgram_Reg_Setup_Date))
+            drMyRegistry.Close()
         End If
     End Sub
     ''' <summary>
@@ -139,7 +140,7 @@ Module Friend_Module_Registry_Process
         Dim drMyRegistry As Microsoft.Win32.RegistryKey 'フォームパスのインスタンス
 
         drMyRegistry = My.Computer.Registry.CurrentUser.OpenSubKey(drProgram_Cooperation_OpenSubKey, False) 'セクションの指定と値の書き込み
-        dcProgram_Folder_Mode = "Non Error"
+        dcProgram_Cooperation_Mode = "Non Error"
         If drMyRegistry Is Nothing Then '550
             dcProgram_Cooperation_Mode = "Nothing"
             Friend_Module_Registry_Sub_Cooperation_Save()
