@@ -40,7 +40,7 @@ Partial Public Class Folder_Mente_Form
             '
             If Friend_Module_Table.dtPage_Make_Status = "O" Then
                 ' The message is placed just right of this form, level with the menu button.
-                Friend_Module_Table.dtShort_Msg_Top = Me.Friend_Menu_Panel.Top + Me.Mente_Menu_Button.Top
+                Friend_Module_Table.dtShort_Msg_Top = Me.Top + Me.Friend_Menu_Panel.Top + Me.Mente_Menu_Button.Top
                 Friend_Module_Table.dtShort_Msg_Left = Me.Left + Me.Width
                 '
                 Friend_Module_Table.dtShort_Msg_Width = 450
@@ -50,7 +50,7 @@ Partial Public Class Folder_Mente_Form
             End If
             '
         Else
-            Friend_Module_Table.dtShort_Msg_Top = Me.Friend_Menu_Panel.Top + Me.Mente_Menu_Button.Top
+            Friend_Module_Table.dtShort_Msg_Top = Me.Top + Me.Friend_Menu_Panel.Top + Me.Mente_Menu_Button.Top
             Friend_Module_Table.dtShort_Msg_Left = Me.Left + Me.Width
             '
             Friend_Module_Table.dtShort_Msg_Width = 350
