@@ -109,7 +109,7 @@ Partial Public Class Folder_Mente_Form
                     For dtMente_Index_Loop_Entry = 1 To dtDrop_Form_Meke_Entry
                         dtIndex_Save_Last_Entry += 1 : dtIndex_Save(dtIndex_Save_Last_Entry - 1) = dtIndex_Drop(dtMente_Index_Loop_Entry - 1) : dtIndex_Save(dtIndex_Save_Last_Entry - 1).Entry = dtIndex_Save_Last_Entry
                         'インデックスグループマスターのグループ番号と,グループ内連番を設定する
-                        dtIndex_Save(dtIndex_Save_Last_Entry - 1).Group = dtGroup(dtMente_Group_Loop_Entry - 1).Group : dtGroup(dtMente_Group_Loop_Entry - 1).Index_Use_Entry = dtGroup(dtMente_Group_Loop_Entry - 1).Group + 1
+                        dtIndex_Save(dtIndex_Save_Last_Entry - 1).Group = dtGroup(dtMente_Group_Loop_Entry - 1).Group : dtGroup(dtMente_Group_Loop_Entry - 1).Index_Use_Entry = dtGroup(dtMente_Group_Loop_Entry - 1).Index_Use_Entry + 1
                         dtIndex_Save(dtIndex_Save_Last_Entry - 1).Group_Entry = dtGroup(dtMente_Group_Loop_Entry - 1).Index_Use_Entry : dtGroup(dtMente_Group_Loop_Entry - 1).Index_Ended_Entry = dtIndex_Save_Last_Entry
                         'アンカーメニューは"N"がいいかも？
                         dtIndex_Save(dtIndex_Save_Last_Entry - 1).Anchor = "N"
