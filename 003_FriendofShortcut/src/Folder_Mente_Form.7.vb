@@ -88,7 +88,7 @@ Partial Public Class Folder_Mente_Form
         ' The page limit warning comes after the result message whenever page building reports
         ' "O".
         If dtPage_Make_Status = "O" Then
-            dtShort_Msg_Top = Friend_Menu_Panel.Top + Mente_アンカー_Button.Top
+            dtShort_Msg_Top = Top + Friend_Menu_Panel.Top + Mente_アンカー_Button.Top
             dtShort_Msg_Left = Left + Width
             dtShort_Msg_Width = 450
             ''               123456789+123456789+123456789+123456789+
