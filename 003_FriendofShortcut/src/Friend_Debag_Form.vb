@@ -376,9 +376,11 @@ Public Class Friend_Debag_Form
         dcLog_Data_Sub = "dcProgram_Proc_File_Dir : " & dcProgram_Proc_File_Dir
         dcLog_Data = "File P*"
         dcLog_Data_Sub = dcLog_Data_Sub
+        Friend_Debag_ListBox.Items.Add(dcLog_Data & dcLog_Data_Sub)
         dcLog_Data_Sub = "dcProgram_History_File_Dir : " & dcProgram_History_File_Dir
         dcLog_Data = "File P*"
         dcLog_Data_Sub = dcLog_Data_Sub
+        Friend_Debag_ListBox.Items.Add(dcLog_Data & dcLog_Data_Sub)
         dcLog_Data_Sub = "dcProgram_Watcher_File_Dir : " & dcProgram_Watcher_File_Dir
         dcLog_Data = "File P*"
         dcLog_Data_Sub = dcLog_Data_Sub
