@@ -91,6 +91,7 @@ Public Class Friend_Ended_Form
             Case "KAKUNOO"
                 dsEnded_Proc_Mode = "SAVE"
                 dsEnded_Form_Title = "Friend of Shortcut 登録情報の格納中 ！！"
+                Friend_Ended_Title_Msg()
                 ' 画面表示
                 System.Windows.Forms.Application.DoEvents()
                 ' 格納の実行
