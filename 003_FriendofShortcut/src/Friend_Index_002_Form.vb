@@ -75,7 +75,7 @@ Public Class Friend_Index_002_Form
                 Me.Width = dtIndex(dtIndex_Form_002_Entry - 1).Width
                 Select Case dtIndex(dtIndex_Form_002_Entry - 1).Status
                     Case "N", "Z"
-                        If dtIndex(dtIndex_Form_002_Entry - 1).Status = "N" Then
+                        If dtIndex(dtIndex_Form_002_Entry - 1).Status = "N" And dtIndex_Form_Proc_Mode = "Mente" Then
                             Friend_Index_Button.AllowDrop = True
                         Else
                             Friend_Index_Button.AllowDrop = False
@@ -146,8 +146,10 @@ Public Class Friend_Index_002_Form
                 Friend_Index_Button.Font = New Font(ptFont_Name.FontFamily, 9, FontStyle.Bold)
         End Select
 
+        If ptFont_Name IsNot Friend_Index_Button.Font Then ptFont_Name.Dispose()
         ptFont_Name = Friend_Index_Image_Button.Font
         Friend_Index_Image_Button.Font = New Font(ptFont_Name.FontFamily, 5.25)
+        If ptFont_Name IsNot Friend_Index_Image_Button.Font Then ptFont_Name.Dispose()
 
         ' Statuses "A", "D" and "H" take their caption from the button data. "N" and "Z" show the
         ' unused-entry placeholder. Any other status leaves text and colours as they were.
@@ -438,7 +440,7 @@ Public Class Friend_Index_002_Form
                                 ' registered path as its argument.
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_002_Entry - 1).Image_Number
                                 ptSetting.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                ptSetting.Arguments = dtIndex(dtIndex_Form_002_Entry - 1).Path
+                                ptSetting.Arguments = """" + dtIndex(dtIndex_Form_002_Entry - 1).Path + """"
                                 Try
                                     System.Diagnostics.Process.Start(ptSetting)
                                     dtHistory_Add_Path = dtIndex(dtIndex_Form_002_Entry - 1).Path
