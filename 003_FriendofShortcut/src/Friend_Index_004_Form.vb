@@ -104,11 +104,10 @@ Public Class Friend_Index_004_Form
         Select Case dtIndex_Form_004_Mode
             Case "O"
                 Me.Width = dtIndex(dtIndex_Form_004_Entry - 1).Width
-                ' Here AllowDrop depends only on the status, not on the mode, so an "N" entry
-                ' accepts drops in Menu mode too, unlike in Load.
+                ' As in Load, only an "N" entry takes drops, and only in Mente mode.
                 Select Case dtIndex(dtIndex_Form_004_Entry - 1).Status
                     Case "N", "Z"
-                        If dtIndex(dtIndex_Form_004_Entry - 1).Status = "N" Then
+                        If dtIndex(dtIndex_Form_004_Entry - 1).Status = "N" AndAlso dtIndex_Form_Proc_Mode = "Mente" Then
                             Friend_Index_Button.AllowDrop = True        '未使用エントリーのドロップは許可
                         Else
                             Friend_Index_Button.AllowDrop = False       '使用中のエントリーへのドロップは不許可
@@ -200,6 +199,8 @@ Public Class Friend_Index_004_Form
         End Select
         ' The image button always goes back to 5.25 pt, whatever option 25 says.
         Friend_Index_Image_Button.Font = New System.Drawing.Font(pcFont_Custome.FontFamily, 5.25)
+        If ptFont_Custome IsNot Friend_Index_Button.Font Then ptFont_Custome.Dispose()
+        If pcFont_Custome IsNot Friend_Index_Image_Button.Font Then pcFont_Custome.Dispose()
 
         '***業務処理部**
         'インデックスボタンの表示
