@@ -83,6 +83,7 @@ Public Class Friend_Index_005_Form
                         End If
                         Select Case dtIndex_Form_Proc_Mode
                             Case "Menu"
+                                Me.Friend_Index_Button.AllowDrop = False
                                 Select Case dtOption_Select_49
                                     Case 0
                                         dtIndex(dtIndex_Form_005_Entry - 1).Mode = "O"
@@ -141,6 +142,8 @@ Public Class Friend_Index_005_Form
                 Friend_Index_Button.Font = New Font(dcPic_Back.FontFamily, 9, FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New Font(dcPic_Pic.FontFamily, 5.25)
+        If dcPic_Back IsNot Friend_Index_Button.Font Then dcPic_Back.Dispose()
+        If dcPic_Pic IsNot Friend_Index_Image_Button.Font Then dcPic_Pic.Dispose()
 
         ' A, D and H are registered entries, while N and Z are unused slots. Any other status
         ' leaves text, colours and icon as they were.
@@ -419,7 +422,7 @@ Public Class Friend_Index_005_Form
                                 ' dtParg_Icon_Entry is overwritten by this call.
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_005_Entry - 1).Image_Number
                                 psInfo.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                psInfo.Arguments = dtIndex(dtIndex_Form_005_Entry - 1).Path
+                                psInfo.Arguments = """" & dtIndex(dtIndex_Form_005_Entry - 1).Path & """"
                                 Try
                                     System.Diagnostics.Process.Start(psInfo)
                                     dtHistory_Add_Path = dtIndex(dtIndex_Form_005_Entry - 1).Path
