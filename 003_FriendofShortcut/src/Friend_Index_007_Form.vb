@@ -72,7 +72,7 @@ Public Class Friend_Index_007_Form
                 Me.Width = dtIndex(dtIndex_Form_007_Entry - 1).Width
                 Select Case dtIndex(dtIndex_Form_007_Entry - 1).Status
                     Case "N", "Z"
-                        If dtIndex(dtIndex_Form_007_Entry - 1).Status = "N" Then
+                        If dtIndex(dtIndex_Form_007_Entry - 1).Status = "N" AndAlso dtIndex_Form_Proc_Mode = "Mente" Then
                             Me.Friend_Index_Button.AllowDrop = True
                         Else
                             Me.Friend_Index_Button.AllowDrop = False
@@ -137,6 +137,8 @@ Public Class Friend_Index_007_Form
                 Me.Friend_Index_Button.Font = New Font(ptIndex_Font1.FontFamily, 9, FontStyle.Bold)
         End Select
         Me.Friend_Index_Image_Button.Font = New Font(ptIndex_Font2.FontFamily, 5.25)
+        If ptIndex_Font1 IsNot Me.Friend_Index_Button.Font Then ptIndex_Font1.Dispose()
+        If ptIndex_Font2 IsNot Me.Friend_Index_Image_Button.Font Then ptIndex_Font2.Dispose()
         ' A, D and H build the text from ptButton_Index, N uses the unused-entry text and colours,
         ' and Z uses that text with the deleted colours. Any other status keeps the current text
         ' and colours, and only the anchor colour and strip text below are applied.
@@ -398,7 +400,7 @@ Public Class Friend_Index_007_Form
                                 ' is started with the entry path as its argument.
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_007_Entry - 1).Image_Number
                                 ptChild_Start_Arg.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                ptChild_Start_Arg.Arguments = dtIndex(dtIndex_Form_007_Entry - 1).Path
+                                ptChild_Start_Arg.Arguments = """" & dtIndex(dtIndex_Form_007_Entry - 1).Path & """"
                                 Try
                                     System.Diagnostics.Process.Start(ptChild_Start_Arg)
                                     dtHistory_Add_Path = dtIndex(dtIndex_Form_007_Entry - 1).Path
