@@ -85,9 +85,8 @@ Public Class Friend_Index_008_Form
                 Me.Width = Friend_Module_Table.dtIndex(Friend_Module_Table.dtIndex_Form_008_Entry - 1).Width
                 Select Case Friend_Module_Table.dtIndex(Friend_Module_Table.dtIndex_Form_008_Entry - 1).Status
                     Case "N", "Z"
-                        ' Here drop is enabled for status N in either proc mode, unlike the load
-                        ' path, where Menu mode always turns it off.
-                        If Friend_Module_Table.dtIndex(Friend_Module_Table.dtIndex_Form_008_Entry - 1).Status = "N" Then
+                        ' As in Load, only an "N" entry takes drops, and only in Mente mode.
+                        If Friend_Module_Table.dtIndex(Friend_Module_Table.dtIndex_Form_008_Entry - 1).Status = "N" AndAlso Friend_Module_Table.dtIndex_Form_Proc_Mode = "Mente" Then
                             Friend_Index_Button.AllowDrop = True
                         Else
                             Friend_Index_Button.AllowDrop = False
@@ -158,6 +157,8 @@ Public Class Friend_Index_008_Form
         End Select
         '
         Friend_Index_Image_Button.Font = New Font(ptFont_B.FontFamily, 5.25)
+        If ptFont_A IsNot Friend_Index_Button.Font Then ptFont_A.Dispose()
+        If ptFont_B IsNot Friend_Index_Image_Button.Font Then ptFont_B.Dispose()
         '
         Select Case Friend_Module_Table.dtIndex(Friend_Module_Table.dtIndex_Form_008_Entry - 1).Status
             ' Statuses A, D and H are registered entries and draw their own text. N and Z draw the
@@ -474,7 +475,7 @@ Public Class Friend_Index_008_Form
                                 ' path is passed as its argument.
                                 Friend_Module_Table.dtParg_Icon_Entry = Friend_Module_Table.dtIndex(Friend_Module_Table.dtIndex_Form_008_Entry - 1).Image_Number
                                 ProcessInfo_Shortcut.FileName = Friend_Module_Table.dtParg_Icon(Friend_Module_Table.dtParg_Icon_Entry - 1).Path
-                                ProcessInfo_Shortcut.Arguments = Friend_Module_Table.dtIndex(Friend_Module_Table.dtIndex_Form_008_Entry - 1).Path
+                                ProcessInfo_Shortcut.Arguments = """" & Friend_Module_Table.dtIndex(Friend_Module_Table.dtIndex_Form_008_Entry - 1).Path & """"
                                 Try
                                     System.Diagnostics.Process.Start(ProcessInfo_Shortcut)
                                     '履歴書き込み
