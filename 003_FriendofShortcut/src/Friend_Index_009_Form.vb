@@ -111,11 +111,10 @@ Public Class Friend_Index_009_Form
 
                 Select Case dtIndex(dtIndex_Form_009_Entry - 1).Status
 
-                    ' Unlike on load, AllowDrop here depends only on Status, so an "N" entry
-                    ' accepts drops in Menu mode as well.
+                    ' As in Load, only an "N" entry takes drops, and only in Mente mode.
                     Case "N", "Z"
 
-                        If dtIndex(dtIndex_Form_009_Entry - 1).Status = "N" Then
+                        If dtIndex(dtIndex_Form_009_Entry - 1).Status = "N" AndAlso dtIndex_Form_Proc_Mode = "Mente" Then
                             Friend_Index_Button.AllowDrop = True
                         Else
                             Friend_Index_Button.AllowDrop = False
@@ -205,6 +204,8 @@ Public Class Friend_Index_009_Form
 
 
         Friend_Index_Image_Button.Font = New Font(ptIndex_Image_Button_Font.FontFamily, 5.25)
+        If ptIndex_Button_Font IsNot Friend_Index_Button.Font Then ptIndex_Button_Font.Dispose()
+        If ptIndex_Image_Button_Font IsNot Friend_Index_Image_Button.Font Then ptIndex_Image_Button_Font.Dispose()
 
         ' A, D and H show the stored button text. N and Z show the placeholder from
         ' dtIndex_Not_Use.
@@ -625,7 +626,7 @@ Public Class Friend_Index_009_Form
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_009_Entry - 1).Image_Number
 
                                 ptProcess_Option.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                ptProcess_Option.Arguments = dtIndex(dtIndex_Form_009_Entry - 1).Path
+                                ptProcess_Option.Arguments = """" + dtIndex(dtIndex_Form_009_Entry - 1).Path + """"
 
                                 Try
 
