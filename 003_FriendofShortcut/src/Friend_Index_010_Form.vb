@@ -88,10 +88,9 @@ Public Class Friend_Index_010_Form
 
                 Me.Width = dtIndex(dtIndex_Form_010_Entry - 1).Width
                 Select Case dtIndex(dtIndex_Form_010_Entry - 1).Status
-                    ' Unlike Load, drop acceptance here follows status alone, in Menu mode too.
-                    ' "N" accepts drops and "Z" refuses them.
+                    ' As in Load, only an "N" entry takes drops, and only in Mente mode.
                     Case Is = "N", "Z"
-                        If dtIndex(dtIndex_Form_010_Entry - 1).Status = "N" Then
+                        If dtIndex(dtIndex_Form_010_Entry - 1).Status = "N" AndAlso dtIndex_Form_Proc_Mode = "Mente" Then
                             Friend_Index_Button.AllowDrop = True
                         Else
                             Friend_Index_Button.AllowDrop = False
@@ -200,6 +199,8 @@ Public Class Friend_Index_010_Form
         End Select
 
         Friend_Index_Image_Button.Font = New Font(dcImage_F.FontFamily, 5.25)
+        If dcButton_F IsNot Friend_Index_Button.Font Then dcButton_F.Dispose()
+        If dcImage_F IsNot Friend_Index_Image_Button.Font Then dcImage_F.Dispose()
 
         Select Case dtIndex(dtIndex_Form_010_Entry - 1).Status
 
@@ -617,7 +618,7 @@ Public Class Friend_Index_010_Form
                                 ' that program receives the registered path as its argument.
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_010_Entry - 1).Image_Number
                                 ptPSI.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                ptPSI.Arguments = dtIndex(dtIndex_Form_010_Entry - 1).Path
+                                ptPSI.Arguments = """" & dtIndex(dtIndex_Form_010_Entry - 1).Path & """"
 
                                 Try
 
