@@ -77,6 +77,7 @@ Public Class Friend_Index_011_Form
             End If
             Select Case dtIndex_Form_Proc_Mode
               Case "Menu"
+                Friend_Index_Button.AllowDrop = False
                 Select Case dtOption_Select_49
                   Case 0
                     dtIndex(dtIndex_Form_011_Entry - 1).Mode = "O"
@@ -144,6 +145,8 @@ Public Class Friend_Index_011_Form
     End Select
 
     Friend_Index_Image_Button.Font = New Font(Friend_Index_Image_Button_Font.FontFamily, 5.25)
+    If Friend_Index_Button_Font IsNot Friend_Index_Button.Font Then Friend_Index_Button_Font.Dispose()
+    If Friend_Index_Image_Button_Font IsNot Friend_Index_Image_Button.Font Then Friend_Index_Image_Button_Font.Dispose()
     Select Case dtIndex(dtIndex_Form_011_Entry - 1).Status
       Case "A", "D", "H"
         Select Case dtIndex(dtIndex_Form_011_Entry - 1).Index_Type
@@ -404,7 +407,7 @@ Public Class Friend_Index_011_Form
               Case "P"
                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_011_Entry - 1).Image_Number
                 ptProcess_StartInfo.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                ptProcess_StartInfo.Arguments = dtIndex(dtIndex_Form_011_Entry - 1).Path
+                ptProcess_StartInfo.Arguments = """" & dtIndex(dtIndex_Form_011_Entry - 1).Path & """"
                 Try
                   System.Diagnostics.Process.Start(ptProcess_StartInfo)
                   dtHistory_Add_Path = dtIndex(dtIndex_Form_011_Entry - 1).Path
