@@ -89,6 +89,7 @@ Public Class Friend_Index_012_Form
 
                         Select Case dtIndex_Form_Proc_Mode
                             Case "Menu"
+                                Me.Friend_Index_Button.AllowDrop = False
                                 ' Option 49 values other than 0 and 1 keep the previous Mode.
                                 Select Case dtOption_Select_49
                                     Case 0
@@ -156,6 +157,8 @@ Public Class Friend_Index_012_Form
                 Me.Friend_Index_Button.Font = New Font(ptButton_Font.FontFamily, 9, FontStyle.Bold)
         End Select
         Me.Friend_Index_Image_Button.Font = New Font(ptImage_Button_Font.FontFamily, 5.25)
+        If ptButton_Font IsNot Me.Friend_Index_Button.Font Then ptButton_Font.Dispose()
+        If ptImage_Button_Font IsNot Me.Friend_Index_Image_Button.Font Then ptImage_Button_Font.Dispose()
 
         Select Case dtIndex(dtIndex_Form_012_Entry - 1).Status
             Case "A", "D", "H"
@@ -461,7 +464,7 @@ Public Class Friend_Index_012_Form
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_012_Entry - 1).Image_Number
 
                                 psProc_Info.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                psProc_Info.Arguments = dtIndex(dtIndex_Form_012_Entry - 1).Path
+                                psProc_Info.Arguments = """" & dtIndex(dtIndex_Form_012_Entry - 1).Path & """"
                                 Try
                                     System.Diagnostics.Process.Start(psProc_Info)
                                     dtHistory_Add_Path = dtIndex(dtIndex_Form_012_Entry - 1).Path
