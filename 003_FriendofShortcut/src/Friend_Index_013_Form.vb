@@ -88,9 +88,9 @@ Public Class Friend_Index_013_Form
                 Me.Width = dtIndex(dtIndex_Form_013_Entry - 1).Width
 
                 Select Case dtIndex(dtIndex_Form_013_Entry - 1).Status
-                    ' Unlike Load, here an "N" entry accepts drops in Menu mode too.
+                    ' As in Load, only an "N" entry takes drops, and only in Mente mode.
                     Case "N", "Z"
-                        If dtIndex(dtIndex_Form_013_Entry - 1).Status = "N" Then
+                        If dtIndex(dtIndex_Form_013_Entry - 1).Status = "N" AndAlso dtIndex_Form_Proc_Mode = "Mente" Then
                             Friend_Index_Button.AllowDrop = True
                         Else
                             Friend_Index_Button.AllowDrop = False
@@ -169,6 +169,8 @@ Public Class Friend_Index_013_Form
                 Friend_Index_Button.Font = New Font(button_Font.FontFamily, 9.0!, FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New Font(image_Font.FontFamily, 5.25!)
+        If button_Font IsNot Friend_Index_Button.Font Then button_Font.Dispose()
+        If image_Font IsNot Friend_Index_Image_Button.Font Then image_Font.Dispose()
 
         ' "A", "D" and "H" show the registered label. "N" and "Z" show the unused placeholder. Any
         ' other status leaves the text and colours as they were.
@@ -464,7 +466,7 @@ Public Class Friend_Index_013_Form
                             dtParg_Icon_Entry = dtIndex(dtIndex_Form_013_Entry - 1).Image_Number
 
                             ststartInfo.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                            ststartInfo.Arguments = dtIndex(dtIndex_Form_013_Entry - 1).Path
+                            ststartInfo.Arguments = """" & dtIndex(dtIndex_Form_013_Entry - 1).Path & """"
                             Try
                                 System.Diagnostics.Process.Start(ststartInfo)
                                 dtHistory_Add_Path = dtIndex(dtIndex_Form_013_Entry - 1).Path
