@@ -87,8 +87,7 @@ Public Class Friend_Index_014_Form
             Case "O"
                 Me.Width = dtIndex(dtIndex_Form_014_Entry - 1).Width
                 Select Case dtIndex(dtIndex_Form_014_Entry - 1).Status
-                    ' Unlike Load, AllowDrop here depends only on the status. An "N" entry accepts
-                    ' drops in Menu mode as well.
+                    ' As in Load, only an "N" entry takes drops, and only in Mente mode.
                     Case "N", "Z"
                         Select Case dtIndex(dtIndex_Form_014_Entry - 1).Status
                             Case "N"
@@ -99,6 +98,7 @@ Public Class Friend_Index_014_Form
                         Select Case dtIndex_Form_Proc_Mode
                             Case "Menu", "Mente"
                                 If dtIndex_Form_Proc_Mode = "Menu" Then
+                                    Friend_Index_Button.AllowDrop = False
                                     Select Case dtOption_Select_49
                                         Case 0
                                             dtIndex(dtIndex_Form_014_Entry - 1).Mode = "O"
@@ -168,6 +168,8 @@ Public Class Friend_Index_014_Form
                 Me.Friend_Index_Button.Font = New Font(buIndex_Text_Font.FontFamily, 9, FontStyle.Bold)
         End Select
         Me.Friend_Index_Image_Button.Font = New Font(buImage_Text_Font.FontFamily, 5.25)
+        If buIndex_Text_Font IsNot Me.Friend_Index_Button.Font Then buIndex_Text_Font.Dispose()
+        If buImage_Text_Font IsNot Me.Friend_Index_Image_Button.Font Then buImage_Text_Font.Dispose()
         ' A, D and H are registered entries drawn from the record. N (unused) and Z (deleted) use
         ' the shared unused-entry text. Any other status leaves text, colours and image as they
         ' were, and only the anchor colour below is applied.
@@ -449,7 +451,7 @@ Public Class Friend_Index_014_Form
                                 ' Image_Number, and other files are opened through Explorer.
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_014_Entry - 1).Image_Number
                                 buProcessStartInfo.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                buProcessStartInfo.Arguments = dtIndex(dtIndex_Form_014_Entry - 1).Path
+                                buProcessStartInfo.Arguments = """" & dtIndex(dtIndex_Form_014_Entry - 1).Path & """"
                                 Try
                                     Process.Start(buProcessStartInfo)
                                     dtHistory_Add_Path = dtIndex(dtIndex_Form_014_Entry - 1).Path
