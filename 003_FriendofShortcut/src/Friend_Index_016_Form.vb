@@ -105,9 +105,8 @@ Public Class Friend_Index_016_Form
 
                 Select Case dtIndex(pdIndex_Entry).Status
                     Case = "N", "Z"
-                        ' Here AllowDrop follows the status alone, whatever dtIndex_Form_Proc_Mode
-                        ' is. The Load path always turns it off in Menu mode.
-                        If dtIndex(pdIndex_Entry).Status = "N" Then
+                        ' As in Load, only an "N" entry takes drops, and only in Mente mode.
+                        If dtIndex(pdIndex_Entry).Status = "N" AndAlso dtIndex_Form_Proc_Mode = "Mente" Then
                             Friend_Index_Button.AllowDrop = True
 
                         Else
@@ -199,6 +198,8 @@ Public Class Friend_Index_016_Form
         End Select
 
         Friend_Index_Image_Button.Font = New Font(pdFriend_Index_Image_Button_Font.FontFamily, 5.25)
+        If pdFriend_Index_Button_Font IsNot Friend_Index_Button.Font Then pdFriend_Index_Button_Font.Dispose()
+        If pdFriend_Index_Image_Button_Font IsNot Friend_Index_Image_Button.Font Then pdFriend_Index_Image_Button_Font.Dispose()
 
         Select Case dtIndex(pdIndex_Entry).Status
             Case Is = "A", "D", "H"
@@ -523,7 +524,7 @@ Public Class Friend_Index_016_Form
                                 ' argument.
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_016_Entry - 1).Image_Number
                                 pdStartInfo.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                pdStartInfo.Arguments = dtIndex(dtIndex_Form_016_Entry - 1).Path
+                                pdStartInfo.Arguments = """" & dtIndex(dtIndex_Form_016_Entry - 1).Path & """"
                                 Try
                                     Process.Start(pdStartInfo)
                                     dtHistory_Add_Path = dtIndex(dtIndex_Form_016_Entry - 1).Path
