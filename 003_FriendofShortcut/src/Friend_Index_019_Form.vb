@@ -77,7 +77,7 @@ Public Class Friend_Index_019_Form
                 Me.Width = CShort(dtIndex(dtIndex_Form_019_Entry - 1).Width)
                 Select Case dtIndex(dtIndex_Form_019_Entry - 1).Status
                     Case "N", "Z"
-                        If CStr(dtIndex(dtIndex_Form_019_Entry - 1).Status) = "N" Then
+                        If CStr(dtIndex(dtIndex_Form_019_Entry - 1).Status) = "N" AndAlso dtIndex_Form_Proc_Mode = "Mente" Then
                             Friend_Index_Button.AllowDrop = True
                         Else
                             Friend_Index_Button.AllowDrop = False
@@ -126,6 +126,8 @@ Public Class Friend_Index_019_Form
     Private Sub Friend_Image_SetUP()
         Dim Check_No As Integer
         Dim Use_No As Integer
+        Dim ptFont As Font = Friend_Index_Button.Font
+        Dim ptImage_Font As Font = Friend_Index_Image_Button.Font
         ' Option 25 picks the caption size: 0 is 9 pt, 1 is 9.5 pt and 2 is 10 pt. Any other value
         ' is written back to the shared option as 0, so every tab reads 0 afterwards.
         Select Case dtOption_Select_25
@@ -140,6 +142,8 @@ Public Class Friend_Index_019_Form
                 Friend_Index_Button.Font = New Font(Friend_Index_Button.Font.FontFamily, 9, FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New Font(Friend_Index_Image_Button.Font.FontFamily, 5.25!)
+        If ptFont IsNot Friend_Index_Button.Font Then ptFont.Dispose()
+        If ptImage_Font IsNot Friend_Index_Image_Button.Font Then ptImage_Font.Dispose()
 
         ' Statuses A, D and H are registered entries, N and Z unused ones. Any other status leaves
         ' the caption, colors and icon as they were; only the anchor color and the cleared icon
@@ -426,7 +430,7 @@ Public Class Friend_Index_019_Form
                                 ' dtParg_Icon_Entry stays set afterwards.
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_019_Entry - 1).Image_Number
                                 ProcInfo.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                ProcInfo.Arguments = dtIndex(dtIndex_Form_019_Entry - 1).Path
+                                ProcInfo.Arguments = """" & dtIndex(dtIndex_Form_019_Entry - 1).Path & """"
                                 Try
                                     System.Diagnostics.Process.Start(ProcInfo)
                                     dtHistory_Add_Path = dtIndex(dtIndex_Form_019_Entry - 1).Path
