@@ -81,9 +81,10 @@ Public Class Friend_Index_020_Form
                 Me.Width = Friend_Module_Table.dtIndex(Friend_Module_Table.dtIndex_Form_020_Entry - 1).Width
                 Select Case Friend_Module_Table.dtIndex(Friend_Module_Table.dtIndex_Form_020_Entry - 1).Status
                     Case "N", "Z"
-                        ' Here drop is allowed for status "N" in both Menu and Mente modes. Load
-                        ' sets AllowDrop to False in Menu mode.
-                        If Friend_Module_Table.dtIndex(Friend_Module_Table.dtIndex_Form_020_Entry - 1).Status = "N" Then
+                        ' Here drop is allowed only for status "N" in Mente mode, as in Load,
+                        ' which sets AllowDrop to False in Menu mode.
+                        If Friend_Module_Table.dtIndex(Friend_Module_Table.dtIndex_Form_020_Entry - 1).Status = "N" AndAlso
+                           Friend_Module_Table.dtIndex_Form_Proc_Mode = "Mente" Then
                             Friend_Index_Button.AllowDrop = True
                         Else
                             Friend_Index_Button.AllowDrop = False
@@ -151,6 +152,8 @@ Public Class Friend_Index_020_Form
         End Select
 
         Friend_Index_Image_Button.Font = New Font(ptImage_Font.FontFamily, 5.25)
+        If ptFont IsNot Friend_Index_Button.Font Then ptFont.Dispose()
+        If ptImage_Font IsNot Friend_Index_Image_Button.Font Then ptImage_Font.Dispose()
 
         ' Only "A", "D", "H", "N" and "Z" are rendered. Any other status leaves the text, colours
         ' and icon from the previous call.
@@ -460,7 +463,7 @@ Public Class Friend_Index_020_Form
                                 ' runs with the entry path as its argument.
                                 Friend_Module_Table.dtParg_Icon_Entry = Friend_Module_Table.dtIndex(Friend_Module_Table.dtIndex_Form_020_Entry - 1).Image_Number
                                 ptPinfo.FileName = Friend_Module_Table.dtParg_Icon(Friend_Module_Table.dtParg_Icon_Entry - 1).Path
-                                ptPinfo.Arguments = Friend_Module_Table.dtIndex(Friend_Module_Table.dtIndex_Form_020_Entry - 1).Path
+                                ptPinfo.Arguments = """" & Friend_Module_Table.dtIndex(Friend_Module_Table.dtIndex_Form_020_Entry - 1).Path & """"
                                 Try
                                     Process.Start(ptPinfo)
                                     Friend_Module_Table.dtHistory_Add_Path = Friend_Module_Table.dtIndex(Friend_Module_Table.dtIndex_Form_020_Entry - 1).Path
