@@ -96,9 +96,8 @@ Public Class Friend_Index_022_Form
                 '使用していない
                 Select Case dtIndex(dtIndex_Form_022_Entry - 1).Status
                     Case "N", "Z"
-                        ' Here the drop flag follows the status alone, whatever
-                        ' dtIndex_Form_Proc_Mode is. Load also sets it to False in Menu mode.
-                        If dtIndex(dtIndex_Form_022_Entry - 1).Status = "N" Then
+                        ' As in Load, only an "N" entry takes drops, and only in Mente mode.
+                        If dtIndex(dtIndex_Form_022_Entry - 1).Status = "N" AndAlso dtIndex_Form_Proc_Mode = "Mente" Then
                             Friend_Index_Button.AllowDrop = True
                         Else
                             Friend_Index_Button.AllowDrop = False
@@ -177,6 +176,8 @@ Public Class Friend_Index_022_Form
         End Select
         ' The strip font is rebuilt at the designer size of 5.25 pt, regular.
         Friend_Index_Image_Button.Font = New Font(ptFont_Image_Button.FontFamily, 5.25!)
+        If ptFont_Button IsNot Friend_Index_Button.Font Then ptFont_Button.Dispose()
+        If ptFont_Image_Button IsNot Friend_Index_Image_Button.Font Then ptFont_Image_Button.Dispose()
 
         ' Only statuses A, D, H, N and Z are drawn here. Any other status keeps its previous text,
         ' colours and icon, and gets only the anchor colour and the blank strip text.
@@ -500,7 +501,7 @@ Public Class Friend_Index_022_Form
                                 ' for other code.
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_022_Entry - 1).Image_Number
                                 I.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                I.Arguments = dtIndex(dtIndex_Form_022_Entry - 1).Path
+                                I.Arguments = """" & dtIndex(dtIndex_Form_022_Entry - 1).Path & """"
                                 Try
                                     System.Diagnostics.Process.Start(I)
 
