@@ -76,8 +76,8 @@ Public Class Friend_Index_024_Form
                 Me.Width = dtIndex(dtIndex_Form_024_Entry - 1).Width
                 Select Case dtIndex(dtIndex_Form_024_Entry - 1).Status
                     Case "N", "Z"
-                        ' Here drop permission follows Status alone, in every proc mode.
-                        If dtIndex(dtIndex_Form_024_Entry - 1).Status = "N" Then
+                        ' As in Load, only an "N" entry takes drops, and only in Mente mode.
+                        If dtIndex(dtIndex_Form_024_Entry - 1).Status = "N" AndAlso dtIndex_Form_Proc_Mode = "Mente" Then
                             Friend_Index_Button.AllowDrop = True
                         Else
                             Friend_Index_Button.AllowDrop = False
@@ -146,6 +146,8 @@ Public Class Friend_Index_024_Form
                 Me.Friend_Index_Button.Font = New Font(ptFont_Small.FontFamily, 9.0, FontStyle.Bold)
         End Select
         Me.Friend_Index_Image_Button.Font = New Font(ptFont_Large.FontFamily, 5.25)
+        If ptFont_Small IsNot Me.Friend_Index_Button.Font Then ptFont_Small.Dispose()
+        If ptFont_Large IsNot Me.Friend_Index_Image_Button.Font Then ptFont_Large.Dispose()
         Select Case dtIndex(dtIndex_Form_024_Entry - 1).Status
             Case "A", "D", "H"
                 ' Label lines always start with Button_01 and Button_02. "M" adds at most one more
@@ -400,7 +402,7 @@ Public Class Friend_Index_024_Form
                             Case "P"
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_024_Entry - 1).Image_Number
                                 ptSI.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                ptSI.Arguments = dtIndex(dtIndex_Form_024_Entry - 1).Path
+                                ptSI.Arguments = """" & dtIndex(dtIndex_Form_024_Entry - 1).Path & """"
                                 Try
                                     Process.Start(ptSI)
                                     dtHistory_Add_Path = dtIndex(dtIndex_Form_024_Entry - 1).Path
