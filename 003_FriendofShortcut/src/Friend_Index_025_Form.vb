@@ -92,8 +92,7 @@ Public Class Friend_Index_025_Form
                 Me.Width = dtIndex(dtIndex_Form_025_Entry - 1).Width
                 Select Case dtIndex(dtIndex_Form_025_Entry - 1).Status
                     Case "N", "Z"
-                        ' Unlike Load, AllowDrop here depends on status alone, so an "N" slot
-                        ' accepts drops even in Menu mode.
+                        ' As in Load, only an "N" entry takes drops, and only in Mente mode.
                         Select Case dtIndex(dtIndex_Form_025_Entry - 1).Status
                             Case "N"
                                 Friend_Index_Button.AllowDrop = True
@@ -103,6 +102,7 @@ Public Class Friend_Index_025_Form
 
                         Select Case dtIndex_Form_Proc_Mode
                             Case "Menu"
+                                Friend_Index_Button.AllowDrop = False
                                 Select Case dtOption_Select_49
                                     Case 0
                                         dtIndex(dtIndex_Form_025_Entry - 1).Mode = "O"
@@ -166,6 +166,8 @@ Public Class Friend_Index_025_Form
         End Select
         ' The image button font is set to 5.25 pt regular on every call.
         Friend_Index_Image_Button.Font = New Font(ptImage_Font.FontFamily, 5.25)
+        If ptFont IsNot Friend_Index_Button.Font Then ptFont.Dispose()
+        If ptImage_Font IsNot Friend_Index_Image_Button.Font Then ptImage_Font.Dispose()
 
         '----------------------------------------------------------------------------------------
         '    Button,Dir_Button              Text     Back Color     Font Color 作成処理
@@ -524,7 +526,7 @@ Public Class Friend_Index_025_Form
                                 ' dtParg_Icon, so it must be at least 1. The entry path is passed
                                 ' as the argument string.
                                 ptInfo.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                ptInfo.Arguments = dtIndex(dtIndex_Form_025_Entry - 1).Path
+                                ptInfo.Arguments = """" & dtIndex(dtIndex_Form_025_Entry - 1).Path & """"
                                 Try
                                     Call System.Diagnostics.Process.Start(ptInfo)
                                     dtHistory_Add_Path = dtIndex(dtIndex_Form_025_Entry - 1).Path
