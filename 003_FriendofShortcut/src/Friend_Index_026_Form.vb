@@ -97,8 +97,8 @@ Public Class Friend_Index_026_Form
                 '
                 Select Case dtIndex(dtIndex_Form_026_Entry - 1).Status
                     Case "N", "Z"
-                        ' Here AllowDrop follows the status alone, whatever the proc mode.
-                        If dtIndex(dtIndex_Form_026_Entry - 1).Status = "N" Then
+                        ' As in Load, only an "N" entry takes drops, and only in Mente mode.
+                        If dtIndex(dtIndex_Form_026_Entry - 1).Status = "N" AndAlso dtIndex_Form_Proc_Mode = "Mente" Then
                             Friend_Index_Button.AllowDrop = True
                         Else
                             Friend_Index_Button.AllowDrop = False
@@ -161,6 +161,8 @@ Public Class Friend_Index_026_Form
         End Select
         '
         Friend_Index_Image_Button.Font = New Font(ptName_Back_Font.FontFamily, 5.25F)
+        If ptName_Font IsNot Friend_Index_Button.Font Then ptName_Font.Dispose()
+        If ptName_Back_Font IsNot Friend_Index_Image_Button.Font Then ptName_Back_Font.Dispose()
         '
         Select Case dtIndex(dtIndex_Form_026_Entry - 1).Status
             ' Registered, deleted and held entries show caption lines from ptButton_Index. An
@@ -438,7 +440,7 @@ Public Class Friend_Index_026_Form
                                 ' This call also overwrites the shared dtParg_Icon_Entry.
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_026_Entry - 1).Image_Number
                                 fpName.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                fpName.Arguments = dtIndex(dtIndex_Form_026_Entry - 1).Path
+                                fpName.Arguments = """" & dtIndex(dtIndex_Form_026_Entry - 1).Path & """"
                                 Try
                                     System.Diagnostics.Process.Start(fpName)
                                     dtHistory_Add_Path = dtIndex(dtIndex_Form_026_Entry - 1).Path
