@@ -100,12 +100,11 @@ Public Class Friend_Index_027_Form
                 Me.Width = dtIndex(dtIndex_Form_027_Entry - 1).Width
 
                 Select Case dtIndex(dtIndex_Form_027_Entry - 1).Status
-                    ' Unlike the Load event, drops are enabled by status alone here, so an "N" tab
-                    ' also accepts drops in Menu mode.
+                    ' As in Load, only an "N" entry takes drops, and only in Mente mode.
                     Case Is = "N", "Z"
                         '   Index is none use then  enable Drop
 
-                        If dtIndex(dtIndex_Form_027_Entry - 1).Status = "N" Then
+                        If dtIndex(dtIndex_Form_027_Entry - 1).Status = "N" AndAlso dtIndex_Form_Proc_Mode = "Mente" Then
                             '   Index Not Used the Can take drop
 
                             Friend_Index_Button.AllowDrop = True
@@ -205,6 +204,8 @@ Public Class Friend_Index_027_Form
 
         ' The icon strip font is rebuilt at 5.25 pt in regular style, whatever the option.
         Friend_Index_Image_Button.Font = New System.Drawing.Font(ptCurrent_Image_Font.FontFamily, 5.25)
+        If ptCurrent_Font IsNot Friend_Index_Button.Font Then ptCurrent_Font.Dispose()
+        If ptCurrent_Image_Font IsNot Friend_Index_Image_Button.Font Then ptCurrent_Image_Font.Dispose()
 
         Select Case dtIndex(dtIndex_Form_027_Entry - 1).Status
 
@@ -528,7 +529,7 @@ Public Class Friend_Index_027_Form
                                 ' ****  Shortcut DB is Parg type then this taype of shortcut open by parg 
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_027_Entry - 1).Image_Number
                                 ptXcreate_StartInfo.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                ptXcreate_StartInfo.Arguments = dtIndex(dtIndex_Form_027_Entry - 1).Path
+                                ptXcreate_StartInfo.Arguments = """" + dtIndex(dtIndex_Form_027_Entry - 1).Path + """"
                                 Try
                                     System.Diagnostics.Process.Start(ptXcreate_StartInfo)
                                     dtHistory_Add_Path = dtIndex(dtIndex_Form_027_Entry - 1).Path
