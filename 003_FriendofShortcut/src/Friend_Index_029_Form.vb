@@ -74,9 +74,9 @@ Public Class Friend_Index_029_Form
                 Me.Width = dtIndex(dtIndex_Form_029_Entry - 1).Width
                 Select Case dtIndex(dtIndex_Form_029_Entry - 1).Status
                     Case "N", "Z"
-                        ' Here AllowDrop follows Status alone, in both Menu and Mente mode, before
-                        ' the process mode is checked.
-                        If dtIndex(dtIndex_Form_029_Entry - 1).Status = "N" Then
+                        ' Here AllowDrop is set only for Status "N" in Mente mode, before the
+                        ' process mode is checked.
+                        If dtIndex(dtIndex_Form_029_Entry - 1).Status = "N" And dtIndex_Form_Proc_Mode = "Mente" Then
                             Friend_Index_Button.AllowDrop = True
                         Else
                             Friend_Index_Button.AllowDrop = False
@@ -144,6 +144,8 @@ Public Class Friend_Index_029_Form
         End Select
         'インデックスイメージテキストサイズ変更処理SET
         Friend_Index_Image_Button.Font = New Font(ptFont_Image_Button.FontFamily, 5.25)
+        If ptFont_Button IsNot Friend_Index_Button.Font Then ptFont_Button.Dispose()
+        If ptFont_Image_Button IsNot Friend_Index_Image_Button.Font Then ptFont_Image_Button.Dispose()
         'インデックステキスト問いあわせ
         Select Case dtIndex(dtIndex_Form_029_Entry - 1).Status
             Case "A", "D", "H"
@@ -427,7 +429,7 @@ Public Class Friend_Index_029_Form
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_029_Entry - 1).Image_Number
 
                                 ptProcess.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                ptProcess.Arguments = dtIndex(dtIndex_Form_029_Entry - 1).Path
+                                ptProcess.Arguments = """" & dtIndex(dtIndex_Form_029_Entry - 1).Path & """"
 
                                 Try
                                     Process.Start(ptProcess)
