@@ -74,10 +74,10 @@ Public Class Friend_Index_030_Form
                 Me.Width = dtIndex(dtIndex_Form_030_Entry - 1).Width
                 'ボタンの状況を判断inとopenを分離した理由は分かっているはずです。
                 Select Case dtIndex(dtIndex_Form_030_Entry - 1).Status
-                    ' Unlike Load, drops are allowed here for an "N" entry in either menu or
-                    ' maintenance mode.
+                    ' As in Load, drops are allowed here only for an "N" entry in maintenance
+                    ' mode.
                     Case "N", "Z"
-                        If dtIndex(dtIndex_Form_030_Entry - 1).Status = "N" Then
+                        If dtIndex(dtIndex_Form_030_Entry - 1).Status = "N" AndAlso dtIndex_Form_Proc_Mode = "Mente" Then
                             Friend_Index_Button.AllowDrop = True
                         Else
                             Friend_Index_Button.AllowDrop = False
@@ -143,6 +143,8 @@ Public Class Friend_Index_030_Form
                 Friend_Index_Button.Font = New Font(WF_B05.FontFamily, 9, FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New Font(WF_B02.FontFamily, 5.25)
+        If WF_B05 IsNot Friend_Index_Button.Font Then WF_B05.Dispose()
+        If WF_B02 IsNot Friend_Index_Image_Button.Font Then WF_B02.Dispose()
 
         ' Only A, D, H, N and Z are handled. Any other status changes only the anchor color and
         ' clears the image button text.
