@@ -78,9 +78,9 @@ Public Class Friend_Index_031_Form
                 Me.Width = dtIndex(dtIndex_Form_031_Entry - 1).Width
                 Select Case dtIndex(dtIndex_Form_031_Entry - 1).Status
                     Case "N", "Z"
-                        ' Here drop permission depends only on the status, in Menu mode as well as
-                        ' Mente, unlike the load handler, which always turns it off in Menu mode.
-                        If dtIndex(dtIndex_Form_031_Entry - 1).Status = "N" Then
+                        ' As in the load handler, drops are allowed only for "N" entries in Mente
+                        ' mode and are always turned off in Menu mode.
+                        If dtIndex_Form_Proc_Mode = "Mente" AndAlso dtIndex(dtIndex_Form_031_Entry - 1).Status = "N" Then
                             Friend_Index_Button.AllowDrop = True
                         Else
                             Friend_Index_Button.AllowDrop = False
@@ -146,6 +146,8 @@ Public Class Friend_Index_031_Form
         End Select
         ' The image button font is reset to 5.25 pt regular on every redraw.
         Friend_Index_Image_Button.Font = New Font(Cur_Friend_Index_Image_Button_Font.FontFamily, 5.25!)
+        If Cur_Friend_Index_Button_Font IsNot Friend_Index_Button.Font Then Cur_Friend_Index_Button_Font.Dispose()
+        If Cur_Friend_Index_Image_Button_Font IsNot Friend_Index_Image_Button.Font Then Cur_Friend_Index_Image_Button_Font.Dispose()
         ' "A", "D" and "H" are registered entries and "N" and "Z" are unused ones. Any other
         ' status leaves text, colours and image as they were.
         Select Case dtIndex(dtIndex_Form_031_Entry - 1).Status
