@@ -146,7 +146,7 @@ Form_Open_Mode:
         End Select
 
         '*ドロップのサポート
-        If dtIndex(dtIndex_Form_032_Entry - 1).Status = "N" Then
+        If dtIndex(dtIndex_Form_032_Entry - 1).Status = "N" AndAlso dtIndex_Form_Proc_Mode = "Mente" Then
             Friend_Index_Button.AllowDrop = True
         Else
             Friend_Index_Button.AllowDrop = False
@@ -243,6 +243,8 @@ End Sub
 
         '*フォント設定
         Friend_Index_Image_Button.Font = New Font(ptImage_Font.FontFamily, 5.25)
+        If ptFont IsNot Friend_Index_Button.Font Then ptFont.Dispose()
+        If ptImage_Font IsNot Friend_Index_Image_Button.Font Then ptImage_Font.Dispose()
 
         '*各種ステータス処理
         Select Case dtIndex(dtIndex_Form_032_Entry - 1).Status
@@ -674,7 +676,7 @@ Index_Delete_Entry_Exec:
                 '*アプリケーション
                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_032_Entry - 1).Image_Number
                 ptStart_Option.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                ptStart_Option.Arguments = dtIndex(dtIndex_Form_032_Entry - 1).Path
+                ptStart_Option.Arguments = Chr(34) & dtIndex(dtIndex_Form_032_Entry - 1).Path & Chr(34)
                 Try
                     ''*ファイラー起動
                     System.Diagnostics.Process.Start(ptStart_Option)
