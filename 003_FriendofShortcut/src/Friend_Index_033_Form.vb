@@ -81,9 +81,8 @@ Public Class Friend_Index_033_Form
                 Width = dtIndex(dtIndex_Form_033_Entry - 1).Width
                 Select Case dtIndex(dtIndex_Form_033_Entry - 1).Status
                     Case "N", "Z"
-                        ' In this path drops are enabled for "N" entries in both Menu and Mente
-                        ' mode.
-                        If dtIndex(dtIndex_Form_033_Entry - 1).Status = "N" Then
+                        ' As in Load, only an "N" entry takes drops, and only in Mente mode.
+                        If dtIndex(dtIndex_Form_033_Entry - 1).Status = "N" AndAlso dtIndex_Form_Proc_Mode = "Mente" Then
                             Friend_Index_Button.AllowDrop = True
                         Else
                             Friend_Index_Button.AllowDrop = False
@@ -161,6 +160,8 @@ Proc_05:
 
         ' 5.25 point matches the icon button's designer font.
         Friend_Index_Image_Button.Font = New Font(ptFont_002.FontFamily, 5.25)
+        If ptFont_001 IsNot Friend_Index_Button.Font Then ptFont_001.Dispose()
+        If ptFont_002 IsNot Friend_Index_Image_Button.Font Then ptFont_002.Dispose()
         ' Only "A", "D" and "H" entries take their label from this panel's button lines. "N" and
         ' "Z" use the shared not-in-use text.
         Select Case dtIndex(dtIndex_Form_033_Entry - 1).Status
@@ -454,7 +455,7 @@ Proc_05:
                                 ' path as its argument.
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_033_Entry - 1).Image_Number
                                 ptProcess_Info.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                ptProcess_Info.Arguments = dtIndex(dtIndex_Form_033_Entry - 1).Path
+                                ptProcess_Info.Arguments = """" & dtIndex(dtIndex_Form_033_Entry - 1).Path & """"
                                 Try
                                     System.Diagnostics.Process.Start(ptProcess_Info)
                                     dtHistory_Add_Path = dtIndex(dtIndex_Form_033_Entry - 1).Path
