@@ -78,10 +78,9 @@ Public Class Friend_Index_034_Form
                 Me.Width = dtIndex(dtIndex_Form_034_Entry - 1).Width
 
                 Select Case dtIndex(dtIndex_Form_034_Entry - 1).Status
-                    ' Here AllowDrop depends only on status, in both proc modes: "N" accepts drops
-                    ' and "Z" refuses them.
+                    ' As in Load, only an "N" entry takes drops, and only in Mente mode.
                     Case "N", "Z"
-                        If dtIndex(dtIndex_Form_034_Entry - 1).Status = "N" Then
+                        If dtIndex(dtIndex_Form_034_Entry - 1).Status = "N" AndAlso dtIndex_Form_Proc_Mode = "Mente" Then
                             Friend_Index_Button.AllowDrop = True
                         Else
                             Friend_Index_Button.AllowDrop = False
@@ -150,6 +149,8 @@ Public Class Friend_Index_034_Form
         End Select
 
         Friend_Index_Image_Button.Font = New Font(ftfb.FontFamily, 5.25!)
+        If ftfm IsNot Friend_Index_Button.Font Then ftfm.Dispose()
+        If ftfb IsNot Friend_Index_Image_Button.Font Then ftfb.Dispose()
 
         Select Case dtIndex(dtIndex_Form_034_Entry - 1).Status
             Case "A", "D", "H"
@@ -443,7 +444,7 @@ Public Class Friend_Index_034_Form
                             Case "P"
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_034_Entry - 1).Image_Number
                                 ptFriend_Sub_Path.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                ptFriend_Sub_Path.Arguments = dtIndex(dtIndex_Form_034_Entry - 1).Path
+                                ptFriend_Sub_Path.Arguments = """" & dtIndex(dtIndex_Form_034_Entry - 1).Path & """"
 
                                 Try
                                     Process.Start(ptFriend_Sub_Path)
