@@ -65,7 +65,7 @@ Public Class Friend_Index_035_Form
     ''' <summary>
     ''' Command entry point, driven by dtIndex_Form_035_Mode, which the caller sets beforehand. The
     ''' position and size are first reset from the entry, then the command is applied. "P" and "Q"
-    ''' stop after that reset. Here AllowDrop follows Status in both Menu and Mente.
+    ''' stop after that reset. Unused entries take drops only in Mente, as on load.
     ''' </summary>
     Public Sub Friend_Index_035_Control()
         Me.Top = dtIndex(dtIndex_Form_035_Entry - 1).Top
@@ -84,6 +84,7 @@ Public Class Friend_Index_035_Form
                         End If
                         Select Case dtIndex_Form_Proc_Mode
                             Case "Menu"
+                                Friend_Index_Button.AllowDrop = False
                                 Select Case dtOption_Select_49
                                     Case 0
                                         dtIndex(dtIndex_Form_035_Entry - 1).Mode = "O"
@@ -149,6 +150,8 @@ Public Class Friend_Index_035_Form
                 Friend_Index_Button.Font = New Font(bt_font.FontFamily, 9, FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New Font(i_font.FontFamily, 5.25)
+        If bt_font IsNot Friend_Index_Button.Font Then bt_font.Dispose()
+        If i_font IsNot Friend_Index_Image_Button.Font Then i_font.Dispose()
         Select Case dtIndex(dtIndex_Form_035_Entry - 1).Status
             ' Label lines by Index_Type. "S" gives two lines. "M" adds at most one line, and
             ' Fuka_Line "Y" wins over Comment_Line. "L" and "X" add both, so "L" with both set to
@@ -442,7 +445,7 @@ Public Class Friend_Index_035_Form
                             Case "P"
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_035_Entry - 1).Image_Number
                                 pcStartInfo.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                pcStartInfo.Arguments = dtIndex(dtIndex_Form_035_Entry - 1).Path
+                                pcStartInfo.Arguments = """" & dtIndex(dtIndex_Form_035_Entry - 1).Path & """"
                                 Try
                                     Diagnostics.Process.Start(pcStartInfo)
                                     dtHistory_Add_Path = dtIndex(dtIndex_Form_035_Entry - 1).Path
