@@ -64,9 +64,8 @@ Public Class Friend_Index_036_Form
                 Me.Width = dtIndex(dtIndex_Form_036_Entry - 1).Width
                 Select Case dtIndex(dtIndex_Form_036_Entry - 1).Status
                     Case "N", "Z"
-                        ' Here drop permission follows the status in both menu and maintenance
-                        ' modes.
-                        If dtIndex(dtIndex_Form_036_Entry - 1).Status = "N" Then
+                        ' As in Load, only an "N" entry takes drops, and only in Mente mode.
+                        If dtIndex(dtIndex_Form_036_Entry - 1).Status = "N" AndAlso dtIndex_Form_Proc_Mode = "Mente" Then
                             Friend_Index_Button.AllowDrop = True
                         Else
                             Friend_Index_Button.AllowDrop = False
@@ -128,6 +127,8 @@ Public Class Friend_Index_036_Form
                 Friend_Index_Button.Font = New Font(dcForm_Font.FontFamily, 9, FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New Font(dcImage_Font.FontFamily, 5.25)
+        If dcForm_Font IsNot Friend_Index_Button.Font Then dcForm_Font.Dispose()
+        If dcImage_Font IsNot Friend_Index_Image_Button.Font Then dcImage_Font.Dispose()
 
         Select Case dtIndex(dtIndex_Form_036_Entry - 1).Status
             Case "A", "D", "H"
@@ -391,7 +392,7 @@ Public Class Friend_Index_036_Form
                             Case "P"
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_036_Entry - 1).Image_Number
                                 drStartInfo.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                drStartInfo.Arguments = dtIndex(dtIndex_Form_036_Entry - 1).Path
+                                drStartInfo.Arguments = """" & dtIndex(dtIndex_Form_036_Entry - 1).Path & """"
                                 Try
                                     System.Diagnostics.Process.Start(drStartInfo)
                                     dtHistory_Add_Path = dtIndex(dtIndex_Form_036_Entry - 1).Path
