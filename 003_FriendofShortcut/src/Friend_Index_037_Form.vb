@@ -96,7 +96,7 @@ Public Class Friend_Index_037_Form
                         '未使用の時の処理
                         '#####################################################
 
-                        If dtIndex(dtIndex_Form_037_Entry - 1).Status = "N" Then
+                        If dtIndex(dtIndex_Form_037_Entry - 1).Status = "N" AndAlso dtIndex_Form_Proc_Mode = "Mente" Then
                             '*** ボタンのドロップを有効にする。
                             Friend_Index_Button.AllowDrop = True
                         Else
@@ -184,6 +184,8 @@ Public Class Friend_Index_037_Form
         End Select
 
         Friend_Index_Image_Button.Font = New Font(Old_Font_Image.FontFamily, 5.25)
+        If Old_Font IsNot Friend_Index_Button.Font Then Old_Font.Dispose()
+        If Old_Font_Image IsNot Friend_Index_Image_Button.Font Then Old_Font_Image.Dispose()
 
         Select Case dtIndex(dtIndex_Form_037_Entry - 1).Status
             Case "A", "D", "H"
@@ -539,7 +541,7 @@ Public Class Friend_Index_037_Form
                             Case "P"
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_037_Entry - 1).Image_Number
                                 proc_info.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                proc_info.Arguments = dtIndex(dtIndex_Form_037_Entry - 1).Path
+                                proc_info.Arguments = """" & dtIndex(dtIndex_Form_037_Entry - 1).Path & """"
                                 Try
                                     Process.Start(proc_info)
                                     dtHistory_Add_Path = dtIndex(dtIndex_Form_037_Entry - 1).Path
