@@ -79,6 +79,7 @@ Public Class Friend_Index_039_Form
                         End If
                         Select Case dtIndex_Form_Proc_Mode
                             Case "Menu"
+                                Me.Friend_Index_Button.AllowDrop = False
                                 Select Case dtOption_Select_49
                                     Case 0
                                         dtIndex(dtIndex_Form_039_Entry - 1).Mode = "O"
@@ -138,6 +139,8 @@ Public Class Friend_Index_039_Form
                 Me.Friend_Index_Button.Font = New Font(ptFont.FontFamily, 9, FontStyle.Bold)
         End Select
         Me.Friend_Index_Image_Button.Font = New Font(ptImage_Font.FontFamily, 5.25)
+        If ptFont IsNot Me.Friend_Index_Button.Font Then ptFont.Dispose()
+        If ptImage_Font IsNot Me.Friend_Index_Image_Button.Font Then ptImage_Font.Dispose()
 
         ' Status "A", "D" and "H" are registered entries drawn from the record and the button
         ' texts. "N" and "Z" share the unused-slot text and icon, with "Z" drawn in the delete
@@ -426,7 +429,7 @@ Public Class Friend_Index_039_Form
                             Case "P"
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_039_Entry - 1).Image_Number
                                 ptProcess.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                ptProcess.Arguments = dtIndex(dtIndex_Form_039_Entry - 1).Path
+                                ptProcess.Arguments = """" & dtIndex(dtIndex_Form_039_Entry - 1).Path & """"
                                 Try
                                     System.Diagnostics.Process.Start(ptProcess)
                                     dtHistory_Add_Path = dtIndex(dtIndex_Form_039_Entry - 1).Path
