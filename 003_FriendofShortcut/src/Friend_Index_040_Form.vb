@@ -105,9 +105,8 @@ Public Class Friend_Index_040_Form
                 Select Case dtIndex(dtIndex_Form_040_Entry - 1).Status
 
                     Case "N", "Z"
-                        ' Unlike Load, this sets AllowDrop from the status alone, before the proc
-                        ' mode is checked.
-                        If dtIndex(dtIndex_Form_040_Entry - 1).Status = "N" Then
+                        ' As in Load, only an "N" entry takes drops, and only in Mente mode.
+                        If dtIndex(dtIndex_Form_040_Entry - 1).Status = "N" AndAlso dtIndex_Form_Proc_Mode = "Mente" Then
                             Friend_Index_Button.AllowDrop = True
                         Else
                             Friend_Index_Button.AllowDrop = False
@@ -206,6 +205,8 @@ Public Class Friend_Index_040_Form
 
         End Select
         Friend_Index_Image_Button.Font = New Font(dcImage_Button_Font.FontFamily, 5.25)
+        If dcButton_Font IsNot Friend_Index_Button.Font Then dcButton_Font.Dispose()
+        If dcImage_Button_Font IsNot Friend_Index_Image_Button.Font Then dcImage_Button_Font.Dispose()
 
         Select Case dtIndex(dtIndex_Form_040_Entry - 1).Status
 
@@ -644,7 +645,7 @@ Public Class Friend_Index_040_Form
                                 ptNewProcessInfo.FileName =
                                     dtParg_Icon(dtParg_Icon_Entry - 1).Path
                                 ptNewProcessInfo.Arguments =
-                                    dtIndex(dtIndex_Form_040_Entry - 1).Path
+                                    """" & dtIndex(dtIndex_Form_040_Entry - 1).Path & """"
                                 ' 新しいプロセス を起動
                                 '   引数 => ProcessStartInfoオブジェクトをセット
                                 Try
