@@ -106,8 +106,7 @@ Public Class Friend_Left_Menu_Form
         Friend_Module_Table.dtLeft_Form_Select = 0
 
         ' The loop counter is the shared field itself. After the loop it holds
-        ' dtLeft_Form_Max_Entry + 1, and that is the value the Alt+number handler compares
-        ' against.
+        ' dtLeft_Form_Max_Entry + 1.
         For Friend_Module_Table.dtLeft_Form_Entry = 1 To Friend_Module_Table.dtLeft_Form_Max_Entry
             Select Case Friend_Module_Table.dtLeft_Form_Entry
                 Case 1
@@ -399,9 +398,9 @@ Public Class Friend_Left_Menu_Form
             Friend_Left_Menu_Close_Timer.Enabled = False
             Friend_Left_Menu_Close_Timer.Dispose()
 
-            ' The entry is reported only when dtLeft_Form_Entry is at least the pressed number.
+            ' The entry is reported only when dtLeft_Form_Req_Menu_Entry is at least the pressed number.
             ' Otherwise the menu still closes, but reports 0.
-            If Friend_Module_Table.dtLeft_Form_Entry >= 1 Then
+            If Friend_Module_Table.dtLeft_Form_Req_Menu_Entry >= 1 Then
                 Friend_Module_Table.dtLeft_Form_Select = 1
                 Me.Close()
                 Me.Dispose()
@@ -414,7 +413,7 @@ Public Class Friend_Left_Menu_Form
             Friend_Left_Menu_Close_Timer.Enabled = False
             Friend_Left_Menu_Close_Timer.Dispose()
 
-            If Friend_Module_Table.dtLeft_Form_Entry >= 2 Then
+            If Friend_Module_Table.dtLeft_Form_Req_Menu_Entry >= 2 Then
                 Friend_Module_Table.dtLeft_Form_Select = 2
                 Me.Close()
                 Me.Dispose()
@@ -428,7 +427,7 @@ Public Class Friend_Left_Menu_Form
             Friend_Left_Menu_Close_Timer.Enabled = False
             Friend_Left_Menu_Close_Timer.Dispose()
 
-            If Friend_Module_Table.dtLeft_Form_Entry >= 3 Then
+            If Friend_Module_Table.dtLeft_Form_Req_Menu_Entry >= 3 Then
                 Friend_Module_Table.dtLeft_Form_Select = 3
                 Me.Close()
                 Me.Dispose()
@@ -441,7 +440,7 @@ Public Class Friend_Left_Menu_Form
             Friend_Left_Menu_Close_Timer.Enabled = False
             Friend_Left_Menu_Close_Timer.Dispose()
 
-            If Friend_Module_Table.dtLeft_Form_Entry >= 4 Then
+            If Friend_Module_Table.dtLeft_Form_Req_Menu_Entry >= 4 Then
                 Friend_Module_Table.dtLeft_Form_Select = 4
                 Me.Close()
                 Me.Dispose()
@@ -454,7 +453,7 @@ Public Class Friend_Left_Menu_Form
             Friend_Left_Menu_Close_Timer.Enabled = False
             Friend_Left_Menu_Close_Timer.Dispose()
 
-            If Friend_Module_Table.dtLeft_Form_Entry >= 5 Then
+            If Friend_Module_Table.dtLeft_Form_Req_Menu_Entry >= 5 Then
                 Friend_Module_Table.dtLeft_Form_Select = 5
                 Me.Close()
                 Me.Dispose()
@@ -468,7 +467,7 @@ Public Class Friend_Left_Menu_Form
             Friend_Left_Menu_Close_Timer.Enabled = False
             Friend_Left_Menu_Close_Timer.Dispose()
 
-            If Friend_Module_Table.dtLeft_Form_Entry >= 6 Then
+            If Friend_Module_Table.dtLeft_Form_Req_Menu_Entry >= 6 Then
                 Friend_Module_Table.dtLeft_Form_Select = 6
                 Me.Close()
                 Me.Dispose()
@@ -482,7 +481,7 @@ Public Class Friend_Left_Menu_Form
             Friend_Left_Menu_Close_Timer.Enabled = False
             Friend_Left_Menu_Close_Timer.Dispose()
 
-            If Friend_Module_Table.dtLeft_Form_Entry >= 7 Then
+            If Friend_Module_Table.dtLeft_Form_Req_Menu_Entry >= 7 Then
                 Friend_Module_Table.dtLeft_Form_Select = 7
                 Me.Close()
                 Me.Dispose()
@@ -496,7 +495,7 @@ Public Class Friend_Left_Menu_Form
             Friend_Left_Menu_Close_Timer.Enabled = False
             Friend_Left_Menu_Close_Timer.Dispose()
 
-            If Friend_Module_Table.dtLeft_Form_Entry >= 8 Then
+            If Friend_Module_Table.dtLeft_Form_Req_Menu_Entry >= 8 Then
                 Friend_Module_Table.dtLeft_Form_Select = 8
                 Me.Close()
                 Me.Dispose()
@@ -510,7 +509,7 @@ Public Class Friend_Left_Menu_Form
             Friend_Left_Menu_Close_Timer.Enabled = False
             Friend_Left_Menu_Close_Timer.Dispose()
 
-            If Friend_Module_Table.dtLeft_Form_Entry >= 9 Then
+            If Friend_Module_Table.dtLeft_Form_Req_Menu_Entry >= 9 Then
                 Friend_Module_Table.dtLeft_Form_Select = 9
                 Me.Close()
                 Me.Dispose()
