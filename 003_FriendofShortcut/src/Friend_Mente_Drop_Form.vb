@@ -28,6 +28,7 @@ Public Class Friend_Mente_Drop_Form
         ' after the loop, not before.
         Friend_Module_Table.dtDrop_Form_Index_Entry = 0
         Friend_Module_Table.dtDrop_Form_Meke_Entry = 0
+        Friend_Module_Table.dtDrop_Index_Use_Entry = 0
 
         Friend_Drop_Title_Button.Text = "＜ドロップボックス＞"
         Friend_DragDrop_Button.Text = "ファイルやフォルダをドロップ" & vbCrLf & _
