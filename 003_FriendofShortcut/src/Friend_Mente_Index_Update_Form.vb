@@ -41,10 +41,10 @@ Public Class Friend_Mente_Index_Update_Form
         End If
 
         dtUpdate_Form_Left = dtUpdate_Form_Call_Left + Me.Width
-        ' If the caller's left plus this form's width stays within dcWindows_Max_Width, the dialog
-        ' opens against the caller's right edge. Otherwise its own right edge is placed on the
+        ' If the caller's left and width plus this form's width stay within dcWindows_Max_Width,
+        ' the dialog opens against the caller's right edge. Otherwise its own right edge is placed on the
         ' caller's left edge.
-        If dcWindows_Max_Width >= dtUpdate_Form_Call_Left + Me.Width Then
+        If dcWindows_Max_Width >= dtUpdate_Form_Call_Left + dtUpdate_Form_Call_Width + Me.Width Then
             dtUpdate_Form_Left = dtUpdate_Form_Call_Left + dtUpdate_Form_Call_Width
 
         Else
@@ -259,8 +259,9 @@ Public Class Friend_Mente_Index_Update_Form
                     Friend_Index_Icon_ABC_RadioButton.Checked = True
                     Friend_Index_Image_Button.BackgroundImage = Nothing
             End Select
-            ' The status word is appended to the group box title set at load. Statuses other than
-            ' A, D and H add nothing.
+            ' The status word is appended to the group box title set at load, after any earlier
+            ' status word is removed. Statuses other than A, D and H add nothing.
+            Friend_Updata_GroupBox_Image.Text = Friend_Updata_GroupBox_Image.Text.Substring(0, Friend_Updata_GroupBox_Image.Text.LastIndexOf("  ", StringComparison.Ordinal) + 2)
             Select Case .Status
                 Case Is = "A"
                     Friend_Updata_GroupBox_Image.Text = Friend_Updata_GroupBox_Image.Text + "Activ"
@@ -433,9 +434,9 @@ Public Class Friend_Mente_Index_Update_Form
                             ' Size M has room for only one extra line. The fuka line (Button_04)
                             ' takes that slot when its flag is Y, and the comment line (Button_03)
                             ' appears only when the fuka flag is N.
-                            Select Case dtIndex(dtIndex_Form_001_Entry - 1).Fuka_Line
+                            Select Case dtIndex_Update.Fuka_Line
                                 Case Is = "N"
-                                    Select Case dtIndex(dtIndex_Form_001_Entry - 1).Comment_Line
+                                    Select Case dtIndex_Update.Comment_Line
                                         Case Is = "N"
                                         Case Is = "Y"
                                             Friend_Index_Button.Text = Friend_Index_Button.Text & Chr(13) & Chr(10) & .Button_03
@@ -447,12 +448,12 @@ Public Class Friend_Mente_Index_Update_Form
                             Friend_Index_Button.Text = .Button_01 & Chr(13) & Chr(10) & .Button_02
                             ' Sizes L and X hold both extra lines, and the fuka line always comes
                             ' before the comment line.
-                            Select Case dtIndex(dtIndex_Form_001_Entry - 1).Fuka_Line
+                            Select Case dtIndex_Update.Fuka_Line
                                 Case Is = "N"
                                 Case Is = "Y"
                                     Friend_Index_Button.Text = Friend_Index_Button.Text & Chr(13) & Chr(10) & .Button_04
                             End Select
-                            Select Case dtIndex(dtIndex_Form_001_Entry - 1).Comment_Line
+                            Select Case dtIndex_Update.Comment_Line
                                 Case Is = "N"
                                 Case Is = "Y"
                                     Friend_Index_Button.Text = Friend_Index_Button.Text & Chr(13) & Chr(10) & .Button_03
@@ -460,12 +461,12 @@ Public Class Friend_Mente_Index_Update_Form
                         Case Is = "X"
                             Friend_Index_Button.Text = .Button_01 & Chr(13) & Chr(10) & .Button_02
                             ' Same order as L: the fuka line first, then the comment line.
-                            Select Case dtIndex(dtIndex_Form_001_Entry - 1).Fuka_Line
+                            Select Case dtIndex_Update.Fuka_Line
                                 Case Is = "N"
                                 Case Is = "Y"
                                     Friend_Index_Button.Text = Friend_Index_Button.Text & Chr(13) & Chr(10) & .Button_04
                             End Select
-                            Select Case dtIndex(dtIndex_Form_001_Entry - 1).Comment_Line
+                            Select Case dtIndex_Update.Comment_Line
                                 Case Is = "N"
                                 Case Is = "Y"
                                     Friend_Index_Button.Text = Friend_Index_Button.Text & Chr(13) & Chr(10) & .Button_03
@@ -958,8 +959,8 @@ Public Class Friend_Mente_Index_Update_Form
 
         ' SelectedIndices is 0-based, so adding 1 turns the clicked row into the 1-based entry
         ' number used everywhere else.
-        dtUpdate_Form_Select_Entry = Friend_Index_Icon_ListView.SelectedIndices(0) + 1
-        If dtUpdate_Form_Select_Entry + 1 > 0 Then
+        If Friend_Index_Icon_ListView.SelectedIndices.Count > 0 Then
+            dtUpdate_Form_Select_Entry = Friend_Index_Icon_ListView.SelectedIndices(0) + 1
 
             ' The pick is only previewed on the icon button here. The entry itself keeps its icon
             ' until that button is clicked.
@@ -1071,7 +1072,7 @@ Public Class Friend_Mente_Index_Update_Form
                 Case Is = "F", "W"
                     Friend_Index_Button.BackColor = dtOption_Color_Index_Folder_Back
                     Friend_Index_Button.ForeColor = dtOption_Color_Index_Folder_Font
-                Case Is = "L"
+                Case Is = "C", "L", "U"
                     Friend_Index_Button.BackColor = dtOption_Color_Shcat_Button
                     Friend_Index_Button.ForeColor = dtOption_Color_Shcat_Button_Font
                 Case Is = "D"
@@ -1079,6 +1080,7 @@ Public Class Friend_Mente_Index_Update_Form
                     Friend_Index_Button.ForeColor = dtOption_Color_Index_File_Font
             End Select
             ' Mode N with both colour numbers at 0 marks the entry as using app colours again.
+            If .Color_Mode = "S" Then Friend_Update_Image_After_Button.Enabled = True
             .Color_Mode = "N"
             .Color_B_No = 0
             .Color_F_No = 0
@@ -1119,7 +1121,7 @@ Public Class Friend_Mente_Index_Update_Form
                             dtColor_Form_Input_Font_Color_B = dtOption_Color_Index_Folder_Font_B
                             dtColor_Form_Input_Font_Color_A = dtOption_Color_Index_Folder_Font_A
 
-                        Case Is = "L"
+                        Case Is = "C", "L", "U"
                             dtColor_Form_Color_Title = "Shortcut_Color"
 
                             dtColor_Form_Input_Back_Color_No = dtOption_Color_Shcat_Button_No
@@ -1160,21 +1162,25 @@ Public Class Friend_Mente_Index_Update_Form
                 Case Is = "S"
                     dtColor_Form_Color_Title = "Private_Color"
                     dtColor_Form_Input_Back_Color_No = .Color_B_No
-                    dtIndex_Color_Entry = .Color_B_No
-                    dtColor_Form_Input_Back_Color_Name = dtIndex_Color(dtIndex_Color_Entry - 1).Color_Name
-                    dtColor_Form_Input_Back_Color_R = dtIndex_Color(dtIndex_Color_Entry - 1).Color_R_No
-                    dtColor_Form_Input_Back_Color_G = dtIndex_Color(dtIndex_Color_Entry - 1).Color_G_No
-                    dtColor_Form_Input_Back_Color_B = dtIndex_Color(dtIndex_Color_Entry - 1).Color_B_No
-                    dtColor_Form_Input_Back_Color_A = dtIndex_Color(dtIndex_Color_Entry - 1).Color_A_No
-                    dtColor_Form_Input_Back_Color = Color.FromArgb(dtColor_Form_Input_Back_Color_A, dtColor_Form_Input_Back_Color_R, dtColor_Form_Input_Back_Color_G, dtColor_Form_Input_Back_Color_B)
+                    If .Color_B_No > 0 Then
+                        dtIndex_Color_Entry = .Color_B_No
+                        dtColor_Form_Input_Back_Color_Name = dtIndex_Color(dtIndex_Color_Entry - 1).Color_Name
+                        dtColor_Form_Input_Back_Color_R = dtIndex_Color(dtIndex_Color_Entry - 1).Color_R_No
+                        dtColor_Form_Input_Back_Color_G = dtIndex_Color(dtIndex_Color_Entry - 1).Color_G_No
+                        dtColor_Form_Input_Back_Color_B = dtIndex_Color(dtIndex_Color_Entry - 1).Color_B_No
+                        dtColor_Form_Input_Back_Color_A = dtIndex_Color(dtIndex_Color_Entry - 1).Color_A_No
+                        dtColor_Form_Input_Back_Color = Color.FromArgb(dtColor_Form_Input_Back_Color_A, dtColor_Form_Input_Back_Color_R, dtColor_Form_Input_Back_Color_G, dtColor_Form_Input_Back_Color_B)
+                    End If
                     dtColor_Form_Input_Font_Color_No = .Color_F_No
-                    dtIndex_Color_Entry = .Color_F_No
-                    dtColor_Form_Input_Font_Color_Name = dtIndex_Color(dtIndex_Color_Entry - 1).Color_Name
-                    dtColor_Form_Input_Font_Color_R = dtIndex_Color(dtIndex_Color_Entry - 1).Color_R_No
-                    dtColor_Form_Input_Font_Color_G = dtIndex_Color(dtIndex_Color_Entry - 1).Color_G_No
-                    dtColor_Form_Input_Font_Color_B = dtIndex_Color(dtIndex_Color_Entry - 1).Color_B_No
-                    dtColor_Form_Input_Font_Color_A = dtIndex_Color(dtIndex_Color_Entry - 1).Color_A_No
-                    dtColor_Form_Input_Font_Color = Color.FromArgb(dtColor_Form_Input_Font_Color_A, dtColor_Form_Input_Font_Color_R, dtColor_Form_Input_Font_Color_G, dtColor_Form_Input_Font_Color_B)
+                    If .Color_F_No > 0 Then
+                        dtIndex_Color_Entry = .Color_F_No
+                        dtColor_Form_Input_Font_Color_Name = dtIndex_Color(dtIndex_Color_Entry - 1).Color_Name
+                        dtColor_Form_Input_Font_Color_R = dtIndex_Color(dtIndex_Color_Entry - 1).Color_R_No
+                        dtColor_Form_Input_Font_Color_G = dtIndex_Color(dtIndex_Color_Entry - 1).Color_G_No
+                        dtColor_Form_Input_Font_Color_B = dtIndex_Color(dtIndex_Color_Entry - 1).Color_B_No
+                        dtColor_Form_Input_Font_Color_A = dtIndex_Color(dtIndex_Color_Entry - 1).Color_A_No
+                        dtColor_Form_Input_Font_Color = Color.FromArgb(dtColor_Form_Input_Font_Color_A, dtColor_Form_Input_Font_Color_R, dtColor_Form_Input_Font_Color_G, dtColor_Form_Input_Font_Color_B)
+                    End If
             End Select
         End With
 
@@ -1228,7 +1234,8 @@ Public Class Friend_Mente_Index_Update_Form
             ' 0 takes the next slot. Example: with 5 of 20 used and both colours set, the slots
             ' are 6 and 7, Color_B_No becomes 6, Color_F_No becomes 7, and the title reads "7 /
             ' 20".
-            If dtIndex_Color_Use_Entry < dtIndex_Color_Max_Entry Then
+            If dtIndex_Color_Use_Entry < dtIndex_Color_Max_Entry And
+               dtIndex_Color_Use_Entry + If(dtUpdate_Form_After_Back_Color_No > 0, 1, 0) + If(dtUpdate_Form_After_Font_Color_No > 0, 1, 0) <= dtIndex_Color_Max_Entry Then
                 If dtUpdate_Form_After_Back_Color_No > 0 Then
                     dtIndex_Color_Use_Entry = dtIndex_Color_Use_Entry + 1
                     With dtIndex_Update
@@ -1260,6 +1267,7 @@ Public Class Friend_Mente_Index_Update_Form
                     Friend_Index_Button.ForeColor = dtUpdate_Form_After_Font_Color
                 End If
                 dtIndex_Update.Color_Mode = "S"
+                Friend_Update_Image_After_Button.Enabled = False
                 Friend_Update_Form_Msg_Label.Text = "＊I インデックス情報の表示カラーを「個別設定カラー」に設定しました。"
 
             End If
@@ -1314,7 +1322,7 @@ Public Class Friend_Mente_Index_Update_Form
     Private Sub Friend_Update_Image_Comment_TextBox_TextChanged(sender As Object, e As EventArgs) Handles Friend_Update_Image_Comment_TextBox.TextChanged
 
         ' キーボード入力によってコメントの文字幅が変更された場合の処理
-        Friend_Update_Form_Comm_Label.Text = System.Text.Encoding.GetEncoding("shift-jis").GetByteCount(dtIndex_Update.Name) & " 文字"
+        Friend_Update_Form_Comm_Label.Text = System.Text.Encoding.GetEncoding("shift-jis").GetByteCount(Friend_Update_Image_Comment_TextBox.Text) & " 文字"
 
         dtUpdate_Form_Updata_Mode = "Size"
         Call Friend_Mente_Update_Sub_Index_Item_Make()
