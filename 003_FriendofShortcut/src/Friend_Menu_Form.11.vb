@@ -65,8 +65,8 @@ Partial Public Class Friend_Menu_Form
                                 dfMenu_Form_Index_Close_Timer = DateAndTime.Timer
                             Else
                                 dfMenu_Form_Index_Close_Timer_Now = DateAndTime.Timer
-                                If dfMenu_Form_Index_Close_Timer_Now <= dfMenu_Form_Index_Close_Timer Then
-                                    dfMenu_Form_Index_Close_Timer_Now = dfMenu_Form_Index_Close_Timer_Now + dfMenu_Form_Index_Close_Timer
+                                If dfMenu_Form_Index_Close_Timer_Now < dfMenu_Form_Index_Close_Timer Then
+                                    dfMenu_Form_Index_Close_Timer_Now = dfMenu_Form_Index_Close_Timer_Now + 86400
                                 End If
                                 ' After the index closes, the menu clock is zeroed so that the "Y"
                                 ' stage starts its own full wait from the next tick.
@@ -86,8 +86,8 @@ Partial Public Class Friend_Menu_Form
                             dfMenu_Form_Menu_Close_Timer = DateAndTime.Timer
                         Else
                             dfMenu_Form_Menu_Close_Timer_Now = DateAndTime.Timer
-                            If dfMenu_Form_Menu_Close_Timer_Now <= dfMenu_Form_Menu_Close_Timer Then
-                                dfMenu_Form_Menu_Close_Timer_Now = dfMenu_Form_Menu_Close_Timer_Now + dfMenu_Form_Menu_Close_Timer
+                            If dfMenu_Form_Menu_Close_Timer_Now < dfMenu_Form_Menu_Close_Timer Then
+                                dfMenu_Form_Menu_Close_Timer_Now = dfMenu_Form_Menu_Close_Timer_Now + 86400
                             End If
                             ' Mode 5 is requested and the stage returns to "N" with the clock
                             ' cleared, so the cycle can start again.
