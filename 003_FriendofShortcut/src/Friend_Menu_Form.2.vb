@@ -66,7 +66,7 @@ Partial Public Class Friend_Menu_Form
                     dtMenu_Form_Control_Reqest = "O"
                     Call Friend_Menu_Index_Form_Open()
                 Else
-                    dtShort_Msg_Top = CType(Friend_Menu_Index_Panel.Top + Friend_Menu_Index_Botton.Top, Short)
+                    dtShort_Msg_Top = CType(MyBase.Top + Friend_Menu_Index_Panel.Top + Friend_Menu_Index_Botton.Top, Short)
                     dtShort_Msg_Left = CType(Me.Left + Me.Width, Short)
                     dtShort_Msg_Width = 350
                     dtShort_Msg = "*W インデックスの表示" _
@@ -528,6 +528,7 @@ Partial Public Class Friend_Menu_Form
                         dtShort_Msg_Width = 400
                         dtShort_Msg = "*W インデックスのショートカットモード" _
                         & ControlChars.CrLf & "ショートカットモードへの切替中です。"
+                        Call Friend_Menu_Short_Msg()
 
                     Case "O"
                         ' Computed before the boundary check but used only when the selection
@@ -572,6 +573,7 @@ Partial Public Class Friend_Menu_Form
                         dtShort_Msg_Width = 400
                         dtShort_Msg = "*W インデックスのショートカットモード" _
                         & ControlChars.CrLf & "ショートカットモードへの処理中です。"
+                        Call Friend_Menu_Short_Msg()
 
                 End Select
 
