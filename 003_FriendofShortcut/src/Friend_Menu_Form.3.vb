@@ -30,6 +30,7 @@ Partial Public Class Friend_Menu_Form
                         dtShort_Msg_Width = 400
                         dtShort_Msg = "*W インデックスのショートカットモード" & vbCrLf &
                                           "ショートカットモードへの切替中です。"
+                        Call Friend_Menu_Short_Msg()
                         Exit Sub
                     Case "O"c ' Short Cut Mode in
 
@@ -77,6 +78,7 @@ Partial Public Class Friend_Menu_Form
                         dtShort_Msg_Width = 400
                         dtShort_Msg = "*W インデックスのショートカットモード" & vbCrLf &
                                           "ショートカットモードへの処理中です。"
+                        Call Friend_Menu_Short_Msg()
                         Exit Sub
                 End Select
 
@@ -136,6 +138,7 @@ Partial Public Class Friend_Menu_Form
                             dtShort_Msg_Width = 350
                             dtShort_Msg = "*W インデックスのショートカットモード" & vbCrLf &
                                           "実行できないインデックスです。"
+                            Call Friend_Menu_Short_Msg()
                         End If
                 End Select
         End Select
@@ -159,6 +162,7 @@ Partial Public Class Friend_Menu_Form
                 Case 2
                     dtIndex_Form_002_Mode = dtMenu_Form_Control_Reqest
                     Call My.Forms.Friend_Index_002_Form.Friend_Index_002_Control()
+                    Exit Sub
                 Case 3
                     dtIndex_Form_003_Mode = dtMenu_Form_Control_Reqest
                     Call My.Forms.Friend_Index_003_Form.Friend_Index_003_Control()
@@ -230,6 +234,7 @@ Partial Public Class Friend_Menu_Form
                 Case 20
                     dtIndex_Form_020_Mode = dtMenu_Form_Control_Reqest
                     Call My.Forms.Friend_Index_020_Form.Friend_Index_020_Control()
+                    Exit Sub
                 Case 21
                     dtIndex_Form_021_Mode = dtMenu_Form_Control_Reqest
                     Call My.Forms.Friend_Index_021_Form.Friend_Index_021_Control()
@@ -237,6 +242,7 @@ Partial Public Class Friend_Menu_Form
                 Case 22
                     dtIndex_Form_022_Mode = dtMenu_Form_Control_Reqest
                     Call My.Forms.Friend_Index_022_Form.Friend_Index_022_Control()
+                    Exit Sub
                 Case 23
                     dtIndex_Form_023_Mode = dtMenu_Form_Control_Reqest
                     Call My.Forms.Friend_Index_023_Form.Friend_Index_023_Control()
@@ -276,6 +282,7 @@ Partial Public Class Friend_Menu_Form
                 Case 32
                     dtIndex_Form_032_Mode = dtMenu_Form_Control_Reqest
                     Call My.Forms.Friend_Index_032_Form.Friend_Index_032_Control()
+                    Exit Sub
                 Case 33
                     dtIndex_Form_033_Mode = dtMenu_Form_Control_Reqest
                     Call My.Forms.Friend_Index_033_Form.Friend_Index_033_Control()
