@@ -122,6 +122,7 @@ Partial Public Class Friend_Menu_Form
         dtShort_Msg_Left = Me.Left + Me.Width
         dtShort_Msg_Width = 400
         dtShort_Msg = "*I ドロップ情報のインデックス登録が完了しました。"
+        Friend_Menu_Short_Msg()
 
         '-----------------------------
         '　●メニューフォームに移行
