@@ -9,7 +9,6 @@ Partial Public Class Friend_Menu_Form
     Private Sub Friend_Index_Close_Timer_Tick(sender As Object, e As EventArgs) Handles Friend_Index_Close_Timer.Tick
         ' Stop the timer so it fires once per request. Each wait path below turns it back on.
         Friend_Index_Close_Timer.Enabled = False
-        Friend_Index_Close_Timer.Dispose()
         ' When option 11 is 1, the whole menu form is shut rather than only its list.
         Select Case dtOption_Select_11
             Case 1 '終了処理
@@ -60,6 +59,7 @@ Partial Public Class Friend_Menu_Form
                     Else
                         dfMenu_Form_Index_Close_Check_Count = dfMenu_Form_Index_Close_Check_Count + 1
                     End If
+                    dtMenu_Index_Check_Entry = dtMenu_Index_Check_Entry + 1
                 Next dtMenu_Index_Loop_Entry
                 If dfMenu_Form_Index_Close_Check_Count > 0 Then
                     Me.Friend_Index_Close_Timer.Interval = dtOption_Select_43 * 1000
