@@ -108,15 +108,15 @@ Module Friend_Module_Access_History
         dtHistory_File_Status = "N"
         dtHistory_Use_Entry = 0
 
+        ' The master path is set only here. Both the master read and the master save depend on
+        ' this check having run first.
+        dcProgram_History_Master_Path = dcProgram_History_File_Dir & "\" & dcProgram_History_Master_File
         If Not System.IO.Directory.Exists(dcProgram_History_File_Dir) Then
             ' With a new, empty folder there is no master to read, so the status stays "N".
             My.Computer.FileSystem.CreateDirectory(dcProgram_History_File_Dir)
             Exit Sub
         End If
 
-        ' The master path is set only here. Both the master read and the master save depend on
-        ' this check having run first.
-        dcProgram_History_Master_Path = dcProgram_History_File_Dir & "\" & dcProgram_History_Master_File
         If System.IO.File.Exists(dcProgram_History_Master_Path) Then
 
             dtHistory_File_Status = "A"
