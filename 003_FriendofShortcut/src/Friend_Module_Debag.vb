@@ -247,53 +247,53 @@ Module Friend_Module_Debag
             ' Every entry yields six log lines with the same "Ix-Entry (n)" label, so lines
             ' belonging to one entry can be grouped by that label.
             dcLog_Data = "Ix-Entry (" & dtIndex(dcLog_Index_Entry).Entry & ")"
-            dcLog_Data_Sub = "Top (" & dtIndex(dtControl_Debag_Entry).Top & ")" _
-                           & " Left (" & dtIndex(dtControl_Debag_Entry).Left & ")" _
-                           & " B-Width (" & dtIndex(dtControl_Debag_Entry).Button_Width & ")" _
-                           & " Width (" & dtIndex(dtControl_Debag_Entry).Width & ")" _
-                           & " Mode (" & dtIndex(dtControl_Debag_Entry).Mode & ")" _
-                           & " Check (" & dtIndex(dtControl_Debag_Entry).Check & ")" _
-                           & " Ix-Type (" & dtIndex(dtControl_Debag_Entry).Index_Type & ")" _
-                           & " Status (" & dtIndex(dtControl_Debag_Entry).Status & ")" _
-                           & " ID (" & dtIndex(dtControl_Debag_Entry).ID & ")" _
-                           & " T-Count (" & dtIndex(dtControl_Debag_Entry).Text_Count & ")" _
-                           & " Li-Mode (" & dtIndex(dtControl_Debag_Entry).Line_Mode & ")"
+            dcLog_Data_Sub = "Top (" & dtIndex(dcLog_Index_Entry).Top & ")" _
+                           & " Left (" & dtIndex(dcLog_Index_Entry).Left & ")" _
+                           & " B-Width (" & dtIndex(dcLog_Index_Entry).Button_Width & ")" _
+                           & " Width (" & dtIndex(dcLog_Index_Entry).Width & ")" _
+                           & " Mode (" & dtIndex(dcLog_Index_Entry).Mode & ")" _
+                           & " Check (" & dtIndex(dcLog_Index_Entry).Check & ")" _
+                           & " Ix-Type (" & dtIndex(dcLog_Index_Entry).Index_Type & ")" _
+                           & " Status (" & dtIndex(dcLog_Index_Entry).Status & ")" _
+                           & " ID (" & dtIndex(dcLog_Index_Entry).ID & ")" _
+                           & " T-Count (" & dtIndex(dcLog_Index_Entry).Text_Count & ")" _
+                           & " Li-Mode (" & dtIndex(dcLog_Index_Entry).Line_Mode & ")"
 
             Call Friend_Module_Log_Sub_Debugi_Data()
 
             dcLog_Data = "Ix-Entry (" & dtIndex(dcLog_Index_Entry).Entry & ")"
-            dcLog_Data_Sub = "F-Name (" & dtIndex(dtControl_Debag_Entry).File_Name & ")" _
-                           & " F-Kaku (" & dtIndex(dtControl_Debag_Entry).File_Kaku & ")" _
-                           & " Size (" & dtIndex(dtControl_Debag_Entry).Size & ")" _
-                           & " UP_Date (" & dtIndex(dtControl_Debag_Entry).Access_Date & ")" _
-                           & " Im-ID (" & dtIndex(dtControl_Debag_Entry).Image_ID & ")" _
-                           & " Im-Number (" & dtIndex(dtControl_Debag_Entry).Image_Number & ")" _
-                           & " Line-Com (" & dtIndex(dtControl_Debag_Entry).Comment_Line & ")" _
-                           & " Line-Fuka (" & dtIndex(dtControl_Debag_Entry).Fuka_Line & ")"
+            dcLog_Data_Sub = "F-Name (" & dtIndex(dcLog_Index_Entry).File_Name & ")" _
+                           & " F-Kaku (" & dtIndex(dcLog_Index_Entry).File_Kaku & ")" _
+                           & " Size (" & dtIndex(dcLog_Index_Entry).Size & ")" _
+                           & " UP_Date (" & dtIndex(dcLog_Index_Entry).Access_Date & ")" _
+                           & " Im-ID (" & dtIndex(dcLog_Index_Entry).Image_ID & ")" _
+                           & " Im-Number (" & dtIndex(dcLog_Index_Entry).Image_Number & ")" _
+                           & " Line-Com (" & dtIndex(dcLog_Index_Entry).Comment_Line & ")" _
+                           & " Line-Fuka (" & dtIndex(dcLog_Index_Entry).Fuka_Line & ")"
             Call Friend_Module_Log_Sub_Debugi_Data()
 
             dcLog_Data = "Ix-Entry (" & dtIndex(dcLog_Index_Entry).Entry & ")"
-            dcLog_Data_Sub = "Color_Mode (" & dtIndex(dtControl_Debag_Entry).Color_Mode & ")" _
-                           & " B_No (" & dtIndex(dtControl_Debag_Entry).Color_B_No & ")" _
-                           & " F_No (" & dtIndex(dtControl_Debag_Entry).Color_F_No & ")" _
+            dcLog_Data_Sub = "Color_Mode (" & dtIndex(dcLog_Index_Entry).Color_Mode & ")" _
+                           & " B_No (" & dtIndex(dcLog_Index_Entry).Color_B_No & ")" _
+                           & " F_No (" & dtIndex(dcLog_Index_Entry).Color_F_No & ")" _
                            & " "
             Call Friend_Module_Log_Sub_Debugi_Data()
 
             dcLog_Data = "Ix-Entry (" & dtIndex(dcLog_Index_Entry).Entry & ")"
             ' The path is wrapped in square brackets so leading or trailing spaces stay visible in
             ' the log.
-            dcLog_Data_Sub = "Path [" & dtIndex(dtControl_Debag_Entry).Path & "])" _
+            dcLog_Data_Sub = "Path [" & dtIndex(dcLog_Index_Entry).Path & "])" _
                            & " "
             Call Friend_Module_Log_Sub_Debugi_Data()
 
             dcLog_Data = "Ix-Entry (" & dtIndex(dcLog_Index_Entry).Entry & ")"
-            dcLog_Data_Sub = "Dir  [" & dtIndex(dtControl_Debag_Entry).Dir & "]" _
-                           & " F-Name [" & dtIndex(dtControl_Debag_Entry).File_Name & "]" _
+            dcLog_Data_Sub = "Dir  [" & dtIndex(dcLog_Index_Entry).Dir & "]" _
+                           & " F-Name [" & dtIndex(dcLog_Index_Entry).File_Name & "]" _
                            & " "
             Call Friend_Module_Log_Sub_Debugi_Data()
 
             dcLog_Data = "Ix-Entry (" & dtIndex(dcLog_Index_Entry).Entry & ")"
-            dcLog_Data_Sub = "Name [" & dtIndex(dtControl_Debag_Entry).Name & "] " _
+            dcLog_Data_Sub = "Name [" & dtIndex(dcLog_Index_Entry).Name & "] " _
                            & " "
             Call Friend_Module_Log_Sub_Debugi_Data()
             ' The counter is a module-level variable, not a local. Other code that reads
