@@ -147,8 +147,10 @@ line_exit:
                 Select Case dtProcess_Edit.Status
                     Case "E"
                         dtProcess_Proc(dtProcess_Proc_Entry - 1).Ended_Time = dtProcess_Edit.Ended_Time
+                        dtProcess_Proc(dtProcess_Proc_Entry - 1).Start_Time = Nothing
                     Case "S"
                         dtProcess_Proc(dtProcess_Proc_Entry - 1).Start_Time = dtProcess_Edit.Start_Time
+                        dtProcess_Proc(dtProcess_Proc_Entry - 1).Ended_Time = Nothing
                         Exit Select
                 End Select
             End If
