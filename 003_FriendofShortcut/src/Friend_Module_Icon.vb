@@ -108,12 +108,14 @@ Module Friend_Module_Icon
                     dtImage(dtImage_Last_Entry - 1).Entry = dtIcon_Image_Entry
                     dtImage(dtImage_Last_Entry - 1).Name = dtIcon_Image(dtIcon_Image_Entry - 1).File_Name
                     Dim_File_Temp = dtIcon_Image(dtIcon_Image_Entry - 1).Path
-                    Friend_Main_Form.Friend_Image_ImageList.Images.Add(Image.FromFile(Dim_File_Temp))
+                    Using Dim_Load_Image As Image = Image.FromFile(Dim_File_Temp)
+                        Friend_Main_Form.Friend_Image_ImageList.Images.Add(New Bitmap(Dim_Load_Image))
+                    End Using
                 Else
                     Friend_Main_Form.Friend_Image_ImageList.Images.Add(dtIcon_Image(dtIcon_Image_Entry - 1).File_Name, Friend_Main_Form.Friend_Control_ImageList.Images.Item(6))
                 End If
             Next
-            For dtIcon_Image_Entry = 1 To dtImage_Last_Entry
+            For dtIcon_Image_Entry = 1 To dtIcon_Image_Last_Entry
                 dtImage(dtIcon_Image_Entry - 1).Image = Friend_Main_Form.Friend_Image_ImageList.Images.Item(dtIcon_Image_Entry - 1)
             Next
         Else
