@@ -209,6 +209,7 @@ Module Friend_Module_Index_Access
                     End If
 
                 Next
+                dtIndex_Windows_Last_Entry = dtWindows_List_Entry
 
         End Select
 
