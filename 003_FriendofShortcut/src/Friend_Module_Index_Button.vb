@@ -292,14 +292,13 @@ Module Friend_Module_Index_Button
             dtText_Count_B_LEN = Len(dtButton_Text_Left) - 3
             dtText_Count_LB_B = dtButton_Text_ORG_Len - dtText_Count_B_LEN
             dtButton_Text_Right = Right(dtButton_Text_ORG, dtText_Count_LB_B)
-            ' ORG_Len is reused as the prefix length, which caps the tail below at that many
-            ' characters.
-            dtButton_Text_ORG_Len = Len(dtButton_Text_CAT)
+            ' ORG_Len is reused as the remainder length, so the tail below may take all of it.
+            dtButton_Text_ORG_Len = Len(dtButton_Text_Right)
 
             dtButton_Text_ORG_LenB = System.Text.Encoding.GetEncoding("shift-jis").GetByteCount(dtButton_Text_Right)
             ' A remainder wider than Count keeps only its last characters, without dots. With
             ' Count 10 and "ＡＢＣＤＥＦＧＨＩＪＫＬ", Left becomes "ＡＢＣ･･･" and the remainder "ＤＥＦＧＨＩＪＫＬ" is
-            ' 18 bytes. Right becomes "ＪＫＬ", so "ＤＥＦＧＨＩ" appears on neither line.
+            ' 18 bytes. Right becomes "ＨＩＪＫＬ", so "ＤＥＦＧ" appears on neither line.
             If dtButton_Text_ORG_LenB > dtButton_Text_Count Then
 
                 dtText_Count_LB_B = dtButton_Text_Count
@@ -324,7 +323,7 @@ Module Friend_Module_Index_Button
     '■処理概要：ボタン及びラベルの表示文字数からテキスト作成
     Private Sub Friend_Module_Index_Sub_Button_Text_Edit_Sub_Left20_Right()
 
-        ' Keeps a fixed head of 20 characters plus "･･･" and fills the remaining byte budget with
+        ' Keeps a head of up to 20 characters plus "･･･" and fills the remaining byte budget with
         ' the end of the text.
         dtButton_Text_Left = ""
         dtButton_Text_Right = ""
@@ -339,17 +338,22 @@ Module Friend_Module_Index_Button
 
             Dim dtText_Count_LB_B As Integer
             dtText_Count_LB_A = dtButton_Text_Count
-            ' The head is always 20 characters, or all of a shorter text. It is not measured
-            ' against Count before it is taken.
-            dtButton_Text_Left = Left(dtButton_Text_ORG, 20) & "･･･"
+            ' The head is at most 20 characters and is cut so that it and "･･･" fit in Count.
+            For I = Math.Min(20, dtButton_Text_ORG_Len) To 0 Step -1
+                dtButton_Text_CAT = Left(dtButton_Text_ORG, I)
+                If dtText_Count_LB_A - 3 >= System.Text.Encoding.GetEncoding("shift-jis").GetByteCount(dtButton_Text_CAT) Then
+                    Exit For
+                End If
+            Next
+            dtButton_Text_Left = dtButton_Text_CAT & "･･･"
             Dim dtText_Count_B_LEN As Integer
             dtText_Count_B_LEN = System.Text.Encoding.GetEncoding("shift-jis").GetByteCount(dtButton_Text_Left)
             ' With Count 30 and 40 ASCII characters, the head is 23 bytes, so the last 7
             ' characters are appended for 30 bytes in total. When the head alone reaches Count,
-            ' the budget is zero or negative. The loop then runs down to I = 1 and the last
-            ' character is still appended.
+            ' the budget is zero or negative. The loop then runs down to I = 0 and nothing
+            ' is appended.
             dtText_Count_LB_B = dtButton_Text_Count - dtText_Count_B_LEN
-            For I = dtButton_Text_ORG_Len To 1 Step -1
+            For I = dtButton_Text_ORG_Len To 0 Step -1
                 dtButton_Text_Right = Right(dtButton_Text_ORG, I)
                 Dim J As Integer
                 J = System.Text.Encoding.GetEncoding("shift-jis").GetByteCount(dtButton_Text_Right)
@@ -416,9 +420,8 @@ Module Friend_Module_Index_Button
     '■処理概要：テキストから文字数
     Public Sub Friend_Module_Index_Sub_Text_Widt_Text_Sub_Left25_Right()
 
-        ' Same as the 20-character version but with a 25-character head. For ASCII text the head
-        ' plus dots takes 28 bytes, so a Count at or below that leaves room only for the last
-        ' character.
+        ' Same as the 20-character version but with a head of up to 25 characters. The head is
+        ' cut so that it and the dots fit in Count, and the tail takes whatever budget remains.
         dtButton_Text_Left = ""
         dtButton_Text_Right = ""
         dtButton_Text_CAT = ""
@@ -432,11 +435,17 @@ Module Friend_Module_Index_Button
 
             Dim dtText_Count_LB_B As Integer
             dtText_Count_LB_A = dtButton_Text_Count
-            dtButton_Text_Left = Left(dtButton_Text_ORG, 25) & "･･･"
+            For I = Math.Min(25, dtButton_Text_ORG_Len) To 0 Step -1
+                dtButton_Text_CAT = Left(dtButton_Text_ORG, I)
+                If dtText_Count_LB_A - 3 >= System.Text.Encoding.GetEncoding("shift-jis").GetByteCount(dtButton_Text_CAT) Then
+                    Exit For
+                End If
+            Next
+            dtButton_Text_Left = dtButton_Text_CAT & "･･･"
             Dim dtText_Count_B_LEN As Integer
             dtText_Count_B_LEN = System.Text.Encoding.GetEncoding("shift-jis").GetByteCount(dtButton_Text_Left)
             dtText_Count_LB_B = dtButton_Text_Count - dtText_Count_B_LEN
-            For I = dtButton_Text_ORG_Len To 1 Step -1
+            For I = dtButton_Text_ORG_Len To 0 Step -1
                 dtButton_Text_Right = Right(dtButton_Text_ORG, I)
                 Dim J As Integer
                 J = System.Text.Encoding.GetEncoding("shift-jis").GetByteCount(dtButton_Text_Right)
