@@ -302,9 +302,9 @@ Module Friend_Module_Param
             ' Left ORG 文字数　からＭｆｒ３　をチェックする
 
             dtButton_Text_Right = Right(dtButton_Text_ORG, dtButton_Text_Check_Running_Right)
-            ' From here ORG_Len holds the kept prefix length, so the tail search below keeps at
-            ' most that many characters of the remainder.
-            dtButton_Text_ORG_Len = Len(dtButton_Text_CAT)
+            ' From here ORG_Len holds the remainder length, so the tail search below may keep all
+            ' of it.
+            dtButton_Text_ORG_Len = Len(dtButton_Text_Right)
             dtButton_Text_ORG_LenB = System.Text.Encoding.GetEncoding("shift-jis").GetByteCount(dtButton_Text_Right)
             ' The right part has no dots, so its byte limit is the full Text_Count.
             If dtButton_Text_ORG_LenB > dtButton_Text_Count Then
@@ -356,10 +356,14 @@ Module Friend_Module_Param
             dtButton_Text_Left = Left(dtButton_Text_ORG, 20) + "･･･"
             ' The tail budget is Text_Count minus the bytes of the first 20 characters plus "･･･".
             ' Example: Text_Count 30 and a 40-character ASCII name give 23 bytes here. That leaves
-            ' 7, so the last 7 characters are added for 30 bytes in all. If the budget is zero or
-            ' less, the loop ends with only the last character kept.
+            ' 7, so the last 7 characters are added for 30 bytes in all. If the head alone is over
+            ' Text_Count, the left-only layout is used instead. If no tail fits, none is added.
             dtButton_Text_Check_Count_Sub_Left = System.Text.Encoding.GetEncoding("shift-jis").GetByteCount(dtButton_Text_Left)
             dtButton_Text_Check_Count_Sub_Left = dtButton_Text_Count - dtButton_Text_Check_Count_Sub_Left
+            If dtButton_Text_Check_Count_Sub_Left < 0 Then
+                Call Friend_Module_Index_Sub_Button_Text_Check_Sub_Left()
+                Exit Sub
+            End If
 
             ' Left ORG 文字数　からＭｆｒ３　をチェックする
             For dtButton_Text_Check_Running = dtButton_Text_ORG_Len To 1 Step -1
@@ -369,6 +373,9 @@ Module Friend_Module_Param
                     Exit For
                 End If
             Next
+            If dtButton_Text_Check_Count_Sub_Left < dtButton_Text_Check_Count_Right Then
+                dtButton_Text_Right = ""
+            End If
 
 
             ' Head, dots and tail are returned together in dtButton_Text_Left. dtButton_Text_Right
