@@ -6,8 +6,8 @@ Module Friend_Module_Watcher_Directory
         Call Friend_Module_Watcher_Directory_Check()
 
         ' Handles one file per pass and stops when a scan finds the folder empty, or when the file
-        ' just handled stays (a .Msg, or an .Add_Index left for the menu to add), as the next scan
-        ' would pick it again.
+        ' just handled stays (an .Add_Index left for the menu to add), as the next scan would pick
+        ' it again.
         Do
             '■ファイル名
             Call Friend_Module_Watcher_Directory_Read()
@@ -82,6 +82,7 @@ Module Friend_Module_Watcher_Directory
                     dcProgram_Add_File_Mode = "Copy"
 
                 Case ".Msg"
+                    My.Computer.FileSystem.DeleteFile(dtWatcher_Proc_Path)
 
                 Case ".Start"
                     '開始コードを処理へ渡す
