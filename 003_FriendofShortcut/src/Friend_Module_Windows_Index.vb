@@ -266,7 +266,7 @@ Module Friend_Module_Windows_Index
                                 ' reads nothing from this entry directly.
                                 dtParg_Icon_Name = dtIndex_Windows(dtIndex_Windows_Last_Entry - 1).File_Name
                                 dtParg_Icon_Kaku = dtIndex_Windows(dtIndex_Windows_Last_Entry - 1).File_Kaku
-                                dtParg_Icon_ID = dtIndex_Mast(dtIndex_Windows_Last_Entry - 1).ID
+                                dtParg_Icon_ID = dtIndex_Windows(dtIndex_Windows_Last_Entry - 1).ID
 
                                 Friend_Module_Prog_Icon_Search()
 
