@@ -66,6 +66,7 @@ Module Friend_Module_log
                     End If
             End Select
         End If
+        myProcess.Dispose()
     End Sub
     Sub Friend_Module_Log_Sub_Rireki_Data_Output()
         Dim strDATA As String
