@@ -105,6 +105,10 @@ Public Class Friend_Option_Color_Sub_Form
         dtColor_Form_Output_Font_Color_G = dtColor_Form_Input_Font_Color_G
         dtColor_Form_Output_Font_Color_B = dtColor_Form_Input_Font_Color_B
         dtColor_Form_Output_Font_Color_A = dtColor_Form_Input_Font_Color_A
+        '-- <<<一時変数>>>に保持する選択背景色ステータス 選択なし
+        dtColor_Form_Select_Back_Color_Status = 0
+        '-- <<<一時変数>>>に保持する選択フォント色ステータス 選択なし
+        dtColor_Form_Select_Font_Color_Status = 0
 
         '-- ＜カラーイメージ＞背景色とフォント色に出力値セット
         Friend_Color_Control_Button.BackColor = dtColor_Form_Output_Back_Color
@@ -527,7 +531,7 @@ Public Class Friend_Option_Color_Sub_Form
                             dtColor_Form_Output_Back_Color_No = dtColor_Form_Input_Back_Color_No
                             dtColor_Form_Output_Back_Color_Name = dtColor_Form_Input_Back_Color_Name
                         Else
-                            dtColor_Form_Output_Back_Color_No = dtColor_Form_Input_Back_Color_R
+                            dtColor_Form_Output_Back_Color_No = dtColor_Form_Output_Back_Color_R
                             dtColor_Form_Output_Back_Color_Name = "999 ETC"
                         End If
                     Case 1
@@ -538,7 +542,7 @@ Public Class Friend_Option_Color_Sub_Form
                             dtColor_Form_Output_Back_Color_No = dtColor_Form_Select_Back_Color_No
                             dtColor_Form_Output_Back_Color_Name = dtColor_Form_Select_Back_Color_Name
                         Else
-                            dtColor_Form_Output_Back_Color_No = dtColor_Form_Select_Back_Color_R
+                            dtColor_Form_Output_Back_Color_No = dtColor_Form_Output_Back_Color_R
                             dtColor_Form_Output_Back_Color_Name = "999 ETC"
                         End If
                 End Select
