@@ -24,7 +24,7 @@ Partial Public Class Friend_Option_Form
                 Friend_Option_Index_2_Panel.Top = Friend_Option_Index_2_Panel_Close_Top
                 Friend_Option_Index_2_Panel.Left = Friend_Option_Index_2_Panel_Close_Left
                 Friend_Option_Unused_Panel.Top = Friend_Option_Unused_Panel_Close_Top
-                Friend_Option_Unused_Panel.Left = Friend_Option_Unused_Panel_Close_Top
+                Friend_Option_Unused_Panel.Left = Friend_Option_Unused_Panel_Close_Left
                 Friend_Option_Menu_Button.Enabled = False
                 Friend_Option_Index_1_Button.Enabled = True
                 Friend_Option_Index_2_Button.Enabled = True
@@ -40,7 +40,7 @@ Partial Public Class Friend_Option_Form
                 Friend_Option_Index_2_Panel.Top = Friend_Option_Index_2_Panel_Close_Top
                 Friend_Option_Index_2_Panel.Left = Friend_Option_Index_2_Panel_Close_Left
                 Friend_Option_Unused_Panel.Top = Friend_Option_Unused_Panel_Close_Top
-                Friend_Option_Unused_Panel.Left = Friend_Option_Unused_Panel_Close_Top
+                Friend_Option_Unused_Panel.Left = Friend_Option_Unused_Panel_Close_Left
                 Friend_Option_Menu_Button.Enabled = True
                 Friend_Option_Index_1_Button.Enabled = False
                 Friend_Option_Index_2_Button.Enabled = True
@@ -56,7 +56,7 @@ Partial Public Class Friend_Option_Form
                 Friend_Option_Index_2_Panel.Top = Folder_Option_Pannel_Open_Top
                 Friend_Option_Index_2_Panel.Left = Folder_Option_Pannel_Open_Left
                 Friend_Option_Unused_Panel.Top = Friend_Option_Unused_Panel_Close_Top
-                Friend_Option_Unused_Panel.Left = Friend_Option_Unused_Panel_Close_Top
+                Friend_Option_Unused_Panel.Left = Friend_Option_Unused_Panel_Close_Left
                 Friend_Option_Menu_Button.Enabled = True
                 Friend_Option_Index_1_Button.Enabled = True
                 Friend_Option_Index_2_Button.Enabled = False
@@ -515,7 +515,7 @@ Partial Public Class Friend_Option_Form
     Private Sub Friend_Unused_Index_Size_X_RadioButton_CheckedChanged(sender As Object, e As EventArgs) Handles Friend_Unused_Index_Size_X_RadioButton.CheckedChanged
 
         If Friend_Unused_Index_Size_X_RadioButton.Checked Then
-            dtIndex_Not_Use.Index_Type = "L"c
+            dtIndex_Not_Use.Index_Type = "X"c
 
             Select Case dtOption_Select_25
 
