@@ -88,7 +88,7 @@ Partial Public Class Friend_Option_Form
         If Friend_Unused_Index_Color_RadioButton_Maroon.Checked = True Then
             dtIndex_Not_Use.Index_Color_No = 5
             dtOption_Non_Use_Color_No = 5
-            dtIndex_Not_Use.Index_Color = Color.Gray
+            dtIndex_Not_Use.Index_Color = Color.Maroon
             Friend_Unused_Index_Button.BackColor = dtIndex_Not_Use.Index_Color
         End If
     End Sub
@@ -388,7 +388,6 @@ Partial Public Class Friend_Option_Form
     ''' </summary>
     Private Sub Friend_Menu_Option_Close_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Menu_Option_Close_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         ' The stored name is a literal that identifies this control to whatever reads
         ' dtTool_Mouse_Select. Renaming the handler does not change it.
         dtTool_Mouse_Select = "Friend_Menu_Option_Close_Button_MouseHover"
@@ -402,7 +401,6 @@ Partial Public Class Friend_Option_Form
     ''' </summary>
     Private Sub Friend_Option_Menu_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Option_Menu_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Option_Menu_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -410,7 +408,6 @@ Partial Public Class Friend_Option_Form
 
     Private Sub Friend_Option_Index_1_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Option_Index_1_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Option_Index_1_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -418,7 +415,6 @@ Partial Public Class Friend_Option_Form
 
     Private Sub Friend_Option_Index_2_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Option_Index_2_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Option_Index_2_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -426,7 +422,6 @@ Partial Public Class Friend_Option_Form
 
     Private Sub Friend_Option_Unused_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Option_Unused_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Option_Unused_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -438,7 +433,6 @@ Partial Public Class Friend_Option_Form
     ''' </summary>
     Private Sub Friend_Option_GroupBox_Menu_Atach_MouseHover(sender As Object, e As EventArgs) Handles Friend_Option_GroupBox_Menu_Atach.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Option_GroupBox_Menu_Atach_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -446,7 +440,6 @@ Partial Public Class Friend_Option_Form
 
     Private Sub Friend_Option_GroupBox_Menu_Disply_MouseHover(sender As Object, e As EventArgs) Handles Friend_Option_GroupBox_Menu_Disply.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Option_GroupBox_Menu_Disply_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -454,7 +447,6 @@ Partial Public Class Friend_Option_Form
 
     Private Sub Friend_Option_GroupBox_Menu_Timer_MouseHover(sender As Object, e As EventArgs) Handles Friend_Option_GroupBox_Menu_Timer.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Option_GroupBox_Menu_Timer_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -462,7 +454,6 @@ Partial Public Class Friend_Option_Form
 
     Private Sub Friend_Option_GroupBox_Menu_Msg_MouseHover(sender As Object, e As EventArgs) Handles Friend_Option_GroupBox_Menu_Msg.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Option_GroupBox_Menu_Msg_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -470,7 +461,6 @@ Partial Public Class Friend_Option_Form
 
     Private Sub Friend_Option_GroupBox_Menu_Quit_MouseHover(sender As Object, e As EventArgs) Handles Friend_Option_GroupBox_Menu_Quit.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Option_GroupBox_Menu_Quit_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -478,7 +468,6 @@ Partial Public Class Friend_Option_Form
 
     Private Sub Friend_Option_GroupBox_Index_1_Page_Mode_MouseHover(sender As Object, e As EventArgs) Handles Friend_Option_GroupBox_Index_1_Page_Mode.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Option_GroupBox_Index_1_Page_Mode_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -486,7 +475,6 @@ Partial Public Class Friend_Option_Form
 
     Private Sub Friend_Option_GroupBox_Index_1_Filer_Mode_MouseHover(sender As Object, e As EventArgs) Handles Friend_Option_GroupBox_Index_1_Filer_Mode.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Option_GroupBox_Index_1_Filer_Mode_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -494,7 +482,6 @@ Partial Public Class Friend_Option_Form
 
     Private Sub Friend_Option_GroupBox_Index_1_Windows_MouseHover(sender As Object, e As EventArgs) Handles Friend_Option_GroupBox_Index_1_Windows.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Option_GroupBox_Index_1_Windows_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -502,7 +489,6 @@ Partial Public Class Friend_Option_Form
 
     Private Sub Friend_Option_GroupBox_Index_1_History_MouseHover(sender As Object, e As EventArgs) Handles Friend_Option_GroupBox_Index_1_History.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Option_GroupBox_Index_1_History_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -510,7 +496,6 @@ Partial Public Class Friend_Option_Form
 
     Private Sub Friend_Option_GroupBox_Index_2_Index_Timer_MouseHover(sender As Object, e As EventArgs) Handles Friend_Option_GroupBox_Index_2_Index_Timer.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Option_GroupBox_Index_2_Index_Timer_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -518,7 +503,6 @@ Partial Public Class Friend_Option_Form
 
     Private Sub Friend_Option_GroupBox_Index_2_Index_Mode_MouseHover(sender As Object, e As EventArgs) Handles Friend_Option_GroupBox_Index_2_Index_Mode.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Option_GroupBox_Index_2_Index_Mode_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -526,7 +510,6 @@ Partial Public Class Friend_Option_Form
 
     Private Sub Friend_Option_GroupBox_Index_2_H_Size_MouseHover(sender As Object, e As EventArgs) Handles Friend_Option_GroupBox_Index_2_H_Size.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Option_GroupBox_Index_2_H_Size_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
