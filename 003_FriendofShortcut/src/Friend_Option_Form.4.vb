@@ -12,7 +12,6 @@ Partial Public Class Friend_Option_Form
         ' one option to another postpones the help text instead of letting the earlier countdown
         ' run out.
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         ' The key is this handler's own name, which keeps it distinct for each control; renaming
         ' the handler does not change this string, so the old key stays.
         dtTool_Mouse_Select = "Friend_Option_GroupBox_Index_2_W_Size_MouseHover"
@@ -24,7 +23,6 @@ Partial Public Class Friend_Option_Form
 
     Private Sub Friend_Option_GroupBox_Index_2_ALL_Update_MouseHover(sender As Object, e As EventArgs) Handles Friend_Option_GroupBox_Index_2_ALL_Update.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Option_GroupBox_Index_2_ALL_Update_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -32,7 +30,6 @@ Partial Public Class Friend_Option_Form
 
     Private Sub Friend_Index_ALL_Update_CheckBox_MouseHover(sender As Object, e As EventArgs) Handles Friend_Index_ALL_Update_CheckBox.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Index_ALL_Update_CheckBox_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -40,7 +37,6 @@ Partial Public Class Friend_Option_Form
 
     Private Sub Friend_Option_GroupBox_Index_2_Font_MouseHover(sender As Object, e As EventArgs) Handles Friend_Option_GroupBox_Index_2_Font.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Option_GroupBox_Index_2_Font_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -48,7 +44,6 @@ Partial Public Class Friend_Option_Form
 
     Private Sub Friend_Option_GroupBox_Unused_Index_Size_MouseHover(sender As Object, e As EventArgs) Handles Friend_Option_GroupBox_Unused_Index_Size.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Option_GroupBox_Unused_Index_Size_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -56,7 +51,6 @@ Partial Public Class Friend_Option_Form
 
     Private Sub Friend_Option_GroupBox_Unused_Index_Mode_MouseHover(sender As Object, e As EventArgs) Handles Friend_Option_GroupBox_Unused_Index_Mode.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Option_GroupBox_Unused_Index_Mode_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -64,7 +58,6 @@ Partial Public Class Friend_Option_Form
 
     Private Sub Friend_Option_GroupBox_Unused_Index_Text_MouseHover(sender As Object, e As EventArgs) Handles Friend_Option_GroupBox_Unused_Index_Text.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Option_GroupBox_Unused_Index_Text_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -72,7 +65,6 @@ Partial Public Class Friend_Option_Form
 
     Private Sub Friend_Option_GroupBox_Unused_Index_Color_MouseHover(sender As Object, e As EventArgs) Handles Friend_Option_GroupBox_Unused_Index_Color.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Option_GroupBox_Unused_Index_Color_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -80,7 +72,6 @@ Partial Public Class Friend_Option_Form
 
     Private Sub Friend_Option_GroupBox_Unused_Index_Icon_MouseHover(sender As Object, e As EventArgs) Handles Friend_Option_GroupBox_Unused_Index_Icon.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Option_GroupBox_Unused_Index_Icon_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -88,7 +79,6 @@ Partial Public Class Friend_Option_Form
 
     Private Sub Friend_Option_GroupBox_Unused_Index_Image_MouseHover(sender As Object, e As EventArgs) Handles Friend_Option_GroupBox_Unused_Index_Image.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Option_GroupBox_Unused_Index_Image_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
