@@ -10,10 +10,9 @@ Partial Public Class Friend_Option_Form
     ''' dtTool_Mouse_Select, but only if the pointer has not moved during two 300 ms checks.
     ''' </summary>
     Private Sub Friend_Tool_Msg_Timer_Tick(sender As Object, e As EventArgs) Handles Friend_Tool_Msg_Timer.Tick
-        ' The timer is stopped and disposed before any other work, so this handler runs at
+        ' The timer is stopped before any other work, so this handler runs at
         ' most once for each time the timer is armed.
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
 
         dtTool_Mouse_Point = New Point(Cursor.Position.X, Cursor.Position.Y)
         ' Tick runs on the UI thread, so the form handles no input or painting during each 300
@@ -253,7 +252,7 @@ Partial Public Class Friend_Option_Form
 
                         dtTool_Msg_Left = CShort(dtTool_Msg_Left + Friend_Option_Index_1_Panel.Left)
                         dtTool_Msg_Left = CShort(dtTool_Msg_Left + Friend_Option_GroupBox_Index_1.Left)
-                        dtTool_Msg_Left = CShort(dtTool_Msg_Left + Friend_Option_GroupBox_Index_1_Windows.Left + 250)
+                        dtTool_Msg_Left = CShort(dtTool_Msg_Left + Friend_Option_GroupBox_Index_1_History.Left + 250)
 
                         dtTool_Msg_Width = 400
 
