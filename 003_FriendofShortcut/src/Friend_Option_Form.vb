@@ -481,7 +481,7 @@ Partial Public Class Friend_Option_Form
                         dtIndex_Not_Use.Index_Height = dtOption_Select_84
                 End Select
                 Friend_Unused_Index_Image_Panel.Height = dtIndex_Not_Use.Index_Height
-                dtOption_Nou_Use_Index_Type = 2
+                dtOption_Nou_Use_Index_Type = 3
         End Select
         ' UnusedのButton/Image Width
         Friend_Unused_Index_Size_NumericUpDown.Value = dtIndex_Not_Use.Index_Button_Width
