@@ -20,9 +20,10 @@ Public Class Friend_Page_Form
         ' one.
         dtPage_Return_Page_Entry = dtPage_Call_Form_Page_Entry
         ' Valid calling pages run from 1 to dtPage_Last_Entry. Outside that range, the message
-        ' button's click is raised at once.
+        ' button's click is raised at once and loading stops.
         If Not (dtPage_Call_Form_Page_Entry > 0 And dtPage_Call_Form_Page_Entry <= dtPage_Last_Entry) Then
             Call Friend_Page_Msg_Button.PerformClick()
+            Exit Sub
         End If
 
         ' Any other mode keeps the last and max values left from before.
@@ -687,7 +688,15 @@ Public Class Friend_Page_Form
                 ' Being above 1 therefore means it is at least 6, and it stays at least 1 after
                 ' the step. For example, with window 11-25 and the target moving from 11 to 10,
                 ' the window becomes 6-20.
-                If dtPage_Form_Page_Start_Entry > 1 Then
+                If dtPage_Return_Page_Entry > dtPage_Form_Page_Ended_Entry Then
+                    Do While dtPage_Form_Page_Start_Entry + 15 - 1 < dtPage_Return_Page_Entry
+                        dtPage_Form_Page_Start_Entry += 5
+                    Loop
+                    dtPage_Form_Page_Ended_Entry = dtPage_Form_Page_Start_Entry + 15 - 1
+                    If dtPage_Form_Page_Ended_Entry > dtPage_Form_Page_Last_Entry Then
+                        dtPage_Form_Page_Ended_Entry = dtPage_Form_Page_Last_Entry
+                    End If
+                ElseIf dtPage_Form_Page_Start_Entry > 1 Then
                     dtPage_Form_Page_Start_Entry -= 5
                     ' The window is rebuilt at a full 15 pages and then clamped to the last page.
                     dtPage_Form_Page_Ended_Entry = dtPage_Form_Page_Start_Entry + 15 - 1
@@ -714,7 +723,15 @@ Public Class Friend_Page_Form
             Else
                 ' The window scrolls only while pages remain below it. For example, with window
                 ' 1-15, last page 30 and the target moving from 15 to 16, the window becomes 6-20.
-                If dtPage_Form_Page_Ended_Entry < dtPage_Form_Page_Last_Entry Then
+                If dtPage_Return_Page_Entry < dtPage_Form_Page_Start_Entry Then
+                    Do While dtPage_Form_Page_Start_Entry > dtPage_Return_Page_Entry
+                        dtPage_Form_Page_Start_Entry -= 5
+                    Loop
+                    dtPage_Form_Page_Ended_Entry = dtPage_Form_Page_Start_Entry + 15 - 1
+                    If dtPage_Form_Page_Ended_Entry > dtPage_Form_Page_Last_Entry Then
+                        dtPage_Form_Page_Ended_Entry = dtPage_Form_Page_Last_Entry
+                    End If
+                ElseIf dtPage_Form_Page_Ended_Entry < dtPage_Form_Page_Last_Entry Then
                     dtPage_Form_Page_Start_Entry += 5
                     dtPage_Form_Page_Ended_Entry = dtPage_Form_Page_Start_Entry + 15 - 1
                     If dtPage_Form_Page_Ended_Entry > dtPage_Form_Page_Last_Entry Then
@@ -755,11 +772,13 @@ Public Class Friend_Page_Form
     End Sub
 
     Private Sub Friend_Page_Msg_Button_Click(sender As Object, e As EventArgs) Handles Friend_Page_Msg_Button.Click
-        ' The three return values are written before Close, so the caller can read them after the
-        ' form is gone.
-        dtPage_Return_Index_Start_Entry = dtPage(dtPage_Return_Page_Entry - 1).Start_Entry
-        dtPage_Return_Index_Ended_Entry = dtPage(dtPage_Return_Page_Entry - 1).Ended_Entry
-        dtPage_Return_Index_Make_Entry = dtPage(dtPage_Return_Page_Entry - 1).Use_Entry
+        ' For a valid calling page, the three return values are written before Close, so the
+        ' caller can read them after the form is gone.
+        If dtPage_Call_Form_Page_Entry > 0 And dtPage_Call_Form_Page_Entry <= dtPage_Last_Entry Then
+            dtPage_Return_Index_Start_Entry = dtPage(dtPage_Return_Page_Entry - 1).Start_Entry
+            dtPage_Return_Index_Ended_Entry = dtPage(dtPage_Return_Page_Entry - 1).Ended_Entry
+            dtPage_Return_Index_Make_Entry = dtPage(dtPage_Return_Page_Entry - 1).Use_Entry
+        End If
         Me.Close()
         Me.Dispose()
     End Sub
