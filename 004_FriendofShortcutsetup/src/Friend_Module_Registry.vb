@@ -97,6 +97,8 @@ Module Friend_Module_Registry
     dcProgram_Reg_Master_Key = CStr(lgRegKey.GetValue("dcProgram_Reg_Master_Key", dcProgram_Reg_Master_Key))
     dcProgram_Reg_Setup_Date = CStr(lgRegKey.GetValue("dcProgram_Reg_Setup_Date", dcProgram_Reg_Setup_Date))
 
+    lgRegKey.Close()
+
   End Sub
 
   ''' <summary>
@@ -421,6 +423,8 @@ Module Friend_Module_Registry
     dtOption_Color_Index_Select_Font_G = lgRegKey.GetValue("dtOption_Color_Index_Select_Font_G", Color.MistyRose.G)
     dtOption_Color_Index_Select_Font_B = lgRegKey.GetValue("dtOption_Color_Index_Select_Font_B", Color.MistyRose.B)
     dtOption_Color_Index_Select_Font_A = lgRegKey.GetValue("dtOption_Color_Index_Select_Font_A", Color.MistyRose.A)
+
+    lgRegKey.Close()
 
     End If
 
