@@ -45,9 +45,9 @@ Public Class Friend_Setup_Main_Form
         dfMain_Form_Height = Me.Height
         dtMain_Form_Width = Me.Width
         ' Integer division centres the form in the primary working area. For example, a height of
-        ' 1040 and a form height of 331 give 520 - 165 = 355.
-        dtMain_Form_Top = (dcWindows_Max_Height \ 2) - (dfMain_Form_Height \ 2)
-        dtMain_Form_Left = (dcWindows_Max_Width \ 2) - (dtMain_Form_Width \ 2)
+        ' 1040 and a form height of 331 give 520 - 165 = 355 below the working area top.
+        dtMain_Form_Top = dWork_Area.Top + (dcWindows_Max_Height \ 2) - (dfMain_Form_Height \ 2)
+        dtMain_Form_Left = dWork_Area.Left + (dcWindows_Max_Width \ 2) - (dtMain_Form_Width \ 2)
         Me.Top = dtMain_Form_Top
         Me.Left = dtMain_Form_Left
 
