@@ -269,7 +269,7 @@ Public Class Friend_Index_009_Form
                                     ' Type "D" with Image_ID "P" opens the path with the program
                                     ' stored in dtParg_Icon (1-based Image_Number). Every other
                                     ' Image_ID opens it in Explorer.
-                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Call Friend_Module_History_Data_Update()
                                 Catch ex As Exception

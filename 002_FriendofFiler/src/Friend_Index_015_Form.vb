@@ -277,7 +277,7 @@ Public Class Friend_Index_015_Form
                     Case "P"
                         dtParg_Icon_Entry = dtIndex(pvIndex_Entry - 1).Image_Number
                         Try
-                            Call System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                            Call System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
                             dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                             Call Friend_Module_History_Data_Update()
                         Catch ex As System.Exception

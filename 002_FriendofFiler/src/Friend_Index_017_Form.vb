@@ -334,7 +334,7 @@ Public Class Friend_Index_017_Form
                                 ' its argument. Other image IDs hand the path to Explorer.
                                 dtParg_Icon_Entry = dtIndex(pvIndex_Entry - 1).Image_Number
                                 Try
-                                    System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                    System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Friend_Module_History_Data_Update()
 

@@ -374,7 +374,7 @@ Public Class Friend_Index_024_Form
 
                                 Try
                                     System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path,
-                                                                     dtIndex(pvIndex_Entry - 1).Path)
+                                                                     """" & dtIndex(pvIndex_Entry - 1).Path & """")
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Call Friend_Module_History_Data_Update()
 

@@ -346,7 +346,7 @@ Public Class Friend_Index_033_Form
                                     ' Starts the program found at Image_Number (1-based) in
                                     ' dtParg_Icon, with the entry path as its argument.
                                     Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path,
-                                                  dtIndex(pvIndex_Entry - 1).Path)
+                                                  """" & dtIndex(pvIndex_Entry - 1).Path & """")
 
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Friend_Module_History_Data_Update()

@@ -393,7 +393,7 @@ Public Class Friend_Index_038_Form
                             Try
                                 ' The item's path is opened with the program stored on the icon
                                 ' entry, whose number is 1-based.
-                                Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
 
                                 dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
 

@@ -292,7 +292,7 @@ Public Class Friend_Index_046_Form
                                 Try
                                     ' Starts the program stored for the icon entry and passes the
                                     ' index path as its argument.
-                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
 
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Call Friend_Module_Access_History.Friend_Module_History_Data_Update()
