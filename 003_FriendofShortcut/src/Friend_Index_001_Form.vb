@@ -98,6 +98,7 @@ Public Class Friend_Index_001_Form
                         wAction = dtIndex_Form_Proc_Mode
                         Select Case wAction
                             Case "Menu"
+                                Me.Friend_Index_Button.AllowDrop = False
                                 Select Case dtOption_Select_49
                                     Case 0
                                         dtIndex(ptIndex_Entry - 1).Mode = "O"
@@ -177,6 +178,8 @@ Public Class Friend_Index_001_Form
         End Select
 
         Me.Friend_Index_Image_Button.Font = New Font(wI_Font.FontFamily, 5.25)
+        If wF_Font IsNot Me.Friend_Index_Button.Font Then wF_Font.Dispose()
+        If wI_Font IsNot Me.Friend_Index_Image_Button.Font Then wI_Font.Dispose()
         Select Case dtIndex(ptIndex_Entry - 1).Status
             Case "A", "H", "D"
                 Select Case dtIndex(ptIndex_Entry - 1).Index_Type

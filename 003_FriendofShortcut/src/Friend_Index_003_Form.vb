@@ -84,11 +84,10 @@ Public Class Friend_Index_003_Form
         Select Case dtIndex_Form_003_Mode
             Case "O"
                 Me.Width = dtIndex(dtIndex_Form_003_Entry - 1).Width
-                ' Here drop permission follows Status alone in both menu and maintenance mode.
-                ' Load, by contrast, never allows drops in menu mode.
+                ' As in Load, only an "N" entry takes drops, and only in Mente mode.
                 Select Case dtIndex(dtIndex_Form_003_Entry - 1).Status
                     Case "N", "Z"
-                        If dtIndex(dtIndex_Form_003_Entry - 1).Status = "N" Then
+                        If dtIndex(dtIndex_Form_003_Entry - 1).Status = "N" AndAlso dtIndex_Form_Proc_Mode = "Mente" Then
                             Friend_Index_Button.AllowDrop = True
                         Else
                             Friend_Index_Button.AllowDrop = False
@@ -152,8 +151,10 @@ Public Class Friend_Index_003_Form
                 Friend_Index_Button.Font = New Font(ptFont.FontFamily, 9, FontStyle.Bold)
         End Select
         '
+        If ptFont IsNot Friend_Index_Button.Font Then ptFont.Dispose()
         ptFont = Friend_Index_Image_Button.Font
         Friend_Index_Image_Button.Font = New Font(ptFont.FontFamily, 5.25)
+        If ptFont IsNot Friend_Index_Image_Button.Font Then ptFont.Dispose()
         '
         Select Case dtIndex(dtIndex_Form_003_Entry - 1).Status
             Case "A", "D", "H"
@@ -418,7 +419,7 @@ Public Class Friend_Index_003_Form
                             Case "P"
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_003_Entry - 1).Image_Number
                                 procStartInfo.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                procStartInfo.Arguments = dtIndex(dtIndex_Form_003_Entry - 1).Path
+                                procStartInfo.Arguments = """" & dtIndex(dtIndex_Form_003_Entry - 1).Path & """"
                                 Try
                                     Process.Start(procStartInfo)
                                     dtHistory_Add_Path = dtIndex(dtIndex_Form_003_Entry - 1).Path

@@ -77,9 +77,8 @@ Public Class Friend_Index_006_Form
 
                 Select Case dtIndex(dtIndex_Form_006_Entry - 1).Status
                     Case "N", "Z"
-                        If CType(dtIndex(dtIndex_Form_006_Entry - 1).Status, String) = "N" Then
-                            ' Here drops are enabled for "N" entries whatever the process mode is,
-                            ' while Load disables them in "Menu".
+                        If CType(dtIndex(dtIndex_Form_006_Entry - 1).Status, String) = "N" AndAlso dtIndex_Form_Proc_Mode = "Mente" Then
+                            ' As in Load, only an "N" entry takes drops, and only in Mente mode.
                             Friend_Index_Button.AllowDrop = True
                         Else
                             Friend_Index_Button.AllowDrop = False
@@ -155,6 +154,8 @@ Public Class Friend_Index_006_Form
 
         temp_Font_B = Friend_Index_Image_Button.Font
         Friend_Index_Image_Button.Font = New System.Drawing.Font(temp_Font_B.FontFamily, 5.25)
+        If temp_Font_F IsNot Friend_Index_Button.Font Then temp_Font_F.Dispose()
+        If temp_Font_B IsNot Friend_Index_Image_Button.Font Then temp_Font_B.Dispose()
 
         Select Case dtIndex(dtIndex_Form_006_Entry - 1).Status
             Case "A", "D", "H"
@@ -495,7 +496,7 @@ Public Class Friend_Index_006_Form
                             Case "P"
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_006_Entry - 1).Image_Number
                                 NewProcess.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                NewProcess.Arguments = dtIndex(dtIndex_Form_006_Entry - 1).Path
+                                NewProcess.Arguments = """" & dtIndex(dtIndex_Form_006_Entry - 1).Path & """"
 
                                 'プロセスの起動
                                 Try

@@ -68,9 +68,8 @@ Public Class Friend_Index_015_Form
                 Me.Width = dtIndex(dtIndex_Form_015_Entry - 1).Width
                 Select Case dtIndex(dtIndex_Form_015_Entry - 1).Status
                     Case "N", "Z"
-                        ' Unlike the load path, AllowDrop here follows the status in both menu and
-                        ' maintenance modes.
-                        If dtIndex(dtIndex_Form_015_Entry - 1).Status = "N" Then
+                        ' As in Load, only an "N" entry takes drops, and only in Mente mode.
+                        If dtIndex(dtIndex_Form_015_Entry - 1).Status = "N" AndAlso dtIndex_Form_Proc_Mode = "Mente" Then
                             Friend_Index_Button.AllowDrop = True
                         Else
                             Friend_Index_Button.AllowDrop = False
@@ -136,6 +135,8 @@ Public Class Friend_Index_015_Form
                 Friend_Index_Button.Font = New Font(ptFont_Button.FontFamily, 9, FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New Font(ptFont_Image.FontFamily, 5.25)
+        If ptFont_Button IsNot Friend_Index_Button.Font Then ptFont_Button.Dispose()
+        If ptFont_Image IsNot Friend_Index_Image_Button.Font Then ptFont_Image.Dispose()
         Select Case dtIndex(dtIndex_Form_015_Entry - 1).Status
             Case "A", "D", "H"
                 Select Case dtIndex(dtIndex_Form_015_Entry - 1).Index_Type
@@ -410,7 +411,7 @@ Public Class Friend_Index_015_Form
                                 ' passed to that program as its argument string.
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_015_Entry - 1).Image_Number
                                 ptStart_Info.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                ptStart_Info.Arguments = dtIndex(dtIndex_Form_015_Entry - 1).Path
+                                ptStart_Info.Arguments = """" & dtIndex(dtIndex_Form_015_Entry - 1).Path & """"
                                 Try
                                     System.Diagnostics.Process.Start(ptStart_Info)
                                     dtHistory_Add_Path = dtIndex(dtIndex_Form_015_Entry - 1).Path

@@ -88,7 +88,7 @@ Public Class Friend_Index_017_Form
                 Me.Width = dtIndex(dtIndex_Form_017_Entry - 1).Width
                 Select Case dtIndex(dtIndex_Form_017_Entry - 1).Status
                     Case "N", "Z"
-                        If dtIndex(dtIndex_Form_017_Entry - 1).Status = "N" Then
+                        If dtIndex(dtIndex_Form_017_Entry - 1).Status = "N" AndAlso dtIndex_Form_Proc_Mode = "Mente" Then
                             Friend_Index_Button.AllowDrop = True
                         Else
                             Friend_Index_Button.AllowDrop = False
@@ -158,6 +158,8 @@ Public Class Friend_Index_017_Form
                 Friend_Index_Button.Font = New Font(w_Font_Index_Button_Point.FontFamily, 9, FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New Font(w_Font_Index_Image_Button_Point.FontFamily, 5.25)
+        If w_Font_Index_Button_Point IsNot Friend_Index_Button.Font Then w_Font_Index_Button_Point.Dispose()
+        If w_Font_Index_Image_Button_Point IsNot Friend_Index_Image_Button.Font Then w_Font_Index_Image_Button_Point.Dispose()
         ''インデックス状態
         Select Case dtIndex(dtIndex_Form_017_Entry - 1).Status
             Case "A", "D", "H"
@@ -447,7 +449,7 @@ Public Class Friend_Index_017_Form
                             Case "P"
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_017_Entry - 1).Image_Number
                                 mpProcStartInfo.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                mpProcStartInfo.Arguments = dtIndex(dtIndex_Form_017_Entry - 1).Path
+                                mpProcStartInfo.Arguments = """" & dtIndex(dtIndex_Form_017_Entry - 1).Path & """"
                                 Try
                                     System.Diagnostics.Process.Start(mpProcStartInfo)
                                     dtHistory_Add_Path = dtIndex(dtIndex_Form_017_Entry - 1).Path

@@ -73,8 +73,8 @@ Public Class Friend_Index_018_Form
                 Me.Width = dtIndex(dtIndex_Form_018_Entry - 1).Width
                 Select Case dtIndex(dtIndex_Form_018_Entry - 1).Status
                     Case "N", "Z"
-                        ' Unlike Load, an "N" entry accepts drops here whatever the proc mode is.
-                        If dtIndex(dtIndex_Form_018_Entry - 1).Status = "N" Then
+                        ' As in Load, only an "N" entry takes drops, and only in Mente mode.
+                        If dtIndex(dtIndex_Form_018_Entry - 1).Status = "N" AndAlso dtIndex_Form_Proc_Mode = "Mente" Then
                             Friend_Index_Button.AllowDrop = True
                         Else
                             Friend_Index_Button.AllowDrop = False
@@ -139,6 +139,8 @@ Public Class Friend_Index_018_Form
                 Friend_Index_Button.Font = New Font(ptIndex_Font_F.FontFamily, 9, FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New Font(ptIndex_Font_I.FontFamily, 5.25)
+        If ptIndex_Font_F IsNot Friend_Index_Button.Font Then ptIndex_Font_F.Dispose()
+        If ptIndex_Font_I IsNot Friend_Index_Image_Button.Font Then ptIndex_Font_I.Dispose()
         Select Case dtIndex(dtIndex_Form_018_Entry - 1).Status
             Case "A", "D", "H"
                 Select Case dtIndex(dtIndex_Form_018_Entry - 1).Index_Type
@@ -400,7 +402,7 @@ Public Class Friend_Index_018_Form
                                 ' opens the path. It is 1-based into dtParg_Icon.
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_018_Entry - 1).Image_Number
                                 ptProcess.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                ptProcess.Arguments = dtIndex(dtIndex_Form_018_Entry - 1).Path
+                                ptProcess.Arguments = """" & dtIndex(dtIndex_Form_018_Entry - 1).Path & """"
                                 Try
                                     Process.Start(ptProcess)
                                     dtHistory_Add_Path = dtIndex(dtIndex_Form_018_Entry - 1).Path

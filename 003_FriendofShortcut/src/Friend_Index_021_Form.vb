@@ -74,9 +74,8 @@ Public Class Friend_Index_021_Form
                 Me.Width = dtIndex(dtIndex_Form_021_Entry - 1).Width
                 Select Case dtIndex(dtIndex_Form_021_Entry - 1).Status
                     Case "N", "Z"
-                        ' Here AllowDrop follows the status alone, in both menu and maintenance
-                        ' mode.
-                        If dtIndex(dtIndex_Form_021_Entry - 1).Status = "N" Then
+                        ' As in Load, only an "N" entry takes drops, and only in Mente mode.
+                        If dtIndex(dtIndex_Form_021_Entry - 1).Status = "N" AndAlso dtIndex_Form_Proc_Mode = "Mente" Then
                             Friend_Index_Button.AllowDrop = True
                         Else
                             Friend_Index_Button.AllowDrop = False
@@ -148,6 +147,8 @@ Public Class Friend_Index_021_Form
                 Friend_Index_Button.Font = New Font(ptFont_01.FontFamily, 9.0!, FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New Font(ptFont_02.FontFamily, 5.25!)
+        If ptFont_01 IsNot Friend_Index_Button.Font Then ptFont_01.Dispose()
+        If ptFont_02 IsNot Friend_Index_Image_Button.Font Then ptFont_02.Dispose()
 
         ' Only statuses "A", "D", "H", "N" and "Z" are drawn. Any other status leaves the caption,
         ' colours and icon as they were.
@@ -441,7 +442,7 @@ Public Class Friend_Index_021_Form
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_021_Entry - 1).Image_Number
 
                                 process_Start_Info.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                process_Start_Info.Arguments = dtIndex(dtIndex_Form_021_Entry - 1).Path
+                                process_Start_Info.Arguments = """" & dtIndex(dtIndex_Form_021_Entry - 1).Path & """"
                                 Try
                                     System.Diagnostics.Process.Start(process_Start_Info)
 

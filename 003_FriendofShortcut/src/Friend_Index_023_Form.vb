@@ -100,10 +100,10 @@ Public Class Friend_Index_023_Form
 
                 Select Case dtIndex(dtIndex_Form_023_Entry - 1).Status
 
-                    ' Unlike Load, AllowDrop here follows the status in both Menu and Mente.
+                    ' As in Load, only an "N" entry takes drops, and only in Mente mode.
                     Case "N", "Z"
 
-                        If dtIndex(dtIndex_Form_023_Entry - 1).Status = "N" Then
+                        If dtIndex(dtIndex_Form_023_Entry - 1).Status = "N" AndAlso dtIndex_Form_Proc_Mode = "Mente" Then
                             Friend_Index_Button.AllowDrop = True
 
                         Else
@@ -190,6 +190,8 @@ Public Class Friend_Index_023_Form
         End Select
 
         Friend_Index_Image_Button.Font = New Font(ptImage_Font.FontFamily, 5.25)
+        If ptButton_Font IsNot Friend_Index_Button.Font Then ptButton_Font.Dispose()
+        If ptImage_Font IsNot Friend_Index_Image_Button.Font Then ptImage_Font.Dispose()
 
         ' "A", "D" and "H" use the record's own text. "N" and "Z" use the dtIndex_Not_Use
         ' settings. Any other status keeps the current text and colours, but still gets the anchor
@@ -597,7 +599,7 @@ Public Class Friend_Index_023_Form
                                 ' also sets the shared dtParg_Icon_Entry.
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_023_Entry - 1).Image_Number
                                 ptProcess_Execute.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                ptProcess_Execute.Arguments = dtIndex(dtIndex_Form_023_Entry - 1).Path
+                                ptProcess_Execute.Arguments = """" & dtIndex(dtIndex_Form_023_Entry - 1).Path & """"
 
 
                                 Try

@@ -77,9 +77,8 @@ Public Class Friend_Index_028_Form
                 '   表示モードからフォームモードへ
                 Select Case dtIndex(dtIndex_Form_028_Entry - 1).Status
                     Case "N", "Z"
-                        ' Unlike Load, here drop is enabled for "N" whatever the processing mode
-                        ' is.
-                        If dtIndex(dtIndex_Form_028_Entry - 1).Status = "N" Then
+                        ' As in Load, only an "N" entry takes drops, and only in Mente mode.
+                        If dtIndex(dtIndex_Form_028_Entry - 1).Status = "N" AndAlso dtIndex_Form_Proc_Mode = "Mente" Then
                             Friend_Index_Button.AllowDrop = True
                         Else
                             Friend_Index_Button.AllowDrop = False
@@ -166,6 +165,8 @@ Public Class Friend_Index_028_Form
         End Select
         ' The image strip is reset to the 5.25-point size the designer uses.
         Friend_Index_Image_Button.Font = New System.Drawing.Font(ptFont_Image.FontFamily, 5.25)
+        If ptFont_Size IsNot Friend_Index_Button.Font Then ptFont_Size.Dispose()
+        If ptFont_Image IsNot Friend_Index_Image_Button.Font Then ptFont_Image.Dispose()
         '                   インデックス情報のステータス
         Select Case dtIndex(dtIndex_Form_028_Entry - 1).Status
             '                                                                  使用中，休止中，削除中
@@ -531,7 +532,7 @@ Public Class Friend_Index_028_Form
                                 ' effect.
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_028_Entry - 1).Image_Number
                                 url.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                url.Arguments = dtIndex(dtIndex_Form_028_Entry - 1).Path
+                                url.Arguments = """" & dtIndex(dtIndex_Form_028_Entry - 1).Path & """"
                                 Try
                                     Call System.Diagnostics.Process.Start(url)
                                     dtHistory_Add_Path = dtIndex(dtIndex_Form_028_Entry - 1).Path        'ヒストリーへのパス登録

@@ -96,8 +96,7 @@ Public Class Friend_Index_038_Form
                     Case "N", "Z"
                         Select Case dtIndex(dtIndex_Form_038_Entry - 1).Status
                             Case "N"
-                                ' Unlike Load, this turns drop on for "N" in both Menu and Mente
-                                ' modes.
+                                ' Menu mode turns this off again below, as Load does.
                                 Friend_Index_Button.AllowDrop() = True
                             Case Else
                                 Friend_Index_Button.AllowDrop() = False
@@ -105,6 +104,7 @@ Public Class Friend_Index_038_Form
 
                         Select Case dtIndex_Form_Proc_Mode
                             Case "Menu"
+                                Friend_Index_Button.AllowDrop() = False
                                 Select Case dtOption_Select_49
                                     Case "0"
                                         dtIndex(dtIndex_Form_038_Entry - 1).Mode = "O"
@@ -187,6 +187,8 @@ Public Class Friend_Index_038_Form
         End Select
         ' The image button always gets 5.25 pt, whatever option 25 says.
         Friend_Index_Image_Button.Font = New Font(F_Size_Image.FontFamily, 5.25)
+        If F_Size IsNot Friend_Index_Button.Font Then F_Size.Dispose()
+        If F_Size_Image IsNot Friend_Index_Image_Button.Font Then F_Size_Image.Dispose()
 
         'インデックスチェック（起動状態）+判定処理
 
@@ -551,7 +553,7 @@ Public Class Friend_Index_038_Form
                                 ' passed as its arguments.
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_038_Entry - 1).Image_Number                                                                                            'ｲﾒｰｼﾞテーブルエントリー変換
                                 myProcess.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path                      'パス+ファイル名指定
-                                myProcess.Arguments = dtIndex(dtIndex_Form_038_Entry - 1).Path                                'オプション指定
+                                myProcess.Arguments = """" & dtIndex(dtIndex_Form_038_Entry - 1).Path & """"                                'オプション指定
 
                                 Try
                                     System.Diagnostics.Process.Start(myProcess)
