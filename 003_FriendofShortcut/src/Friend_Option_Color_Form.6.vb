@@ -276,7 +276,6 @@ Partial Public Class Friend_Option_Color_Form
     ''' </summary>
     Private Sub Friend_Menu_初期設定_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Menu_初期設定_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         ' The key is a literal string, not taken from the method or control name, so renaming
         ' either leaves it unchanged.
         dtTool_Mouse_Select = "Friend_Menu_初期設定_Button_MouseHover"
@@ -291,7 +290,6 @@ Partial Public Class Friend_Option_Color_Form
     ''' </summary>
     Private Sub Friend_Menu_閉じる_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Menu_閉じる_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_閉じる_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = CInt(dtTool_Msg_Interval_Time)
         Friend_Tool_Msg_Timer.Enabled = True
@@ -302,7 +300,6 @@ Partial Public Class Friend_Option_Color_Form
     ''' </summary>
     Private Sub Friend_Menu_反映_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Menu_反映_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_反映_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = CInt(dtTool_Msg_Interval_Time)
         Friend_Tool_Msg_Timer.Enabled = True
@@ -313,7 +310,6 @@ Partial Public Class Friend_Option_Color_Form
     ''' </summary>
     Private Sub Friend_Color_GroupBox_Form_Color_MouseHover(sender As Object, e As EventArgs) Handles Friend_Color_GroupBox_Fome_Color.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Color_GroupBox_Form_Color_MouseHover"
         Friend_Tool_Msg_Timer.Interval = CInt(dtTool_Msg_Interval_Time)
         Friend_Tool_Msg_Timer.Enabled = True
@@ -324,7 +320,6 @@ Partial Public Class Friend_Option_Color_Form
     ''' </summary>
     Private Sub Friend_Color_Form_Image_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Color_Form_Image_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Color_Form_Image_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = CInt(dtTool_Msg_Interval_Time)
         Friend_Tool_Msg_Timer.Enabled = True
@@ -332,7 +327,6 @@ Partial Public Class Friend_Option_Color_Form
 
     Private Sub Friend_Color_Form_Update_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Color_Form_Update_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Color_Form_Update_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = CInt(dtTool_Msg_Interval_Time)
         Friend_Tool_Msg_Timer.Enabled = True
@@ -343,7 +337,6 @@ Partial Public Class Friend_Option_Color_Form
     ''' </summary>
     Private Sub Friend_Color_GroupBox_Color_Menu_MouseHover(sender As Object, e As EventArgs) Handles Friend_Color_GroupBox_Color_Menu.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Color_GroupBox_Color_Menu_MouseHover"
         Friend_Tool_Msg_Timer.Interval = CInt(dtTool_Msg_Interval_Time)
         Friend_Tool_Msg_Timer.Enabled = True
@@ -351,7 +344,6 @@ Partial Public Class Friend_Option_Color_Form
 
     Private Sub Friend_Color_Menu_Update_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Color_Menu_Update_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Color_Menu_Update_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = CInt(dtTool_Msg_Interval_Time)
         Friend_Tool_Msg_Timer.Enabled = True
@@ -359,7 +351,6 @@ Partial Public Class Friend_Option_Color_Form
 
     Private Sub Friend_Color_Menu_Reset_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Color_Menu_Reset_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Color_Menu_Reset_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = CInt(dtTool_Msg_Interval_Time)
         Friend_Tool_Msg_Timer.Enabled = True
@@ -367,7 +358,6 @@ Partial Public Class Friend_Option_Color_Form
 
     Private Sub Friend_Color_Menu_Image_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Color_Menu_Image_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Color_Menu_Image_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = CInt(dtTool_Msg_Interval_Time)
         Friend_Tool_Msg_Timer.Enabled = True
@@ -378,7 +368,6 @@ Partial Public Class Friend_Option_Color_Form
     ''' </summary>
     Private Sub Friend_Color_GroupBox_Color_Index_MouseHover(sender As Object, e As EventArgs) Handles Friend_Color_GroupBox_Color_Index.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Color_GroupBox_Color_Index_MouseHover"
         Friend_Tool_Msg_Timer.Interval = CInt(dtTool_Msg_Interval_Time)
         Friend_Tool_Msg_Timer.Enabled = True
@@ -386,7 +375,6 @@ Partial Public Class Friend_Option_Color_Form
 
     Private Sub Friend_Color_GroupBox_Color_Folder_MouseHover(sender As Object, e As EventArgs) Handles Friend_Color_GroupBox_Color_Folder.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Color_GroupBox_Color_Folder_MouseHover"
         Friend_Tool_Msg_Timer.Interval = CInt(dtTool_Msg_Interval_Time)
         Friend_Tool_Msg_Timer.Enabled = True
@@ -398,7 +386,6 @@ Partial Public Class Friend_Option_Color_Form
     ''' </summary>
     Private Sub Friend_Color_Index_Folder_Update_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Color_Index_Folder_Update_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Color_Index_Folder_Update_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = CInt(dtTool_Msg_Interval_Time)
         Friend_Tool_Msg_Timer.Enabled = True
@@ -406,7 +393,6 @@ Partial Public Class Friend_Option_Color_Form
 
     Private Sub Friend_Color_Index_Folder_Reset_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Color_Index_Folder_Reset_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Color_Index_Folder_Reset_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = CInt(dtTool_Msg_Interval_Time)
         Friend_Tool_Msg_Timer.Enabled = True
@@ -414,7 +400,6 @@ Partial Public Class Friend_Option_Color_Form
 
     Private Sub Friend_Color_Index_Folder_Image_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Color_Index_Folder_Image_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Color_Index_Folder_Image_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = CInt(dtTool_Msg_Interval_Time)
         Friend_Tool_Msg_Timer.Enabled = True
@@ -422,7 +407,6 @@ Partial Public Class Friend_Option_Color_Form
 
     Private Sub Friend_Color_GroupBox_Color_File_MouseHover(sender As Object, e As EventArgs) Handles Friend_Color_GroupBox_Color_File.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Color_GroupBox_Color_File_MouseHover"
         Friend_Tool_Msg_Timer.Interval = CInt(dtTool_Msg_Interval_Time)
         Friend_Tool_Msg_Timer.Enabled = True
@@ -430,7 +414,6 @@ Partial Public Class Friend_Option_Color_Form
 
     Private Sub Friend_Color_GroupBox_Color_Short_MouseHover(sender As Object, e As EventArgs) Handles Friend_Color_GroupBox_Color_Short.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Color_GroupBox_Color_Short_MouseHover"
         Friend_Tool_Msg_Timer.Interval = CInt(dtTool_Msg_Interval_Time)
         Friend_Tool_Msg_Timer.Enabled = True
@@ -438,7 +421,6 @@ Partial Public Class Friend_Option_Color_Form
 
     Private Sub Friend_Color_GroupBox_Color_Select_MouseHover(sender As Object, e As EventArgs) Handles Friend_Color_GroupBox_Color_Select.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Color_GroupBox_Color_Select_MouseHover"
         Friend_Tool_Msg_Timer.Interval = CInt(dtTool_Msg_Interval_Time)
         Friend_Tool_Msg_Timer.Enabled = True

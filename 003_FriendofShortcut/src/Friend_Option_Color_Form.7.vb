@@ -10,7 +10,6 @@ Partial Public Class Friend_Option_Color_Form
         ' Stopping first makes every hover restart the full delay, so moving between boxes never
         ' shows help early.
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
 
         dtTool_Mouse_Select = "Friend_Color_GroupBox_Color_Delete_MouseHover"
 
@@ -23,7 +22,6 @@ Partial Public Class Friend_Option_Color_Form
     Private Sub Friend_Color_GroupBox_Color_Hold_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles Friend_Color_GroupBox_Color_Hold.MouseHover
         ' Same restart order as the delete box.
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
 
         dtTool_Mouse_Select = "Friend_Color_GroupBox_Color_Hold_MouseHover"
 

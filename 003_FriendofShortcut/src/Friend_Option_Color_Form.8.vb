@@ -7,10 +7,9 @@ Partial Public Class Friend_Option_Color_Form
     ''' offsets of each container down to the control, then sets the width and text.
     ''' </summary>
     Private Sub Friend_Tool_Msg_Timer_Tick(sender As Object, e As EventArgs) Handles Friend_Tool_Msg_Timer.Tick
-        ' Disabling the timer first stops a second tick from arriving during the sleeps below. The
-        ' timer is then disposed, so this instance fires this handler only once.
+        ' Disabling the timer first stops a second tick from arriving during the sleeps below, so
+        ' this handler runs once for each time a hover arms the timer.
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         ' Cursor.Position is in screen coordinates, as are Me.Top and Me.Left, so the later
         ' comparison and the final position use the same frame.
         dtTool_Mouse_Point = New Point(Cursor.Position.X, Cursor.Position.Y)
