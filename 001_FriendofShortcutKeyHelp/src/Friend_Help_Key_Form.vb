@@ -31,8 +31,8 @@ Public Class Friend_Help_Key_Form
         ' Docks the form at the bottom right of the primary working area, 56 px above its bottom
         ' edge. For example, 1920x1040 with a 350x599 form gives Left 1570 and Top 1040-599-56 =
         ' 385.
-        Me.dtHelp_Key_Form_Top = Me.dcWindows_Max_Height - Me.Height
-        Me.dtHelp_Key_Form_Left = Me.dcWindows_Max_Width - Me.Width
+        Me.dtHelp_Key_Form_Top = rc.Top + Me.dcWindows_Max_Height - Me.Height
+        Me.dtHelp_Key_Form_Left = rc.Left + Me.dcWindows_Max_Width - Me.Width
         Me.dtHelp_Key_Form_Height = Me.Height
         Me.dtHelp_Key_Form_Width = Me.Width
         Me.dtHelp_Key_Form_Top = Me.dtHelp_Key_Form_Top - 56
@@ -90,8 +90,8 @@ Public Class Friend_Help_Key_Form
         Me.Left = dtHelp_Key_Form_Left
         ' The shrunk 56 px strip sits 168 px above the working-area bottom, for example Top 872
         ' when the height is 1040.
-        Me.Top = dcWindows_Max_Height - (Me.Height + 56 + 56)
-        Me.Left = dcWindows_Max_Width - Me.Width
+        Me.Top = Screen.PrimaryScreen.WorkingArea.Top + dcWindows_Max_Height - (Me.Height + 56 + 56)
+        Me.Left = Screen.PrimaryScreen.WorkingArea.Left + dcWindows_Max_Width - Me.Width
         dtHelp_Key_After_Mode = "N"
         Me.TopMost = False
     End Sub
