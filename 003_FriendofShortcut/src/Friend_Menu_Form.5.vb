@@ -177,7 +177,7 @@ Partial Public Class Friend_Menu_Form
                     Friend_Module_Table.dtIndex_Windows(Friend_Module_Table.dtIndex_Entry - 1) = Friend_Module_Table.dtIndex(Friend_Module_Table.dtIndex_Entry - 1)
                     Friend_Module_Table.dtIndex_Entry += 1
                 Loop
-                Friend_Module_Table.dtWindows_List_Entry = Friend_Module_Table.dtIndex_Last_Entry
+                Friend_Module_Table.dtIndex_Windows_Last_Entry = Friend_Module_Table.dtIndex_Last_Entry
             Case Else
         End Select
 
