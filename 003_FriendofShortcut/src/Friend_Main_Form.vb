@@ -580,7 +580,7 @@ Public Class Friend_Main_Form
                 Friend_Module_Table.dtIndex_Not_Use.Index_Color = System.Drawing.Color.Peru
                 Friend_Module_Table.dtIndex_Not_Use.Index_Color_No = 4
             Case 5
-                Friend_Module_Table.dtIndex_Not_Use.Index_Color = System.Drawing.Color.Gray
+                Friend_Module_Table.dtIndex_Not_Use.Index_Color = System.Drawing.Color.Maroon
                 Friend_Module_Table.dtIndex_Not_Use.Index_Color_No = 5
 
             Case Else
