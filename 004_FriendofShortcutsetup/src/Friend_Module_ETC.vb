@@ -7,9 +7,8 @@ Module Friend_Module_ETC
         Dim ts As System.TimeSpan
         ts = dcProgram_Time_Now.Subtract(dcProgram_Time_Start)
         '***************************************************************************************
-        If ts.Hours > 0 Then
-            ' ts.Hours leaves out whole days, so a run past 24 hours shows only the remainder.
-            dcProgram_Time_Msg = " 経過時刻 " & ts.Hours & "時" & ts.Minutes & "分" & ts.Seconds & "秒"
+        If ts.Days * 24 + ts.Hours > 0 Then
+            dcProgram_Time_Msg = " 経過時刻 " & (ts.Days * 24 + ts.Hours) & "時" & ts.Minutes & "分" & ts.Seconds & "秒"
             Exit Sub
         End If
         If ts.Minutes > 0 Then
