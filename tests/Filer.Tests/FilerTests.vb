@@ -146,6 +146,29 @@ Public Class FilerTests
     End Sub
 
     <Fact>
+    Public Sub F1_Start_On_Over_32767_Files_Shows_The_Limit_And_Opens_Explorer()
+        Dim big = Path.Combine(Home, "big")
+        Directory.CreateDirectory(big)
+        ' One shell makes the files: one by one under MONO_IOMAP takes minutes.
+        Process.Start("sh", "-c ""cd '" & big & "' && seq 32768 | xargs touch""").WaitForExit()
+        Dim shown As String = Nothing
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each m In Application.OpenForms.OfType(Of Friend_File_Path_Form)().Where(Function(x) x.Folder_File_Title_Label.Text.Contains("制限値")).ToList()
+                                   shown = m.Folder_File_Title_Label.Text
+                                   m.Folder_File_Button.PerformClick()
+                               Next
+                           End Sub
+        t.Start()
+        Start(big)
+        t.Dispose()
+        Run(Sub()
+            End Sub, Function() Logged("EXPLORER.EXE " & big))
+        Assert.Contains("ファイル ： 32,768 件", shown)
+        Assert.True(Logged("EXPLORER.EXE " & big))
+    End Sub
+
+    <Fact>
     Public Sub F2_Pages_Tabs_Shrink_And_Move()
         Dim many = Path.Combine(Home, "many")
         Directory.CreateDirectory(many)
@@ -312,6 +335,23 @@ Public Class FilerTests
     End Sub
 
     <Fact>
+    Public Sub F7_Rename_Refuses_A_Name_With_A_Path_Separator()
+        Start()
+        Dim file2 = dtIndex(1).Path
+        Dim msg As Friend_Short_Msg_Form = F.Friend_Short_Msg_Form
+        RightClick(2, Function() msg.Friend_Msg_Button.Text.Contains("不正"),
+            Sub(m)
+                Pick(4)(m)
+                If TypeOf m Is Friend_Menu_ReName_Form Then
+                    CType(m, Friend_Menu_ReName_Form).Friend_Menu_ReName_TextBox.Text = "sub\renamed.txt"
+                    CType(m, Friend_Menu_ReName_Form).Friend_Menu_ReName_Button.PerformClick()
+                End If
+            End Sub)
+        Assert.True(File.Exists(file2))
+        Assert.False(File.Exists(Path.Combine(Sub_Folder, "renamed.txt")))
+    End Sub
+
+    <Fact>
     Public Sub F8_Path_Bar_Explorer_Up_And_Drop()
         Start()
         Dim bar As Friend_Folder_Form = F.Friend_Folder_Form
@@ -380,5 +420,23 @@ Public Class FilerTests
             Function() Directory.GetFiles(watcher, "*.Ended").Any())
         Assert.False(TabsOpen())
         Assert.False(filer.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub F5_Mapped_Program_Gets_A_Path_With_Spaces_As_One_Argument()
+        Dim prog = Path.Combine(Home, "viewer.exe")
+        File.WriteAllText(prog, "#!/bin/sh" & vbLf & "printf '%s\n' ""viewer $#:$1"" >> """ & StubsLog & """" & vbLf)
+        Diagnostics.Process.Start("chmod", "+x " & prog).WaitForExit()
+        Directory.CreateDirectory(Path.Combine(Home, "Proc"))
+        File.WriteAllText(Path.Combine(Home, "Proc", "Friend_of_Shortcut_Lnk.txt"),
+                          "dtExe_Prog_Entry ,1" & vbCrLf & "dtExe_Prog_Kaku  ,*.doc" & vbCrLf & "dtExe_Prog_Path  ," & prog & vbCrLf)
+        Dim docs = Path.Combine(Home, "docs")
+        Directory.CreateDirectory(docs)
+        Dim doc = Path.Combine(docs, "a b.doc")
+        File.WriteAllText(doc, "doc")
+        Start(docs)
+        Run(AddressOf Btn(Tab(Slot(doc)), "Friend_Index_Button").PerformClick, Function() Logged("viewer ") AndAlso Not TabsOpen())
+        Assert.Equal(1, Slot(doc))
+        Assert.True(Logged("viewer 1:" & doc))
     End Sub
 End Class
