@@ -144,6 +144,65 @@ Public Class MenteTests
         Assert.Contains("6 B", text)
     End Sub
 
+    ''' <summary>
+    ''' C10: in maintenance a right click on entry 2 opens its edit dialog; at size L, ticking the
+    ''' fuka line there shows that line in the dialog's preview.
+    ''' </summary>
+    <Fact>
+    Public Sub C10_Edit_Dialog_Preview_Shows_The_Ticked_Fuka_Line()
+        Friend_Module_Table.dtOption_Select_27 = 0
+        Friend_Module_Table.dtOption_Select_28 = 1
+        Inputs(2)
+        Dim lines As String() = Nothing, fuka As String = Nothing
+        Run(Click(Function() Shown(Of Friend_Menu_Form)()?.Friend_Menu_Mente_Button),
+            Function()
+                Dim f = Shown(Of Friend_Index_002_Form)()
+                If f Is Nothing Then Return False
+                f.BeginInvoke(Sub() Raise(f.Friend_Index_Button, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)))
+                Return True
+            End Function,
+            Function()
+                Dim u = Shown(Of Friend_Mente_Index_Update_Form)()
+                If u Is Nothing Then Return False
+                u.Friend_Index_Height_L_RadioButton.Checked = True
+                u.Friend_Mente_Fuka_CheckBox.Checked = True
+                lines = u.Friend_Index_Button.Text.Split({vbCrLf}, StringSplitOptions.None)
+                fuka = Friend_Module_Table.dtButton_Edit.Button_04
+                u.Friend_Update_Form_キャンセル_Button.PerformClick()
+                Return True
+            End Function,
+            Click(Function() Shown(Of Folder_Mente_Form)()?.Mente_Menu_Button),
+            Click(Function() Shown(Of Friend_Left_Menu_Form)()?.Friend_Menu_Button_005))
+        Assert.Equal(3, lines.Length)
+        Assert.Equal(fuka, lines(2))
+    End Sub
+
+    ''' <summary>
+    ''' Alt+7 on the help submenu, which lists six entries for a user without debug mode, chooses
+    ''' nothing: the hidden debug menu stays shut.
+    ''' </summary>
+    <Fact>
+    Public Sub Alt_Number_Past_The_Listed_Entries_Chooses_Nothing()
+        Inputs()
+        Dim debug = False
+        Run(Click(Function() Shown(Of Friend_Menu_Form)()?.Friend_Menu_Help_Button),
+            Function()
+                Dim l = Shown(Of Friend_Left_Menu_Form)()
+                If l Is Nothing Then Return False
+                l.BeginInvoke(Sub() Raise(l, "OnKeyDown", New KeyEventArgs(Keys.D7 Or Keys.Alt)))
+                Return True
+            End Function,
+            Function()
+                If Shown(Of Friend_Left_Menu_Form)() IsNot Nothing Then Return False
+                Dim d = Shown(Of Friend_Debag_Form)()
+                debug = d IsNot Nothing
+                d?.Close()
+                Return True
+            End Function,
+            Quit)
+        Assert.False(debug)
+    End Sub
+
     ''' <summary>A new entry takes the file's size; the master entry at dtIndex_Entry keeps its own.</summary>
     <Fact>
     Public Sub New_Index_Make_Sizes_The_File_Not_The_Master()
@@ -158,8 +217,8 @@ Public Class MenteTests
     End Sub
 
     ''' <summary>
-    ''' The start-up scan of the Watcher folder ends although a .Msg file and an .Add_Index file
-    ''' (left for the menu to add) stay in it.
+    ''' The start-up scan of the Watcher folder removes a .Msg file, and ends although an
+    ''' .Add_Index file (left for the menu to add) stays in it.
     ''' </summary>
     <Fact>
     Public Sub Watcher_Scan_Ends_When_Files_Stay()
@@ -179,6 +238,6 @@ Public Class MenteTests
         Assert.True(msgEnded)
         Assert.True(overEnded)
         Assert.Equal("Copy", Friend_Module_Table.dcProgram_Add_File_Mode)
-        Assert.Equal(2, Directory.GetFiles(dir).Length)
+        Assert.Equal(1, Directory.GetFiles(dir).Length)
     End Sub
 End Class

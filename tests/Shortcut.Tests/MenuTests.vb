@@ -99,6 +99,22 @@ Public Class MenuTests
         Assert.Equal(paths, history)
     End Sub
 
+    ''' <summary>C3: a data file whose path holds a space reaches its mapped program as one argument.</summary>
+    <Fact>
+    Public Sub C3_Mapped_Program_Gets_Path_With_Space_As_One_Argument()
+        Dim log = Path.Combine(Home, "started.log")
+        File.WriteAllText(Path.Combine(Home, "viewer.exe"), "#!/bin/sh" & vbLf & "echo ""[$1]"" >> """ & log & """" & vbLf)
+        Diagnostics.Process.Start("chmod", "+x " & Path.Combine(Home, "viewer.exe")).WaitForExit()
+        Dim paths = Register({"c3_folder", "c3 memo.c3t"})
+        File.WriteAllText(Friend_Module_Table.dcProgram_Proc_File_Dir & Friend_Module_Table.dcProgram_Icon_File_Name,
+                          "dtExe_Prog_Entry ,1" & vbCrLf & "dtExe_Prog_Kaku  ,*.c3t" & vbCrLf & "dtExe_Prog_Path  ," & Path.Combine(Home, "viewer.exe") & vbCrLf)
+        Run(OpenIndex,
+            Click(Function() Shown(Of Friend_Index_002_Form)()?.Friend_Index_Button),
+            Function() File.Exists(log),
+            Quit)
+        Assert.Equal("[" & paths(1) & "]", File.ReadAllText(log).Trim())
+    End Sub
+
     <Fact>
     Public Sub C4_Page_Moves_Refused_In_Trial()
         Register(Enumerable.Range(1, 45).Select(Function(i) "c4_" & i & ".abc"))

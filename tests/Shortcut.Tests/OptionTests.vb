@@ -78,6 +78,56 @@ Public Class OptionTests
         Assert.Equal(Color.Aquamarine.ToArgb(), Friend_Module_Table.dtOption_Color_Index_Folder_Back.ToArgb())
     End Sub
 
+    <Fact>
+    Public Sub C11_Unused_Index_Size_X_Kept_When_Options_Reopened()
+        Friend_Module_Table.dtIndex_Not_Use.Index_Type = "X"c
+        ShowDialog(New Friend_Option_Form(), Sub(f) CType(f, Friend_Option_Form).Friend_Menu_Option_Close_Button.PerformClick())
+
+        Friend_Module_Table.dtOption_Nou_Use_Index_Type = 0
+        Friend_Module_Registry.Friend_Module_Registry_Sub_Registry_Input()
+        Assert.Equal("X"c, Friend_Module_Table.dtIndex_Not_Use.Index_Type)
+        Assert.Equal(3, Friend_Module_Table.dtOption_Nou_Use_Index_Type)
+    End Sub
+
+    <Fact>
+    Public Sub C12_Colour_Reset_Saves_Default_Menu_Colours()
+        Friend_Module_Table.Folder_Friend_Module_Table_Sub_First_Initilaize()
+        Friend_Module_Registry.Friend_Module_Registry_Initilaize()
+        ShowDialog(New Friend_Option_Color_Form(),
+                   Sub(f)
+                       Dim c = CType(f, Friend_Option_Color_Form)
+                       c.Friend_Menu_初期設定_Button.PerformClick()
+                       c.Friend_Menu_反映_Button.PerformClick()
+                   End Sub)
+
+        Friend_Module_Registry.Friend_Module_Registry_Sub_Registry_Input()
+        Assert.Equal(Color.Gray.ToArgb(), Friend_Module_Table.dtOption_Color_Menu_Button.ToArgb())
+        Assert.Equal(Color.White.ToArgb(), Friend_Module_Table.dtOption_Color_Menu_Button_Font.ToArgb())
+    End Sub
+
+    <Fact>
+    Public Sub C12_Sub_Form_Slider_Moved_Back_Restores_Incoming_Colour_Name()
+        Friend_Module_Table.Folder_Friend_Module_Table_Sub_First_Initilaize()
+        Friend_Module_Table.dtColor_Form_Color_Title = "メニュー"
+        Friend_Module_Table.dtColor_Form_Input_Back_Color = Color.Navy
+        Friend_Module_Table.dtColor_Form_Input_Back_Color_No = 88
+        Friend_Module_Table.dtColor_Form_Input_Back_Color_Name = "88 Navy"
+        Friend_Module_Table.dtColor_Form_Input_Font_Color = Color.White
+        Dim name As String = Nothing
+        ShowDialog(New Friend_Option_Color_Sub_Form(),
+                   Sub(f)
+                       Dim s = CType(f, Friend_Option_Color_Sub_Form)
+                       For Each r In {40, 0}
+                           s.Friend_Color_R_TrackBar.Value = r
+                           GetType(TrackBar).GetMethod("OnScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(s.Friend_Color_R_TrackBar, {EventArgs.Empty})
+                       Next
+                       name = Friend_Module_Table.dtColor_Form_Output_Back_Color_Name
+                       s.Friend_Color_確定_Button.PerformClick()
+                   End Sub)
+
+        Assert.Equal("88 Navy", name)
+    End Sub
+
     Private Shared Function ExeFormAdd(kaku As String, pick As Boolean) As String
         Dim dir = Path.Combine(Home, Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Path.Combine(dir, "prog"))
