@@ -99,6 +99,8 @@ Public Class Friend_Index_006_Form
                 Friend_Index_Button.Font = New Font(btnFont_01.FontFamily, 9.0, FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New Font(btnFont_02.FontFamily, 7.25)
+        If btnFont_01 IsNot Me.Font AndAlso btnFont_01 IsNot Friend_Index_Button.Font Then btnFont_01.Dispose()
+        If btnFont_02 IsNot Me.Font AndAlso btnFont_02 IsNot Friend_Index_Image_Button.Font Then btnFont_02.Dispose()
         ' Lines are joined with vbCrLf. Type "F" shows Button_01 only. Type "S" adds Button_02,
         ' then Button_04 when Fuka_Line is "Y". Types "M" and "L" can show all four lines in the
         ' order 01, 02, 03, 04.

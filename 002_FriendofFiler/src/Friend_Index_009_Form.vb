@@ -93,6 +93,8 @@ Public Class Friend_Index_009_Form
                 Friend_Index_Button.Font = New Font(tmpIndex_Button_Font.FontFamily, 9, FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New Font(tmpIndex_Image_Button_Font.FontFamily, 7.25)
+        If tmpIndex_Button_Font IsNot Me.Font AndAlso tmpIndex_Button_Font IsNot Friend_Index_Button.Font Then tmpIndex_Button_Font.Dispose()
+        If tmpIndex_Image_Button_Font IsNot Me.Font AndAlso tmpIndex_Image_Button_Font IsNot Friend_Index_Image_Button.Font Then tmpIndex_Image_Button_Font.Dispose()
 
         '
         '　インデックスボタンは削除又は非表示ですか

@@ -115,6 +115,8 @@ Public Class Friend_Index_013_Form
 
         Friend_Index_Image_Button.Font = New Font(FontSmall.FontFamily,
          7.25)
+        If FontBig IsNot Me.Font AndAlso FontBig IsNot Friend_Index_Button.Font Then FontBig.Dispose()
+        If FontSmall IsNot Me.Font AndAlso FontSmall IsNot Friend_Index_Image_Button.Font Then FontSmall.Dispose()
 
         ' Only statuses A, D and H set text, colour and icon. Any other status leaves the button
         ' unchanged.

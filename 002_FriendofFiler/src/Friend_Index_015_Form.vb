@@ -101,6 +101,8 @@ Public Class Friend_Index_015_Form
         End Select
 
         Me.Friend_Index_Image_Button.Font = New Font(wkImageFont.FontFamily, 7.25)
+        If wkButtonFont IsNot Me.Font AndAlso wkButtonFont IsNot Me.Friend_Index_Button.Font Then wkButtonFont.Dispose()
+        If wkImageFont IsNot Me.Font AndAlso wkImageFont IsNot Me.Friend_Index_Image_Button.Font Then wkImageFont.Dispose()
 
         ' For any status other than A, D or H, only the fonts are applied. Text, colours and icon
         ' keep whatever they showed before.

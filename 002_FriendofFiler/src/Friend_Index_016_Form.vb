@@ -88,6 +88,8 @@ Public Class Friend_Index_016_Form
         End Select
         ' The image button font is always 7.25 point, whatever the option.
         Friend_Index_Image_Button.Font = New Font(pIndex_Image_Button_Font.FontFamily, 7.25)
+        If pIndex_Button_Font IsNot Me.Font AndAlso pIndex_Button_Font IsNot Friend_Index_Button.Font Then pIndex_Button_Font.Dispose()
+        If pIndex_Image_Button_Font IsNot Me.Font AndAlso pIndex_Image_Button_Font IsNot Friend_Index_Image_Button.Font Then pIndex_Image_Button_Font.Dispose()
         Select Case dtIndex(pvIndex_Entry - 1).Status
             Case "A",
                 "D",

@@ -130,6 +130,8 @@ Public Class Friend_Index_017_Form
         End Select
 
         Friend_Index_Image_Button.Font = New Font(pvImage_Font.FontFamily, 7.25)
+        If pvButton_Font IsNot Me.Font AndAlso pvButton_Font IsNot Friend_Index_Button.Font Then pvButton_Font.Dispose()
+        If pvImage_Font IsNot Me.Font AndAlso pvImage_Font IsNot Friend_Index_Image_Button.Font Then pvImage_Font.Dispose()
 
         '表示が必要な場合にはボタンを表示する
         Select Case dtIndex(pvIndex_Entry - 1).Status

@@ -91,6 +91,8 @@ Public Class Friend_Index_018_Form
                 Me.Friend_Index_Button.Font = New Font(pvFont_B.FontFamily, 9, FontStyle.Bold)
         End Select
         Me.Friend_Index_Image_Button.Font = New Font(pvFont_I.FontFamily, 7.25)
+        If pvFont_B IsNot Me.Font AndAlso pvFont_B IsNot Me.Friend_Index_Button.Font Then pvFont_B.Dispose()
+        If pvFont_I IsNot Me.Font AndAlso pvFont_I IsNot Me.Friend_Index_Image_Button.Font Then pvFont_I.Dispose()
         Select Case dtIndex(pvIndex_Entry - 1).Status
             Case "A", "D", "H"
                 Select Case dtIndex(pvIndex_Entry - 1).Index_Type

@@ -127,6 +127,8 @@ Public Class Friend_Index_021_Form
                 Friend_Index_Button.Font = New Font(pvIndex_Font.FontFamily, 9, FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New Font(pvIndex_Folder_Font.FontFamily, 7.25)
+        If pvIndex_Font IsNot Me.Font AndAlso pvIndex_Font IsNot Friend_Index_Button.Font Then pvIndex_Font.Dispose()
+        If pvIndex_Folder_Font IsNot Me.Font AndAlso pvIndex_Folder_Font IsNot Friend_Index_Image_Button.Font Then pvIndex_Folder_Font.Dispose()
         '●　インデックステキスト下処理①
         Select Case dtIndex(pvIndex_Entry - 1).Status
             Case "A"c, "D"c, "H"c

@@ -95,6 +95,8 @@ Public Class Friend_Index_022_Form
                 Friend_Index_Button.Font = New Font(pvsFont1.FontFamily, 9, Drawing.FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New Font(pvsFont2.FontFamily, 7.25)
+        If pvsFont1 IsNot Me.Font AndAlso pvsFont1 IsNot Friend_Index_Button.Font Then pvsFont1.Dispose()
+        If pvsFont2 IsNot Me.Font AndAlso pvsFont2 IsNot Friend_Index_Image_Button.Font Then pvsFont2.Dispose()
 
         ' Only status A, D or H updates text, colours and icon. Any other status keeps what the
         ' buttons already show, though the fonts above are still reset.

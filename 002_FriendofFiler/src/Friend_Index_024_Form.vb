@@ -143,6 +143,8 @@ Public Class Friend_Index_024_Form
 
         ' The image button font is always 7.25 point regular, whatever the option.
         Friend_Index_Image_Button.Font = New System.Drawing.Font(g2.FontFamily, 7.25)
+        If g1 IsNot Me.Font AndAlso g1 IsNot Friend_Index_Button.Font Then g1.Dispose()
+        If g2 IsNot Me.Font AndAlso g2 IsNot Friend_Index_Image_Button.Font Then g2.Dispose()
 
         ' Only status A, H or D goes on to text, colour and icon. Any other status exits here, so
         ' the tab keeps whatever text, colours and image it had before.

@@ -97,6 +97,7 @@ Public Class Friend_Index_025_Form
                 dtOption_Select_25 = 0
                 Friend_Index_Button.Font = New Font(Wf_Font_Data.FontFamily, 9, FontStyle.Bold)
         End Select
+        If Wf_Font_Data IsNot Me.Font AndAlso Wf_Font_Data IsNot Friend_Index_Button.Font Then Wf_Font_Data.Dispose()
         ' 選択されたフォントを設定
         Wf_Font_Data = Friend_Index_Image_Button.Font
         Select Case dtOption_Select_25
@@ -104,6 +105,7 @@ Public Class Friend_Index_025_Form
             Case Else
                 Friend_Index_Image_Button.Font = New Font(Wf_Font_Data.FontFamily, 7.25)
         End Select
+        If Wf_Font_Data IsNot Me.Font AndAlso Wf_Font_Data IsNot Friend_Index_Image_Button.Font Then Wf_Font_Data.Dispose()
         '
         Select Case dtIndex(pvIndex_Entry - 1).Status
             Case "A", "D", "H"

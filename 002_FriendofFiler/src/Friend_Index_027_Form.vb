@@ -105,6 +105,8 @@ Public Class Friend_Index_027_Form
         End Select
 
         Me.Friend_Index_Image_Button.Font = New Font(pvFont_I.FontFamily, 7.25)
+        If pvFont_B IsNot Me.Font AndAlso pvFont_B IsNot Me.Friend_Index_Button.Font Then pvFont_B.Dispose()
+        If pvFont_I IsNot Me.Font AndAlso pvFont_I IsNot Me.Friend_Index_Image_Button.Font Then pvFont_I.Dispose()
 
         ' Only statuses "A", "D" and "H" are drawn. Any other status returns with the label,
         ' colours and icon left as they were.

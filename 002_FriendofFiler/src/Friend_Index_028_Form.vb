@@ -108,6 +108,8 @@ Public Class Friend_Index_028_Form
                 Friend_Index_Button.Font = New Font(pdFont_B.FontFamily, 9.0, FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New Font(pdFont_I.FontFamily, 7.25)
+        If pdFont_B IsNot Me.Font AndAlso pdFont_B IsNot Friend_Index_Button.Font Then pdFont_B.Dispose()
+        If pdFont_I IsNot Me.Font AndAlso pdFont_I IsNot Friend_Index_Image_Button.Font Then pdFont_I.Dispose()
 
         ' Statuses other than A, D and H leave the text, colours and icon as they were. An
         ' Index_Type outside F, S, M and L keeps the old text but still gets colours and an icon.

@@ -103,6 +103,8 @@ Public Class Friend_Index_029_Form
         End Select
 
         Friend_Index_Image_Button.Font = New Font(wrkButton_Image_Font.FontFamily, 7.25)
+        If wrkButton_Font IsNot Me.Font AndAlso wrkButton_Font IsNot Friend_Index_Button.Font Then wrkButton_Font.Dispose()
+        If wrkButton_Image_Font IsNot Me.Font AndAlso wrkButton_Image_Font IsNot Friend_Index_Image_Button.Font Then wrkButton_Image_Font.Dispose()
 
         ' Only statuses "A", "D" and "H" set text, colours and icon. Any other status leaves the
         ' tile as it was.

@@ -103,6 +103,8 @@ Public Class Friend_Index_030_Form
         End Select
 
         Friend_Index_Image_Button.Font = New Font(pvImage_Font.FontFamily, 7.25!)
+        If pvButton_Font IsNot Me.Font AndAlso pvButton_Font IsNot Friend_Index_Button.Font Then pvButton_Font.Dispose()
+        If pvImage_Font IsNot Me.Font AndAlso pvImage_Font IsNot Friend_Index_Image_Button.Font Then pvImage_Font.Dispose()
         ' Statuses other than A, D and H exit here and leave the previous text, colours and icon
         ' as they were.
         Select Case dtIndex(pvIndex_Entry - 1).Status

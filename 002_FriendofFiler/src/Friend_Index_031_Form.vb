@@ -161,6 +161,8 @@ Public Class Friend_Index_031_Form
         End Select
 
         Me.Friend_Index_Image_Button.Font = New System.Drawing.Font(FontFamily_Tmp.FontFamily, 7.25)
+        If FontFamily_Temp IsNot Me.Font AndAlso FontFamily_Temp IsNot Me.Friend_Index_Button.Font Then FontFamily_Temp.Dispose()
+        If FontFamily_Tmp IsNot Me.Font AndAlso FontFamily_Tmp IsNot Me.Friend_Index_Image_Button.Font Then FontFamily_Tmp.Dispose()
 
         Select Case Friend_Module_Table.dtIndex(pvIndex_Entry - 1).Status
             Case "A", "D", "H"

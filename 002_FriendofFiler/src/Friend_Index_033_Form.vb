@@ -133,6 +133,8 @@ Public Class Friend_Index_033_Form
         End Select
 
         Friend_Index_Image_Button.Font = New Font(Temporary_Font_Image.FontFamily, 7.25)
+        If Temporary_Font IsNot Me.Font AndAlso Temporary_Font IsNot Friend_Index_Button.Font Then Temporary_Font.Dispose()
+        If Temporary_Font_Image IsNot Me.Font AndAlso Temporary_Font_Image IsNot Friend_Index_Image_Button.Font Then Temporary_Font_Image.Dispose()
 
         '--- ボタンテキストセットアップ
         Select Case dtIndex(pvIndex_Entry - 1).Status

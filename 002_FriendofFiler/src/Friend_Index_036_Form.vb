@@ -106,6 +106,8 @@ Public Class Friend_Index_036_Form
         End Select
 
         Friend_Index_Image_Button.Font = New Font(wkFont02.FontFamily, 7.25)
+        If wkFont01 IsNot Me.Font AndAlso wkFont01 IsNot Friend_Index_Button.Font Then wkFont01.Dispose()
+        If wkFont02 IsNot Me.Font AndAlso wkFont02 IsNot Friend_Index_Image_Button.Font Then wkFont02.Dispose()
 
         ' Text, colours and icon are set only for status A, H or D. Any other status leaves the
         ' button as it was.

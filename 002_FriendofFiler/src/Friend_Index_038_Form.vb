@@ -151,6 +151,8 @@ Public Class Friend_Index_038_Form
         End Select
 
         Friend_Index_Image_Button.Font = New Font(pvFont_02.FontFamily, 7.25F)
+        If pvFont_01 IsNot Me.Font AndAlso pvFont_01 IsNot Friend_Index_Button.Font Then pvFont_01.Dispose()
+        If pvFont_02 IsNot Me.Font AndAlso pvFont_02 IsNot Friend_Index_Image_Button.Font Then pvFont_02.Dispose()
 
         With dtIndex(pvIndex_Entry - 1)
 

@@ -94,6 +94,8 @@ Public Class Friend_Index_040_Form
                 Friend_Index_Button.Font = New Font(Select_Font_01.FontFamily, 9, FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New Font(Select_Font_02.FontFamily, 7.25)
+        If Select_Font_01 IsNot Me.Font AndAlso Select_Font_01 IsNot Friend_Index_Button.Font Then Select_Font_01.Dispose()
+        If Select_Font_02 IsNot Me.Font AndAlso Select_Font_02 IsNot Friend_Index_Image_Button.Font Then Select_Font_02.Dispose()
         ' Only statuses A, D and H get a caption, colours and an icon. For any other status the
         ' controls keep what they showed before.
         Select Case dtIndex(pvIndex_Entry - 1).Status

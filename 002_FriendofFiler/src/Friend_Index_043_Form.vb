@@ -122,6 +122,8 @@ Public Class Friend_Index_043_Form
                 Exit Select
         End Select
         Friend_Index_Image_Button.Font = New Font(w_Font_Image.FontFamily, 7.25)                'Index Check Font Size !
+        If w_Font IsNot Me.Font AndAlso w_Font IsNot Friend_Index_Button.Font Then w_Font.Dispose()
+        If w_Font_Image IsNot Me.Font AndAlso w_Font_Image IsNot Friend_Index_Image_Button.Font Then w_Font_Image.Dispose()
 
         Select Case dtIndex(pvIndex_Entry - 1).Status
             Case "A", "D", "H"

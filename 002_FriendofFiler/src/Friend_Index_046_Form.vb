@@ -124,6 +124,8 @@ Public Class Friend_Index_046_Form
                 Friend_Index_Button.Font = New Font(dcFolder_Font.FontFamily, 9, FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New Font(dcFile_Font.FontFamily, 7.25)
+        If dcFolder_Font IsNot Me.Font AndAlso dcFolder_Font IsNot Friend_Index_Button.Font Then dcFolder_Font.Dispose()
+        If dcFile_Font IsNot Me.Font AndAlso dcFile_Font IsNot Friend_Index_Image_Button.Font Then dcFile_Font.Dispose()
 
         ' Only statuses "A", "D" and "H" are drawn. Any other status leaves the text, colours and
         ' icon as they were.

@@ -116,6 +116,8 @@ Public Class Friend_Index_047_Form
     End Select
 
     Friend_Index_Image_Button.Font = New System.Drawing.Font(FM_Index_Image_Button_Font_Work.FontFamily, 7.25)
+    If FM_Index_Data_Button_Font_Work IsNot Me.Font AndAlso FM_Index_Data_Button_Font_Work IsNot Friend_Index_Button.Font Then FM_Index_Data_Button_Font_Work.Dispose()
+    If FM_Index_Image_Button_Font_Work IsNot Me.Font AndAlso FM_Index_Image_Button_Font_Work IsNot Friend_Index_Image_Button.Font Then FM_Index_Image_Button_Font_Work.Dispose()
 
     Select Case dtIndex(pvIndex_Entry - 1).Status
       Case "A", "D", "H"

@@ -101,6 +101,8 @@ Public Class Friend_Index_048_Form
                 Me.Friend_Index_Button.Font = New Font(drIndex_Button.FontFamily, 9, FontStyle.Bold)
         End Select
         Me.Friend_Index_Image_Button.Font = New Font(drIndex_Image.FontFamily, 7.25)
+        If drIndex_Button IsNot Me.Font AndAlso drIndex_Button IsNot Me.Friend_Index_Button.Font Then drIndex_Button.Dispose()
+        If drIndex_Image IsNot Me.Font AndAlso drIndex_Image IsNot Me.Friend_Index_Image_Button.Font Then drIndex_Image.Dispose()
 
         ' Lines are joined with vbNewLine. F gives Button_01 only. S adds Button_02, then
         ' Button_04 when Fuka_Line is "Y". M and L add Button_02, Button_03 when Comment_Line is
