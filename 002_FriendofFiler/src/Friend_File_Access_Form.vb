@@ -128,7 +128,6 @@ Public Class Friend_File_Access_Form
         ' The timer is stopped first so no other tick runs while this step is working. It is
         ' enabled again at the end only if more steps remain.
         Friend_File_Proc_Timer.Enabled = False
-        Friend_File_Proc_Timer.Dispose()
         Select Case dtFile_Call_Reqest
             Case "Delete"
                 Select Case dtFile_Access_Mode

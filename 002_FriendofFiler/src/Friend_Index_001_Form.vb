@@ -178,6 +178,8 @@ Public Class Friend_Index_001_Form
 
         ' The image button keeps its font family and uses a fixed 7.25 point size.
         Friend_Index_Image_Button.Font = New Font(wkFont_F.FontFamily, 7.25)
+        If wkFont IsNot Me.Font AndAlso wkFont IsNot Friend_Index_Button.Font Then wkFont.Dispose()
+        If wkFont_F IsNot Me.Font AndAlso wkFont_F IsNot Friend_Index_Image_Button.Font Then wkFont_F.Dispose()
 
         ' Only statuses "A", "D" and "H" update text, colours and icon. Any other status leaves
         ' the previous appearance unchanged.
@@ -962,9 +964,8 @@ Public Class Friend_Index_001_Form
 
     Private Sub Friend_Index_Image_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Index_Image_Button.MouseHover
 
-        ' Index_Tipタイマー無効化、ディスポース
+        ' Index_Tipタイマー無効化
         Friend_Index_Tool_Timer.Enabled = False
-        Friend_Index_Tool_Timer.Dispose()
 
         ' マウスの位置
         dtTool_Mouse_Point = New Point(Cursor.Position.X, Cursor.Position.Y)
@@ -982,9 +983,8 @@ Public Class Friend_Index_001_Form
 
     Private Sub Friend_Index_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Index_Button.MouseHover
 
-        ' Index_Tipタイマー無効化、ディスポース
+        ' Index_Tipタイマー無効化
         Friend_Index_Tool_Timer.Enabled = False
-        Friend_Index_Tool_Timer.Dispose()
 
         ' マウスの位置
         dtTool_Mouse_Point = New Point(Cursor.Position.X, Cursor.Position.Y)
@@ -1002,9 +1002,8 @@ Public Class Friend_Index_001_Form
 
     Private Sub Friend_Index_Tool_Timer_Tick(sender As Object, e As EventArgs) Handles Friend_Index_Tool_Timer.Tick
 
-        ' MouseHover タイマー無効化、ディスポース
+        ' MouseHover タイマー無効化
         Friend_Index_Tool_Timer.Enabled = False
-        Friend_Index_Tool_Timer.Dispose()
 
         ' The tip is shown only if the cursor has not moved since the hover that started the
         ' timer. It is placed directly below the tab.

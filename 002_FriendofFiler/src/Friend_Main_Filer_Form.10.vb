@@ -66,7 +66,6 @@ Partial Public Class Friend_Main_Filer_Form
         Dim rcMsgResult As MsgBoxResult
         Dim dcDrive_Info As System.IO.DriveInfo
         '
-        Friend_Filer_Menu_Button_Timer.Dispose()
         ' Stopping the timer makes the tick run once per click.
         Friend_Filer_Menu_Button_Timer.Enabled = False
         ' The drive list is built once; while dtDrive_Entry is above zero, later openings reuse
@@ -412,7 +411,6 @@ Partial Public Class Friend_Main_Filer_Form
     Private Sub Friend_Filer_Image_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Filer_Image_Button.MouseHover
         '
         Friend_Main_Tool_Timer.Enabled = False
-        Friend_Main_Tool_Timer.Dispose()
         ' The button name and cursor position are stored before the timer starts, so both are set
         ' when it fires.
         dtTool_Mouse_Select = "Friend_Filer_Image_Button"
@@ -423,7 +421,6 @@ Partial Public Class Friend_Main_Filer_Form
     Private Sub Friend_Filer_Data_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Filer_Data_Button.MouseHover
         '
         Friend_Main_Tool_Timer.Enabled = False
-        Friend_Main_Tool_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Filer_Data_Button"
         dtTool_Mouse_Point = New System.Drawing.Point(Cursor.Position.X, Cursor.Position.Y)
         Friend_Main_Tool_Timer.Interval = dtTool_Mag_Interval_Time
@@ -432,7 +429,6 @@ Partial Public Class Friend_Main_Filer_Form
     Private Sub Friend_Filer_Menu_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Filer_Menu_Button.MouseHover
         '
         Friend_Main_Tool_Timer.Enabled = False
-        Friend_Main_Tool_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Filer_Menu_Button"
         dtTool_Mouse_Point = New System.Drawing.Point(Cursor.Position.X, Cursor.Position.Y)
         Friend_Main_Tool_Timer.Interval = dtTool_Mag_Interval_Time
@@ -441,7 +437,6 @@ Partial Public Class Friend_Main_Filer_Form
     Private Sub Friend_Filer_Menu_Help_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Filer_Menu_Help_Button.MouseHover
         '
         Friend_Main_Tool_Timer.Enabled = False
-        Friend_Main_Tool_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Filer_Menu_Help_Button"
         dtTool_Mouse_Point = New System.Drawing.Point(Cursor.Position.X, Cursor.Position.Y)
         Friend_Main_Tool_Timer.Interval = dtTool_Mag_Interval_Time
@@ -450,7 +445,6 @@ Partial Public Class Friend_Main_Filer_Form
     Private Sub Friend_Filer_Menu_Term_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Filer_Menu_Term_Button.MouseHover
         '
         Friend_Main_Tool_Timer.Enabled = False
-        Friend_Main_Tool_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Filer_Menu_Term_Button"
         dtTool_Mouse_Point = New System.Drawing.Point(Cursor.Position.X, Cursor.Position.Y)
         Friend_Main_Tool_Timer.Interval = dtTool_Mag_Interval_Time
@@ -459,7 +453,6 @@ Partial Public Class Friend_Main_Filer_Form
     Private Sub Friend_Filer_Title_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Filer_Title_Button.MouseHover
         '
         Friend_Main_Tool_Timer.Enabled = False
-        Friend_Main_Tool_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Filer_Title_Button"
         dtTool_Mouse_Point = New System.Drawing.Point(Cursor.Position.X, Cursor.Position.Y)
         Friend_Main_Tool_Timer.Interval = dtTool_Mag_Interval_Time

@@ -7,7 +7,6 @@ Partial Public Class Friend_Main_Filer_Form
     ''' </summary>
     Private Sub Friend_Filer_Index_Close_Button_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles Friend_Filer_Index_Close_Button.MouseHover
         Friend_Main_Tool_Timer.Enabled = False
-        Friend_Main_Tool_Timer.Dispose()
         ' This string must match a Case label in Friend_Main_Tool_Timer_Tick exactly, or no
         ' tooltip is shown.
         dtTool_Mouse_Select = "Friend_Filer_Index_Close_Button"
@@ -22,7 +21,6 @@ Partial Public Class Friend_Main_Filer_Form
     ''' </summary>
     Private Sub Friend_Filer_Index_Open_Button_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles Friend_Filer_Index_Open_Button.MouseHover
         Friend_Main_Tool_Timer.Enabled = False
-        Friend_Main_Tool_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Filer_Index_Open_Button"
         dtTool_Mouse_Point = New Point(Cursor.Position.X, Cursor.Position.Y)
         Friend_Main_Tool_Timer.Interval = dtTool_Mag_Interval_Time
@@ -30,7 +28,6 @@ Partial Public Class Friend_Main_Filer_Form
     End Sub
     Private Sub Friend_Filer_Sort_Button_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles Friend_Filer_Sort_Button.MouseHover
         Friend_Main_Tool_Timer.Enabled = False
-        Friend_Main_Tool_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Filer_Sort_Button"
         dtTool_Mouse_Point = New Point(Cursor.Position.X, Cursor.Position.Y)
         Friend_Main_Tool_Timer.Interval = dtTool_Mag_Interval_Time
@@ -38,7 +35,6 @@ Partial Public Class Friend_Main_Filer_Form
     End Sub
     Private Sub Friend_Filer_Menu_UP_Button_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles Friend_Filer_Menu_UP_Button.MouseHover
         Friend_Main_Tool_Timer.Enabled = False
-        Friend_Main_Tool_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Filer_Menu_UP_Button"
         dtTool_Mouse_Point = New Point(Cursor.Position.X, Cursor.Position.Y)
         Friend_Main_Tool_Timer.Interval = dtTool_Mag_Interval_Time
@@ -46,7 +42,6 @@ Partial Public Class Friend_Main_Filer_Form
     End Sub
     Private Sub Friend_Filer_Menu_DOWN_Button_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles Friend_Filer_Menu_DOWN_Button.MouseHover
         Friend_Main_Tool_Timer.Enabled = False
-        Friend_Main_Tool_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Filer_Menu_DOWN_Button"
         dtTool_Mouse_Point = New Point(Cursor.Position.X, Cursor.Position.Y)
         Friend_Main_Tool_Timer.Interval = dtTool_Mag_Interval_Time
@@ -57,7 +52,6 @@ Partial Public Class Friend_Main_Filer_Form
     ''' </summary>
     Private Sub Friend_Main_Tool_Timer_Tick(sender As Object, e As EventArgs) Handles Friend_Main_Tool_Timer.Tick
         Friend_Main_Tool_Timer.Enabled = False
-        Friend_Main_Tool_Timer.Dispose()
         ' The tooltip appears only if the pointer is on exactly the same pixel as when the hover
         ' began.
         If dtTool_Mouse_Point = New Point(Cursor.Position.X, Cursor.Position.Y) Then

@@ -317,7 +317,6 @@ Partial Public Class Friend_Main_Filer_Form
         ' The timer is stopped and disabled first, so one drop is handled by one tick only.
         Friend_Main_Drop_Timer.Stop()
         Friend_Main_Drop_Timer.Enabled = False
-        Friend_Main_Drop_Timer.Dispose()
 
         ' The folder index form is closed before any dialog opens. Only the N path reopens it, at
         ' the end, after the rebuild.

@@ -237,7 +237,6 @@ Partial Public Class Folder_Mente_Form
         ' Stopping first drops any countdown left from an earlier hover, so that control's hint
         ' does not fire now.
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         ' The name is set before the timer starts again, so it is already in place when the tick
         ' comes. It is a literal, so renaming this handler does not change it.
         dtTool_Mouse_Select = "Friend_HDR_Panel_MouseHover"
@@ -255,7 +254,6 @@ Partial Public Class Folder_Mente_Form
     ''' </summary>
     Private Sub Mente_Form_Button_MouseHover(sender As Object, e As EventArgs) Handles Mente_Form_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Mente_Form_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -267,7 +265,6 @@ Partial Public Class Folder_Mente_Form
     ''' </summary>
     Private Sub Mente_Menu_Button_MouseHover(sender As Object, e As EventArgs) Handles Mente_Menu_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Mente_Menu_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -279,7 +276,6 @@ Partial Public Class Folder_Mente_Form
     ''' </summary>
     Private Sub Mente_Page_UP_Button_MouseHover(sender As Object, e As EventArgs) Handles Mente_Page_UP_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Mente_Page_UP_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -293,7 +289,6 @@ Partial Public Class Folder_Mente_Form
     ''' </summary>
     Private Sub Mente_Page_DOWN_Button_MouseHover(sender As Object, e As EventArgs) Handles Mente_Page_DOWN_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Mente_Page_DOWN_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -304,7 +299,6 @@ Partial Public Class Folder_Mente_Form
     ''' </summary>
     Private Sub Mente_DROP_Button_MouseHover(sender As Object, e As EventArgs) Handles Mente_DROP_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Mente_DROP_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -316,7 +310,6 @@ Partial Public Class Folder_Mente_Form
     ''' </summary>
     Private Sub Mente_Delete_Button_MouseHover(sender As Object, e As EventArgs) Handles Mente_Delete_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Mente_Delete_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -327,7 +320,6 @@ Partial Public Class Folder_Mente_Form
     ''' </summary>
     Private Sub Mente_UNDO_Button_MouseHover(sender As Object, e As EventArgs) Handles Mente_UNDO_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Mente_UNDO_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -340,7 +332,6 @@ Partial Public Class Folder_Mente_Form
     ''' </summary>
     Private Sub Mente_Line_UP_Button_MouseHover(sender As Object, e As EventArgs) Handles Mente_Line_UP_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Mente_Line_UP_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -352,7 +343,6 @@ Partial Public Class Folder_Mente_Form
     ''' </summary>
     Private Sub Mente_Line_DOWN_Button_MouseHover(sender As Object, e As EventArgs) Handles Mente_Line_DOWN_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Mente_Line_DOWN_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -364,7 +354,6 @@ Partial Public Class Folder_Mente_Form
     ''' </summary>
     Private Sub Mente_アンカー_Button_MouseHover(sender As Object, e As EventArgs) Handles Mente_アンカー_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Mente_アンカー_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -376,7 +365,6 @@ Partial Public Class Folder_Mente_Form
     ''' </summary>
     Private Sub Mente_Index_削除_未使用_Button_MouseHover(sender As Object, e As EventArgs) Handles Mente_Index_削除_未使用_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Mente_Index_削除_未使用_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -388,7 +376,6 @@ Partial Public Class Folder_Mente_Form
     ''' </summary>
     Private Sub Mente_Index_未使用_追加_Button_MouseHover(sender As Object, e As EventArgs) Handles Mente_Index_未使用_追加_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Mente_Index_未使用_追加_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True

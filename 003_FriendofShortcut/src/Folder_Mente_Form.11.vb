@@ -6,7 +6,6 @@ Partial Public Class Folder_Mente_Form
         ' Disabling before re-enabling restarts the countdown. Moving to another button drops the
         ' pending tooltip, so only the last hovered button is shown.
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         ' This key must match a Case label in the Tick handler character for character, or no
         ' tooltip appears.
         dtTool_Mouse_Select = "Mente_All_Check_Button_MouseHover"
@@ -19,7 +18,6 @@ Partial Public Class Folder_Mente_Form
     ''' </summary>
     Private Sub Mente_ReSet_Button_MouseHover(sender As Object, e As EventArgs) Handles Mente_ReSet_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Mente_ReSet_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -27,7 +25,6 @@ Partial Public Class Folder_Mente_Form
 
     Private Sub Mente_Menu_Re_Set_Button_MouseHover(sender As Object, e As EventArgs) Handles Mente_Menu_Re_Set_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Mente_Menu_Re_Set_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -35,7 +32,6 @@ Partial Public Class Folder_Mente_Form
 
     Private Sub Mente_Panel_Button_MouseHover(sender As Object, e As EventArgs) Handles Mente_Panel_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Mente_Panel_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -44,7 +40,6 @@ Partial Public Class Folder_Mente_Form
     Private Sub Friend_Tool_Msg_Timer_Tick(sender As Object, e As EventArgs) Handles Friend_Tool_Msg_Timer.Tick
         ' Stopped first so that each hover gives at most one Tick.
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
 
         ' The cursor is sampled here and again after each wait below.
         dtTool_Mouse_Point = New System.Drawing.Point(Cursor.Position.X, Cursor.Position.Y)   'カーソル位置を取得

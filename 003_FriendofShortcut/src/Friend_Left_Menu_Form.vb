@@ -344,7 +344,6 @@ Public Class Friend_Left_Menu_Form
         ' The timer is stopped on every tick and restarted only by the branches that keep the menu
         ' open. Every path that falls through to the end closes the menu.
         Friend_Left_Menu_Close_Timer.Enabled = False
-        Friend_Left_Menu_Close_Timer.Dispose()
 
         ' Both rectangle and cursor are in screen coordinates. One count is shared by both
         ' branches. For example, with dtOption_Select_39 = 5, two ticks with the cursor inside and

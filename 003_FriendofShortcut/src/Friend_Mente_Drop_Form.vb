@@ -54,7 +54,6 @@ Public Class Friend_Mente_Drop_Form
 
         Friend_Drop_Timer.Stop()
         Friend_Drop_Timer.Enabled = False
-        Friend_Drop_Timer.Dispose()
 
         Friend_Module_Table.dtDrop_Index_Proc_Mode = "F"
         Friend_Module_Table.dtDrop_Index_Status = "N"

@@ -1382,7 +1382,6 @@ Public Class Friend_Mente_Index_Update_Form
         '********************************************************
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         ' Hover handlers only restart the shared timer and record which control the pointer rests
         ' on. The tag must match a Case label in Friend_Tool_Msg_Timer_Tick exactly, or no tip
         ' appears.
@@ -1402,7 +1401,6 @@ Public Class Friend_Mente_Index_Update_Form
         '********************************************************
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         ' The tag must match its Case label in the timer tick.
         dtTool_Mouse_Select = "Friend_Update_Form_リセット_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
@@ -1420,7 +1418,6 @@ Public Class Friend_Mente_Index_Update_Form
         '********************************************************
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         ' The tag must match its Case label in the timer tick.
         dtTool_Mouse_Select = "Friend_Update_Form_反映_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
@@ -1438,7 +1435,6 @@ Public Class Friend_Mente_Index_Update_Form
         '********************************************************
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         ' The tag must match its Case label in the timer tick.
         dtTool_Mouse_Select = "Friend_Update_Form_キャンセル_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
@@ -1456,7 +1452,6 @@ Public Class Friend_Mente_Index_Update_Form
         '********************************************************
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         ' The tag must match its Case label in the timer tick.
         dtTool_Mouse_Select = "Friend_Updata_GroupBox_Image_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
@@ -1474,7 +1469,6 @@ Public Class Friend_Mente_Index_Update_Form
         '********************************************************
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Update_GroupBox_Index_Size_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -1492,7 +1486,6 @@ Public Class Friend_Mente_Index_Update_Form
 
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Update_GroupBox_Index_Icon_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -1509,7 +1502,6 @@ Public Class Friend_Mente_Index_Update_Form
         '********************************************************
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Update_GroupBox_Data_Image_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -1526,7 +1518,6 @@ Public Class Friend_Mente_Index_Update_Form
         '********************************************************
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Update_GroupBox_Color_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -1543,7 +1534,6 @@ Public Class Friend_Mente_Index_Update_Form
         '********************************************************
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Update_Image_Before_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -1560,7 +1550,6 @@ Public Class Friend_Mente_Index_Update_Form
         '********************************************************
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Update_Image_After_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -1577,7 +1566,6 @@ Public Class Friend_Mente_Index_Update_Form
         '********************************************************
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Update_Image_Select_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -1595,7 +1583,6 @@ Public Class Friend_Mente_Index_Update_Form
 
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Update_GroupBox_Comment_Update_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -1612,7 +1599,6 @@ Public Class Friend_Mente_Index_Update_Form
         '********************************************************
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Update_Image_Comment_CheckBox_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -1629,7 +1615,6 @@ Public Class Friend_Mente_Index_Update_Form
         '********************************************************
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Update_Image_Comment_TextBox_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -1646,7 +1631,6 @@ Public Class Friend_Mente_Index_Update_Form
         '********************************************************
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Update_Image_Comment_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -1660,7 +1644,6 @@ Public Class Friend_Mente_Index_Update_Form
 
         ' The timer is single-shot: it stops itself first, so each hover shows at most one tip.
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         ' A tip is shown only if the cursor stays still across two 300 ms samples, about 600 ms
         ' after the tick. Any movement drops the tip.
         dtTool_Mouse_Point = New Point(Cursor.Position.X, Cursor.Position.Y)

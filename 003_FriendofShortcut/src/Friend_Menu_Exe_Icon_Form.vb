@@ -652,7 +652,6 @@ Public Class Friend_Menu_Exe_Icon_Form
         ' after the last hover. The string set below must match a Case label in the Tick handler
         ' exactly, or no help is shown.
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_Exe_Term_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -662,7 +661,6 @@ Public Class Friend_Menu_Exe_Icon_Form
     Private Sub Friend_Menu_Exe_ListBox_MouseHover(sender As Object, e As EventArgs) Handles Friend_Menu_Exe_ListBox.MouseHover
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_Exe_ListBox_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -672,7 +670,6 @@ Public Class Friend_Menu_Exe_Icon_Form
     Private Sub Friend_Menu_Exe_UP_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Menu_Exe_UP_Button.MouseHover
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_Exe_UP_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -682,7 +679,6 @@ Public Class Friend_Menu_Exe_Icon_Form
     Private Sub Friend_Menu_Exe_HOLD_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Menu_Exe_HOLD_Button.MouseHover
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_Exe_HOLD_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -692,7 +688,6 @@ Public Class Friend_Menu_Exe_Icon_Form
     Private Sub Friend_Menu_Exe_DOWN_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Menu_Exe_DOWN_Button.MouseHover
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_Exe_DOWN_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -702,7 +697,6 @@ Public Class Friend_Menu_Exe_Icon_Form
     Private Sub Friend_Menu_Exe_Kaku_TextBox_MouseHover(sender As Object, e As EventArgs) Handles Friend_Menu_Exe_Kaku_TextBox.MouseHover
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_Exe_Kaku_TextBox_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -716,7 +710,6 @@ Public Class Friend_Menu_Exe_Icon_Form
     Private Sub Friend_Menu_Exe_Image_PictureBox_MouseMove(sender As Object, e As MouseEventArgs) Handles Friend_Menu_Exe_Image_PictureBox.MouseMove
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_Exe_Image_PictureBox_MouseMove"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -726,7 +719,6 @@ Public Class Friend_Menu_Exe_Icon_Form
     Private Sub Friend_Menu_Exe_Path_TextBox_MouseHover(sender As Object, e As EventArgs) Handles Friend_Menu_Exe_Path_TextBox.MouseHover
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_Exe_Path_TextBox_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -736,7 +728,6 @@ Public Class Friend_Menu_Exe_Icon_Form
     Private Sub Friend_Menu_Exe_Add_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Menu_Exe_Add_Button.MouseHover
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_Exe_Add_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -746,7 +737,6 @@ Public Class Friend_Menu_Exe_Icon_Form
     Private Sub Friend_Menu_Exe_Update_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Menu_Exe_Update_Button.MouseHover
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_Exe_Update_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -756,7 +746,6 @@ Public Class Friend_Menu_Exe_Icon_Form
     Private Sub Friend_Menu_Exe_Delete_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Menu_Exe_Delete_Button.MouseHover
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_Exe_Delete_Button_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -766,7 +755,6 @@ Public Class Friend_Menu_Exe_Icon_Form
     Private Sub Friend_Menu_Exe_Path_CheckBox_MouseHover(sender As Object, e As EventArgs) Handles Friend_Menu_Exe_Path_CheckBox.MouseHover
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_Exe_Path_CheckBox_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -776,7 +764,6 @@ Public Class Friend_Menu_Exe_Icon_Form
     Private Sub Friend_Menu_Exe_Operand_TextBox_MouseHover(sender As Object, e As EventArgs) Handles Friend_Menu_Exe_Operand_TextBox.MouseHover
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_Exe_Operand_TextBox_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -786,7 +773,6 @@ Public Class Friend_Menu_Exe_Icon_Form
     Private Sub Friend_Menu_Exe_DriveListBox_MouseHover(sender As Object, e As EventArgs) Handles Friend_Menu_Exe_DriveListBox.MouseHover
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_Exe_DriveListBox_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -796,7 +782,6 @@ Public Class Friend_Menu_Exe_Icon_Form
     Private Sub Friend_Menu_Exe_DirListBox_MouseHover(sender As Object, e As EventArgs) Handles Friend_Menu_Exe_DirListBox.MouseHover
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_Exe_DirListBox_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -806,7 +791,6 @@ Public Class Friend_Menu_Exe_Icon_Form
     Private Sub Friend_Menu_Exe_FileListBox_MouseHover(sender As Object, e As EventArgs) Handles Friend_Menu_Exe_FileListBox.MouseHover
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_Exe_FileListBox_MouseHover"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -817,7 +801,6 @@ Public Class Friend_Menu_Exe_Icon_Form
 
         ' The timer is one-shot: each Tick stops it until the next hover re-arms it.
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
 
         ' The help shows only if the cursor stays still across two 300 ms checks after the timer
         ' interval. Both sleeps block the UI thread, for up to 600 ms.

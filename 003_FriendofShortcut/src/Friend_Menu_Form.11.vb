@@ -9,7 +9,6 @@ Partial Public Class Friend_Menu_Form
     Private Sub Friend_Menu_Term_Timer_Tick(sender As Object, e As EventArgs) Handles Friend_Index_Term_Timer.Tick
 
         Friend_Index_Term_Timer.Enabled = False
-        Friend_Index_Term_Timer.Dispose()
         ' The interval is set in milliseconds from a setting in seconds, for example 5 gives a
         ' 5000 ms tick.
         Friend_Index_Term_Timer.Interval = dtOption_Select_42 * 1000
@@ -127,7 +126,6 @@ Partial Public Class Friend_Menu_Form
     Private Sub Friend_Menu_Hdr_PictureBox_MouseHover(sender As Object, e As EventArgs) Handles Friend_Menu_Hdr_PictureBox.MouseHover
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_Hdr_PictureBox"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -136,7 +134,6 @@ Partial Public Class Friend_Menu_Form
     Private Sub Friend_Menu_HDR_Button_MouseHover(sender As Object, e As EventArgs)
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_HDR_Button"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -146,7 +143,6 @@ Partial Public Class Friend_Menu_Form
     Private Sub Friend_Menu_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Menu_Button.MouseHover
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_Button"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -156,7 +152,6 @@ Partial Public Class Friend_Menu_Form
     Private Sub Friend_Menu_Index_Botton_MouseHover(sender As Object, e As EventArgs) Handles Friend_Menu_Index_Botton.MouseHover
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_Index_Botton"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -166,7 +161,6 @@ Partial Public Class Friend_Menu_Form
     Private Sub Friend_Menu_Mode_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Menu_Mode_Button.MouseHover
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_Mode_Button"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -176,7 +170,6 @@ Partial Public Class Friend_Menu_Form
     Private Sub Friend_Menu_UP_Botton_MouseHover(sender As Object, e As EventArgs) Handles Friend_Menu_UP_Botton.MouseHover
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_UP_Botton"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -186,7 +179,6 @@ Partial Public Class Friend_Menu_Form
     Private Sub Friend_Menu_DOWN_Botton_MouseHover(sender As Object, e As EventArgs) Handles Friend_Menu_DOWN_Botton.MouseHover
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_DOWN_Botton"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -196,7 +188,6 @@ Partial Public Class Friend_Menu_Form
     Private Sub Eriend_Menu_Option_Button_MouseHover(sender As Object, e As EventArgs) Handles Eriend_Menu_Option_Button.MouseHover
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Eriend_Menu_Option_Button"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -206,7 +197,6 @@ Partial Public Class Friend_Menu_Form
     Private Sub Friend_Menu_Mente_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Menu_Mente_Button.MouseHover
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_Mente_Button"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -216,7 +206,6 @@ Partial Public Class Friend_Menu_Form
     Private Sub Friend_Menu_Help_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Menu_Help_Button.MouseHover
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_Help_Button"
         Friend_Tool_Msg_Timer.Interval = dtTool_Msg_Interval_Time
         Friend_Tool_Msg_Timer.Enabled = True
@@ -229,7 +218,6 @@ Partial Public Class Friend_Menu_Form
     Private Sub Friend_Tool_Msg_Timer_Tick(sender As Object, e As EventArgs) Handles Friend_Tool_Msg_Timer.Tick
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Point = New Point(Cursor.Position.X, Cursor.Position.Y)
 
         ' The tooltip shows only if the pointer has not moved across two checks, one at 400 ms and

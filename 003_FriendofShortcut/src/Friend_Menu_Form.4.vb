@@ -391,7 +391,6 @@ Partial Public Class Friend_Menu_Form
         'ヘッダのアイコンをクリックでマウスコントロールメッセージ表示
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_Hdr_PictureBox"
 
         dtTool_Mouse_Point = New Point(Cursor.Position.X, Cursor.Position.Y)

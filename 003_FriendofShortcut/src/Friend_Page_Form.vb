@@ -928,7 +928,6 @@ Public Class Friend_Page_Form
 
         ' The timer is stopped first so that each hover gives at most one tip.
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
 
         dtTool_Mouse_Point = System.Windows.Forms.Cursor.Position
         ' The tip shows only if the cursor stays still across two 300 ms waits; any movement drops
@@ -1002,7 +1001,6 @@ Public Class Friend_Page_Form
 
     Private Sub Friend_Page_Msg_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Page_Msg_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         ' This key must match a Case label in Friend_Tool_Msg_Timer_Tick exactly. Changing it on
         ' one side alone means no tip is shown.
         dtTool_Mouse_Select = "Friend_Page_Msg_Button_MouseHover"
@@ -1015,7 +1013,6 @@ Public Class Friend_Page_Form
 
     Private Sub Friend_Menu_Page_Cancel_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Menu_Page_Cancel_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
 
         dtTool_Mouse_Select = "Friend_Menu_Page_Cancel_Button_MouseHover"
 
@@ -1025,7 +1022,6 @@ Public Class Friend_Page_Form
 
     Private Sub Friend_Page_UP_Plas_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Page_UP_Plas_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
 
         dtTool_Mouse_Select = "Friend_Page_UP_Plas_Button_MouseHover"
 
@@ -1035,7 +1031,6 @@ Public Class Friend_Page_Form
 
     Private Sub Friend_Page_DOUN_Plas_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Page_DOUN_Plas_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
 
         dtTool_Mouse_Select = "Friend_Page_DOUN_Plas_Button_MouseHover"
 
@@ -1045,7 +1040,6 @@ Public Class Friend_Page_Form
 
     Private Sub Friend_Page_HDR_Button_001_MouseHover(sender As Object, e As EventArgs) Handles Friend_Page_HDR_Button_005.MouseHover, Friend_Page_HDR_Button_006.MouseHover, Friend_Page_HDR_Button_007.MouseHover, Friend_Page_HDR_Button_008.MouseHover, Friend_Page_HDR_Button_009.MouseHover, Friend_Page_HDR_Button_004.MouseHover, Friend_Page_HDR_Button_003.MouseHover, Friend_Page_HDR_Button_002.MouseHover, Friend_Page_HDR_Button_001.MouseHover, Friend_Page_HDR_Button_015.MouseHover, Friend_Page_HDR_Button_014.MouseHover, Friend_Page_HDR_Button_013.MouseHover, Friend_Page_HDR_Button_012.MouseHover, Friend_Page_HDR_Button_011.MouseHover, Friend_Page_HDR_Button_010.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
 
         ' One key serves all 15 header buttons, so the tip text does not depend on which row is
         ' hovered.
@@ -1056,7 +1050,6 @@ Public Class Friend_Page_Form
     End Sub
     Private Sub Friend_Page_Name_Button_001_MouseHover(sender As Object, e As EventArgs) Handles Friend_Page_Name_Button_004.MouseHover, Friend_Page_Name_Button_010.MouseHover, Friend_Page_Name_Button_009.MouseHover, Friend_Page_Name_Button_008.MouseHover, Friend_Page_Name_Button_007.MouseHover, Friend_Page_Name_Button_006.MouseHover, Friend_Page_Name_Button_005.MouseHover, Friend_Page_Name_Button_003.MouseHover, Friend_Page_Name_Button_002.MouseHover, Friend_Page_Name_Button_001.MouseHover, Friend_Page_Name_Button_015.MouseHover, Friend_Page_Name_Button_014.MouseHover, Friend_Page_Name_Button_013.MouseHover, Friend_Page_Name_Button_012.MouseHover, Friend_Page_Name_Button_011.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
 
         ' One key serves all 15 name buttons, so the tip text does not depend on which row is
         ' hovered.
