@@ -115,6 +115,8 @@ Public Class Friend_Index_013_Form
 
         Friend_Index_Image_Button.Font = New Font(FontSmall.FontFamily,
          7.25)
+        If FontBig IsNot Me.Font AndAlso FontBig IsNot Friend_Index_Button.Font Then FontBig.Dispose()
+        If FontSmall IsNot Me.Font AndAlso FontSmall IsNot Friend_Index_Image_Button.Font Then FontSmall.Dispose()
 
         ' Only statuses A, D and H set text, colour and icon. Any other status leaves the button
         ' unchanged.
@@ -343,7 +345,7 @@ Public Class Friend_Index_013_Form
                                 dtParg_Icon_Entry = dtIndex(pvIndex_Entry - 1).Image_Number
                                 Try
                                     Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path,
-                                  dtIndex(pvIndex_Entry - 1).Path)
+                                  """" & dtIndex(pvIndex_Entry - 1).Path & """")
 
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Friend_Module_History_Data_Update()

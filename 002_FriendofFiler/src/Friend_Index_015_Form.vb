@@ -101,6 +101,8 @@ Public Class Friend_Index_015_Form
         End Select
 
         Me.Friend_Index_Image_Button.Font = New Font(wkImageFont.FontFamily, 7.25)
+        If wkButtonFont IsNot Me.Font AndAlso wkButtonFont IsNot Me.Friend_Index_Button.Font Then wkButtonFont.Dispose()
+        If wkImageFont IsNot Me.Font AndAlso wkImageFont IsNot Me.Friend_Index_Image_Button.Font Then wkImageFont.Dispose()
 
         ' For any status other than A, D or H, only the fonts are applied. Text, colours and icon
         ' keep whatever they showed before.
@@ -277,7 +279,7 @@ Public Class Friend_Index_015_Form
                     Case "P"
                         dtParg_Icon_Entry = dtIndex(pvIndex_Entry - 1).Image_Number
                         Try
-                            Call System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                            Call System.Diagnostics.Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
                             dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                             Call Friend_Module_History_Data_Update()
                         Catch ex As System.Exception

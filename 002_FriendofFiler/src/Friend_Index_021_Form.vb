@@ -127,6 +127,8 @@ Public Class Friend_Index_021_Form
                 Friend_Index_Button.Font = New Font(pvIndex_Font.FontFamily, 9, FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New Font(pvIndex_Folder_Font.FontFamily, 7.25)
+        If pvIndex_Font IsNot Me.Font AndAlso pvIndex_Font IsNot Friend_Index_Button.Font Then pvIndex_Font.Dispose()
+        If pvIndex_Folder_Font IsNot Me.Font AndAlso pvIndex_Folder_Font IsNot Friend_Index_Image_Button.Font Then pvIndex_Folder_Font.Dispose()
         '●　インデックステキスト下処理①
         Select Case dtIndex(pvIndex_Entry - 1).Status
             Case "A"c, "D"c, "H"c
@@ -293,7 +295,7 @@ Public Class Friend_Index_021_Form
                                 Try
                                     ' The registered program at dtParg_Icon(Image_Number - 1).Path
                                     ' is run with the entry path as its argument.
-                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
                                     'ヒストリー処理
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path                                         'ヒストリーファイルパスのコピー
                                     Call Friend_Module_History_Data_Update()                                                      'ヒストリーデータ処理

@@ -95,6 +95,8 @@ Public Class Friend_Index_022_Form
                 Friend_Index_Button.Font = New Font(pvsFont1.FontFamily, 9, Drawing.FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New Font(pvsFont2.FontFamily, 7.25)
+        If pvsFont1 IsNot Me.Font AndAlso pvsFont1 IsNot Friend_Index_Button.Font Then pvsFont1.Dispose()
+        If pvsFont2 IsNot Me.Font AndAlso pvsFont2 IsNot Friend_Index_Image_Button.Font Then pvsFont2.Dispose()
 
         ' Only status A, D or H updates text, colours and icon. Any other status keeps what the
         ' buttons already show, though the fonts above are still reset.
@@ -281,7 +283,7 @@ Edit_Exit:
                             ' With Image_ID "P", the entry's path is passed as the argument to the
                             ' program stored in dtParg_Icon at Image_Number. Any other Image_ID
                             ' opens the path in Explorer.
-                            Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                            Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
 
                             dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                             Call Friend_Module_History_Data_Update()

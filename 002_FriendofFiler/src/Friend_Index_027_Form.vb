@@ -105,6 +105,8 @@ Public Class Friend_Index_027_Form
         End Select
 
         Me.Friend_Index_Image_Button.Font = New Font(pvFont_I.FontFamily, 7.25)
+        If pvFont_B IsNot Me.Font AndAlso pvFont_B IsNot Me.Friend_Index_Button.Font Then pvFont_B.Dispose()
+        If pvFont_I IsNot Me.Font AndAlso pvFont_I IsNot Me.Friend_Index_Image_Button.Font Then pvFont_I.Dispose()
 
         ' Only statuses "A", "D" and "H" are drawn. Any other status returns with the label,
         ' colours and icon left as they were.
@@ -301,7 +303,7 @@ Public Class Friend_Index_027_Form
                     Case "P"
                         dtParg_Icon_Entry = dtIndex(Me.pvIndex_Entry - 1).Image_Number
                         Try
-                            Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(Me.pvIndex_Entry - 1).Path)
+                            Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(Me.pvIndex_Entry - 1).Path & """")
                             dtHistory_Add_Path = dtIndex(Me.pvIndex_Entry - 1).Path
                             Friend_Module_History_Data_Update()
                         Catch ex As Exception

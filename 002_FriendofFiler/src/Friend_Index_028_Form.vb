@@ -108,6 +108,8 @@ Public Class Friend_Index_028_Form
                 Friend_Index_Button.Font = New Font(pdFont_B.FontFamily, 9.0, FontStyle.Bold)
         End Select
         Friend_Index_Image_Button.Font = New Font(pdFont_I.FontFamily, 7.25)
+        If pdFont_B IsNot Me.Font AndAlso pdFont_B IsNot Friend_Index_Button.Font Then pdFont_B.Dispose()
+        If pdFont_I IsNot Me.Font AndAlso pdFont_I IsNot Friend_Index_Image_Button.Font Then pdFont_I.Dispose()
 
         ' Statuses other than A, D and H leave the text, colours and icon as they were. An
         ' Index_Type outside F, S, M and L keeps the old text but still gets colours and an icon.
@@ -259,7 +261,7 @@ Public Class Friend_Index_028_Form
                                     ' Runs the registered program for this entry with the index
                                     ' path as its argument. dtParg_Icon_Entry is left set to that
                                     ' program's 1-based number.
-                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, Chr(34) & dtIndex(pvIndex_Entry - 1).Path & Chr(34))
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Call Friend_Module_History_Data_Update()
                                 Catch ex As Exception

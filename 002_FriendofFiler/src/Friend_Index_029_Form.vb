@@ -103,6 +103,8 @@ Public Class Friend_Index_029_Form
         End Select
 
         Friend_Index_Image_Button.Font = New Font(wrkButton_Image_Font.FontFamily, 7.25)
+        If wrkButton_Font IsNot Me.Font AndAlso wrkButton_Font IsNot Friend_Index_Button.Font Then wrkButton_Font.Dispose()
+        If wrkButton_Image_Font IsNot Me.Font AndAlso wrkButton_Image_Font IsNot Friend_Index_Image_Button.Font Then wrkButton_Image_Font.Dispose()
 
         ' Only statuses "A", "D" and "H" set text, colours and icon. Any other status leaves the
         ' tile as it was.
@@ -294,7 +296,7 @@ Public Class Friend_Index_029_Form
                                 Try
                                     ' The program registered at dtParg_Icon(Image_Number - 1) is
                                     ' started with the entry path as its argument.
-                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, ControlChars.Quote & dtIndex(pvIndex_Entry - 1).Path & ControlChars.Quote)
 
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Friend_Module_History_Data_Update()

@@ -151,6 +151,8 @@ Public Class Friend_Index_038_Form
         End Select
 
         Friend_Index_Image_Button.Font = New Font(pvFont_02.FontFamily, 7.25F)
+        If pvFont_01 IsNot Me.Font AndAlso pvFont_01 IsNot Friend_Index_Button.Font Then pvFont_01.Dispose()
+        If pvFont_02 IsNot Me.Font AndAlso pvFont_02 IsNot Friend_Index_Image_Button.Font Then pvFont_02.Dispose()
 
         With dtIndex(pvIndex_Entry - 1)
 
@@ -393,7 +395,7 @@ Public Class Friend_Index_038_Form
                             Try
                                 ' The item's path is opened with the program stored on the icon
                                 ' entry, whose number is 1-based.
-                                Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, """" & dtIndex(pvIndex_Entry - 1).Path & """")
 
                                 dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
 

@@ -122,6 +122,8 @@ Public Class Friend_Index_043_Form
                 Exit Select
         End Select
         Friend_Index_Image_Button.Font = New Font(w_Font_Image.FontFamily, 7.25)                'Index Check Font Size !
+        If w_Font IsNot Me.Font AndAlso w_Font IsNot Friend_Index_Button.Font Then w_Font.Dispose()
+        If w_Font_Image IsNot Me.Font AndAlso w_Font_Image IsNot Friend_Index_Image_Button.Font Then w_Font_Image.Dispose()
 
         Select Case dtIndex(pvIndex_Entry - 1).Status
             Case "A", "D", "H"
@@ -322,7 +324,7 @@ Public Class Friend_Index_043_Form
                                 ' image opens the path in Explorer.
                                 dtParg_Icon_Entry = dtIndex(pvIndex_Entry - 1).Image_Number
                                 Try
-                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, dtIndex(pvIndex_Entry - 1).Path)
+                                    Process.Start(dtParg_Icon(dtParg_Icon_Entry - 1).Path, Chr(34) & dtIndex(pvIndex_Entry - 1).Path & Chr(34))
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path    '
                                     Call Friend_Module_History_Data_Update()
                                 Catch ex As Exception

@@ -66,7 +66,6 @@ Partial Public Class Friend_Main_Filer_Form
         Dim rcMsgResult As MsgBoxResult
         Dim dcDrive_Info As System.IO.DriveInfo
         '
-        Friend_Filer_Menu_Button_Timer.Dispose()
         ' Stopping the timer makes the tick run once per click.
         Friend_Filer_Menu_Button_Timer.Enabled = False
         ' The drive list is built once; while dtDrive_Entry is above zero, later openings reuse
@@ -212,7 +211,7 @@ Partial Public Class Friend_Main_Filer_Form
         Dim strFiles_Log As String
 
         ' Each log routine appends to the same temp file, using the system's ANSI code page.
-        Dim swStreamWriter As New System.IO.StreamWriter(dcProgram_Temp_File_Dir & "\" & dcProgram_Temp_File,
+        Using swStreamWriter As New System.IO.StreamWriter(dcProgram_Temp_File_Dir & "\" & dcProgram_Temp_File,
                                                                                    True, Encoding.Default)
         Dim strArray As Char() = ","
 
@@ -238,13 +237,14 @@ Partial Public Class Friend_Main_Filer_Form
             swStreamWriter.Dispose()
             '
         End If
+        End Using
 
     End Sub
     Public Sub Friend_Filer_Log_Folder_Output()
 
         Dim strFiles_Log As String
 
-        Dim swStreamWriter As New System.IO.StreamWriter(dcProgram_Temp_File_Dir & "\" & dcProgram_Temp_File,
+        Using swStreamWriter As New System.IO.StreamWriter(dcProgram_Temp_File_Dir & "\" & dcProgram_Temp_File,
                                                                                    True, Encoding.Default)
         Dim strArray As Char() = ","
 
@@ -255,6 +255,7 @@ Partial Public Class Friend_Main_Filer_Form
             swStreamWriter.WriteLine(strFiles_Log)
             strFiles_Log = dcProgram_Now_Time & "  Proc Start  " & dtFolder_Start_Folder_Entry & "  Ended  " & dtFolder_Ended_Folder_Entry &
                                                   "  Stock  " & dtFolder_Stock_Folder_Entry
+            swStreamWriter.WriteLine(strFiles_Log)
 
             ' dtFolder_Entry is a shared field used as the loop variable, so after the loop it
             ' holds dtFolder_Data_Ended_Entry + 1.
@@ -287,13 +288,14 @@ Partial Public Class Friend_Main_Filer_Form
             swStreamWriter.Dispose()
             '
         End If
+        End Using
 
     End Sub
     Public Sub Friend_Filer_Log_Index_Output()
 
         Dim strFiles_Log As String
 
-        Dim swStreamWriter As New System.IO.StreamWriter(dcProgram_Temp_File_Dir & "\" & dcProgram_Temp_File,
+        Using swStreamWriter As New System.IO.StreamWriter(dcProgram_Temp_File_Dir & "\" & dcProgram_Temp_File,
                                                                                    True, Encoding.Default)
         Dim strArray As Char() = ","
 
@@ -336,11 +338,12 @@ Partial Public Class Friend_Main_Filer_Form
             swStreamWriter.Dispose()
             '
         End If
+        End Using
 
     End Sub
     Public Sub Friend_Filer_Log_Memory_Output()
 
-        Dim swStreamWriter As New System.IO.StreamWriter(dcProgram_Temp_File_Dir & "\" & dcProgram_Temp_File,
+        Using swStreamWriter As New System.IO.StreamWriter(dcProgram_Temp_File_Dir & "\" & dcProgram_Temp_File,
                                                                                    True, Encoding.Default)
         Dim strArray As Char() = ","
         Dim strFiles_Log As String
@@ -362,6 +365,7 @@ Partial Public Class Friend_Main_Filer_Form
             swStreamWriter.Dispose()
             '
         End If
+        End Using
         '
     End Sub
     ''' <summary>
@@ -407,7 +411,6 @@ Partial Public Class Friend_Main_Filer_Form
     Private Sub Friend_Filer_Image_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Filer_Image_Button.MouseHover
         '
         Friend_Main_Tool_Timer.Enabled = False
-        Friend_Main_Tool_Timer.Dispose()
         ' The button name and cursor position are stored before the timer starts, so both are set
         ' when it fires.
         dtTool_Mouse_Select = "Friend_Filer_Image_Button"
@@ -418,7 +421,6 @@ Partial Public Class Friend_Main_Filer_Form
     Private Sub Friend_Filer_Data_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Filer_Data_Button.MouseHover
         '
         Friend_Main_Tool_Timer.Enabled = False
-        Friend_Main_Tool_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Filer_Data_Button"
         dtTool_Mouse_Point = New System.Drawing.Point(Cursor.Position.X, Cursor.Position.Y)
         Friend_Main_Tool_Timer.Interval = dtTool_Mag_Interval_Time
@@ -427,7 +429,6 @@ Partial Public Class Friend_Main_Filer_Form
     Private Sub Friend_Filer_Menu_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Filer_Menu_Button.MouseHover
         '
         Friend_Main_Tool_Timer.Enabled = False
-        Friend_Main_Tool_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Filer_Menu_Button"
         dtTool_Mouse_Point = New System.Drawing.Point(Cursor.Position.X, Cursor.Position.Y)
         Friend_Main_Tool_Timer.Interval = dtTool_Mag_Interval_Time
@@ -436,7 +437,6 @@ Partial Public Class Friend_Main_Filer_Form
     Private Sub Friend_Filer_Menu_Help_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Filer_Menu_Help_Button.MouseHover
         '
         Friend_Main_Tool_Timer.Enabled = False
-        Friend_Main_Tool_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Filer_Menu_Help_Button"
         dtTool_Mouse_Point = New System.Drawing.Point(Cursor.Position.X, Cursor.Position.Y)
         Friend_Main_Tool_Timer.Interval = dtTool_Mag_Interval_Time
@@ -445,7 +445,6 @@ Partial Public Class Friend_Main_Filer_Form
     Private Sub Friend_Filer_Menu_Term_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Filer_Menu_Term_Button.MouseHover
         '
         Friend_Main_Tool_Timer.Enabled = False
-        Friend_Main_Tool_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Filer_Menu_Term_Button"
         dtTool_Mouse_Point = New System.Drawing.Point(Cursor.Position.X, Cursor.Position.Y)
         Friend_Main_Tool_Timer.Interval = dtTool_Mag_Interval_Time
@@ -454,7 +453,6 @@ Partial Public Class Friend_Main_Filer_Form
     Private Sub Friend_Filer_Title_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Filer_Title_Button.MouseHover
         '
         Friend_Main_Tool_Timer.Enabled = False
-        Friend_Main_Tool_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Filer_Title_Button"
         dtTool_Mouse_Point = New System.Drawing.Point(Cursor.Position.X, Cursor.Position.Y)
         Friend_Main_Tool_Timer.Interval = dtTool_Mag_Interval_Time

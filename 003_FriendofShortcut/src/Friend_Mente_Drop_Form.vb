@@ -28,6 +28,7 @@ Public Class Friend_Mente_Drop_Form
         ' after the loop, not before.
         Friend_Module_Table.dtDrop_Form_Index_Entry = 0
         Friend_Module_Table.dtDrop_Form_Meke_Entry = 0
+        Friend_Module_Table.dtDrop_Index_Use_Entry = 0
 
         Friend_Drop_Title_Button.Text = "＜ドロップボックス＞"
         Friend_DragDrop_Button.Text = "ファイルやフォルダをドロップ" & vbCrLf & _
@@ -53,7 +54,6 @@ Public Class Friend_Mente_Drop_Form
 
         Friend_Drop_Timer.Stop()
         Friend_Drop_Timer.Enabled = False
-        Friend_Drop_Timer.Dispose()
 
         Friend_Module_Table.dtDrop_Index_Proc_Mode = "F"
         Friend_Module_Table.dtDrop_Index_Status = "N"

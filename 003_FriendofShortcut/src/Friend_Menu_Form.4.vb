@@ -122,6 +122,7 @@ Partial Public Class Friend_Menu_Form
         dtShort_Msg_Left = Me.Left + Me.Width
         dtShort_Msg_Width = 400
         dtShort_Msg = "*I ドロップ情報のインデックス登録が完了しました。"
+        Friend_Menu_Short_Msg()
 
         '-----------------------------
         '　●メニューフォームに移行
@@ -390,7 +391,6 @@ Partial Public Class Friend_Menu_Form
         'ヘッダのアイコンをクリックでマウスコントロールメッセージ表示
 
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         dtTool_Mouse_Select = "Friend_Menu_Hdr_PictureBox"
 
         dtTool_Mouse_Point = New Point(Cursor.Position.X, Cursor.Position.Y)

@@ -20,9 +20,10 @@ Public Class Friend_Page_Form
         ' one.
         dtPage_Return_Page_Entry = dtPage_Call_Form_Page_Entry
         ' Valid calling pages run from 1 to dtPage_Last_Entry. Outside that range, the message
-        ' button's click is raised at once.
+        ' button's click is raised at once and loading stops.
         If Not (dtPage_Call_Form_Page_Entry > 0 And dtPage_Call_Form_Page_Entry <= dtPage_Last_Entry) Then
             Call Friend_Page_Msg_Button.PerformClick()
+            Exit Sub
         End If
 
         ' Any other mode keeps the last and max values left from before.
@@ -687,7 +688,15 @@ Public Class Friend_Page_Form
                 ' Being above 1 therefore means it is at least 6, and it stays at least 1 after
                 ' the step. For example, with window 11-25 and the target moving from 11 to 10,
                 ' the window becomes 6-20.
-                If dtPage_Form_Page_Start_Entry > 1 Then
+                If dtPage_Return_Page_Entry > dtPage_Form_Page_Ended_Entry Then
+                    Do While dtPage_Form_Page_Start_Entry + 15 - 1 < dtPage_Return_Page_Entry
+                        dtPage_Form_Page_Start_Entry += 5
+                    Loop
+                    dtPage_Form_Page_Ended_Entry = dtPage_Form_Page_Start_Entry + 15 - 1
+                    If dtPage_Form_Page_Ended_Entry > dtPage_Form_Page_Last_Entry Then
+                        dtPage_Form_Page_Ended_Entry = dtPage_Form_Page_Last_Entry
+                    End If
+                ElseIf dtPage_Form_Page_Start_Entry > 1 Then
                     dtPage_Form_Page_Start_Entry -= 5
                     ' The window is rebuilt at a full 15 pages and then clamped to the last page.
                     dtPage_Form_Page_Ended_Entry = dtPage_Form_Page_Start_Entry + 15 - 1
@@ -714,7 +723,15 @@ Public Class Friend_Page_Form
             Else
                 ' The window scrolls only while pages remain below it. For example, with window
                 ' 1-15, last page 30 and the target moving from 15 to 16, the window becomes 6-20.
-                If dtPage_Form_Page_Ended_Entry < dtPage_Form_Page_Last_Entry Then
+                If dtPage_Return_Page_Entry < dtPage_Form_Page_Start_Entry Then
+                    Do While dtPage_Form_Page_Start_Entry > dtPage_Return_Page_Entry
+                        dtPage_Form_Page_Start_Entry -= 5
+                    Loop
+                    dtPage_Form_Page_Ended_Entry = dtPage_Form_Page_Start_Entry + 15 - 1
+                    If dtPage_Form_Page_Ended_Entry > dtPage_Form_Page_Last_Entry Then
+                        dtPage_Form_Page_Ended_Entry = dtPage_Form_Page_Last_Entry
+                    End If
+                ElseIf dtPage_Form_Page_Ended_Entry < dtPage_Form_Page_Last_Entry Then
                     dtPage_Form_Page_Start_Entry += 5
                     dtPage_Form_Page_Ended_Entry = dtPage_Form_Page_Start_Entry + 15 - 1
                     If dtPage_Form_Page_Ended_Entry > dtPage_Form_Page_Last_Entry Then
@@ -755,11 +772,13 @@ Public Class Friend_Page_Form
     End Sub
 
     Private Sub Friend_Page_Msg_Button_Click(sender As Object, e As EventArgs) Handles Friend_Page_Msg_Button.Click
-        ' The three return values are written before Close, so the caller can read them after the
-        ' form is gone.
-        dtPage_Return_Index_Start_Entry = dtPage(dtPage_Return_Page_Entry - 1).Start_Entry
-        dtPage_Return_Index_Ended_Entry = dtPage(dtPage_Return_Page_Entry - 1).Ended_Entry
-        dtPage_Return_Index_Make_Entry = dtPage(dtPage_Return_Page_Entry - 1).Use_Entry
+        ' For a valid calling page, the three return values are written before Close, so the
+        ' caller can read them after the form is gone.
+        If dtPage_Call_Form_Page_Entry > 0 And dtPage_Call_Form_Page_Entry <= dtPage_Last_Entry Then
+            dtPage_Return_Index_Start_Entry = dtPage(dtPage_Return_Page_Entry - 1).Start_Entry
+            dtPage_Return_Index_Ended_Entry = dtPage(dtPage_Return_Page_Entry - 1).Ended_Entry
+            dtPage_Return_Index_Make_Entry = dtPage(dtPage_Return_Page_Entry - 1).Use_Entry
+        End If
         Me.Close()
         Me.Dispose()
     End Sub
@@ -909,7 +928,6 @@ Public Class Friend_Page_Form
 
         ' The timer is stopped first so that each hover gives at most one tip.
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
 
         dtTool_Mouse_Point = System.Windows.Forms.Cursor.Position
         ' The tip shows only if the cursor stays still across two 300 ms waits; any movement drops
@@ -983,7 +1001,6 @@ Public Class Friend_Page_Form
 
     Private Sub Friend_Page_Msg_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Page_Msg_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
         ' This key must match a Case label in Friend_Tool_Msg_Timer_Tick exactly. Changing it on
         ' one side alone means no tip is shown.
         dtTool_Mouse_Select = "Friend_Page_Msg_Button_MouseHover"
@@ -996,7 +1013,6 @@ Public Class Friend_Page_Form
 
     Private Sub Friend_Menu_Page_Cancel_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Menu_Page_Cancel_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
 
         dtTool_Mouse_Select = "Friend_Menu_Page_Cancel_Button_MouseHover"
 
@@ -1006,7 +1022,6 @@ Public Class Friend_Page_Form
 
     Private Sub Friend_Page_UP_Plas_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Page_UP_Plas_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
 
         dtTool_Mouse_Select = "Friend_Page_UP_Plas_Button_MouseHover"
 
@@ -1016,7 +1031,6 @@ Public Class Friend_Page_Form
 
     Private Sub Friend_Page_DOUN_Plas_Button_MouseHover(sender As Object, e As EventArgs) Handles Friend_Page_DOUN_Plas_Button.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
 
         dtTool_Mouse_Select = "Friend_Page_DOUN_Plas_Button_MouseHover"
 
@@ -1026,7 +1040,6 @@ Public Class Friend_Page_Form
 
     Private Sub Friend_Page_HDR_Button_001_MouseHover(sender As Object, e As EventArgs) Handles Friend_Page_HDR_Button_005.MouseHover, Friend_Page_HDR_Button_006.MouseHover, Friend_Page_HDR_Button_007.MouseHover, Friend_Page_HDR_Button_008.MouseHover, Friend_Page_HDR_Button_009.MouseHover, Friend_Page_HDR_Button_004.MouseHover, Friend_Page_HDR_Button_003.MouseHover, Friend_Page_HDR_Button_002.MouseHover, Friend_Page_HDR_Button_001.MouseHover, Friend_Page_HDR_Button_015.MouseHover, Friend_Page_HDR_Button_014.MouseHover, Friend_Page_HDR_Button_013.MouseHover, Friend_Page_HDR_Button_012.MouseHover, Friend_Page_HDR_Button_011.MouseHover, Friend_Page_HDR_Button_010.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
 
         ' One key serves all 15 header buttons, so the tip text does not depend on which row is
         ' hovered.
@@ -1037,7 +1050,6 @@ Public Class Friend_Page_Form
     End Sub
     Private Sub Friend_Page_Name_Button_001_MouseHover(sender As Object, e As EventArgs) Handles Friend_Page_Name_Button_004.MouseHover, Friend_Page_Name_Button_010.MouseHover, Friend_Page_Name_Button_009.MouseHover, Friend_Page_Name_Button_008.MouseHover, Friend_Page_Name_Button_007.MouseHover, Friend_Page_Name_Button_006.MouseHover, Friend_Page_Name_Button_005.MouseHover, Friend_Page_Name_Button_003.MouseHover, Friend_Page_Name_Button_002.MouseHover, Friend_Page_Name_Button_001.MouseHover, Friend_Page_Name_Button_015.MouseHover, Friend_Page_Name_Button_014.MouseHover, Friend_Page_Name_Button_013.MouseHover, Friend_Page_Name_Button_012.MouseHover, Friend_Page_Name_Button_011.MouseHover
         Friend_Tool_Msg_Timer.Enabled = False
-        Friend_Tool_Msg_Timer.Dispose()
 
         ' One key serves all 15 name buttons, so the tip text does not depend on which row is
         ' hovered.
