@@ -131,7 +131,7 @@ Public Class FilerTests
     End Function
 
     <Fact>
-    Public Sub F1_Start_Shows_Folder_As_Index_Tabs_With_Housekeeping()
+    Public Sub Start_Shows_Folder_As_Index_Tabs_With_Housekeeping()
         Dim old = Path.Combine(Home, "BackUp", "20200101")
         Directory.CreateDirectory(old)
         Directory.SetLastWriteTime(old, Now.AddDays(-10))
@@ -146,7 +146,7 @@ Public Class FilerTests
     End Sub
 
     <Fact>
-    Public Sub F1_Start_On_Over_32767_Files_Shows_The_Limit_And_Opens_Explorer()
+    Public Sub Start_On_Over_32767_Files_Shows_The_Limit_And_Opens_Explorer()
         Dim big = Path.Combine(Home, "big")
         Directory.CreateDirectory(big)
         ' One shell makes the files: one by one under MONO_IOMAP takes minutes.
@@ -169,7 +169,7 @@ Public Class FilerTests
     End Sub
 
     <Fact>
-    Public Sub F2_Pages_Tabs_Shrink_And_Move()
+    Public Sub Pages_Tabs_Shrink_And_Move()
         Dim many = Path.Combine(Home, "many")
         Directory.CreateDirectory(many)
         For i = 1 To 80
@@ -200,7 +200,7 @@ Public Class FilerTests
     End Sub
 
     <Fact>
-    Public Sub F3_Sort_By_Size_Marks_The_Menu()
+    Public Sub Sort_By_Size_Marks_The_Menu()
         Dim filer = Start()
         Run(AddressOf filer.Friend_Filer_Sort_Button.PerformClick, Function() dtFolder_Form_Button_Check = "Size U", Pick(9))
         Assert.Equal(3L, dtFolder_Data_Dmy(dtFolder_File_Start_Entry - 1).Size)
@@ -219,7 +219,7 @@ Public Class FilerTests
     End Sub
 
     <Fact>
-    Public Sub F3_Sort_By_Access_Date_Compares_Dates()
+    Public Sub Sort_By_Access_Date_Compares_Dates()
         Dim dates = {#6/1/2025#, #5/20/2026#, #6/9/2026#}
         For i = 1 To 3
             File.SetLastWriteTime(Path.Combine(Folder, "f" & i & ".txt"), dates(3 - i))
@@ -231,14 +231,14 @@ Public Class FilerTests
     End Sub
 
     <Fact>
-    Public Sub F4_Drive_Menu_Opens_The_Backup_Folder()
+    Public Sub Drive_Menu_Opens_The_Backup_Folder()
         Dim filer = Start()
         Run(AddressOf filer.Friend_Filer_Menu_Button.PerformClick, Function() dtFolder_Call_Path.EndsWith("BackUp"), Pick(4))
         Assert.Equal(dcProgram_BackUp_File_Dir, dtFolder_Call_Path)
     End Sub
 
     <Fact>
-    Public Sub F4_Drive_Menu_Names_The_Desktop_It_Cannot_Open()
+    Public Sub Drive_Menu_Names_The_Desktop_It_Cannot_Open()
         Dim desk = Path.Combine(Home, "Desktop")
         Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", desk)
         Dim filer = Start()
@@ -247,7 +247,7 @@ Public Class FilerTests
     End Sub
 
     <Fact>
-    Public Sub F5_Open_Folder_In_Place_And_Data_File_With_Its_Mapped_Program()
+    Public Sub Open_Folder_In_Place_And_Data_File_With_Its_Mapped_Program()
         Dim stubs = Environment.GetEnvironmentVariable("PATH").Split(":"c).First(Function(d) File.Exists(Path.Combine(d, "control.exe")))
         Directory.CreateDirectory(Path.Combine(Home, "Proc"))
         File.WriteAllText(Path.Combine(Home, "Proc", "Friend_of_Shortcut_Lnk.txt"),
@@ -265,7 +265,7 @@ Public Class FilerTests
     End Sub
 
     <Fact>
-    Public Sub F6_Checked_Entries_Register_In_Friend_Of_Shortcut()
+    Public Sub Checked_Entries_Register_In_Friend_Of_Shortcut()
         Dim filer = Start()
         Btn(Tab(1), "Friend_Index_Image_Button").PerformClick()
         Btn(Tab(2), "Friend_Index_Image_Button").PerformClick()
@@ -278,7 +278,7 @@ Public Class FilerTests
     End Sub
 
     <Fact>
-    Public Sub F6_Trial_Menu_Refuses_Alt_Keys_Past_Its_Three_Items()
+    Public Sub Trial_Menu_Refuses_Alt_Keys_Past_Its_Three_Items()
         Dim filer = Start()
         Btn(Tab(2), "Friend_Index_Image_Button").PerformClick()
         Dim file2 = dtIndex(1).Path
@@ -297,7 +297,7 @@ Public Class FilerTests
     End Sub
 
     <Fact>
-    Public Sub F7_Right_Click_Delete_Backs_Up_And_Rename_Renames()
+    Public Sub Right_Click_Delete_Backs_Up_And_Rename_Renames()
         Start()
         Dim file2 = dtIndex(1).Path
         RightClick(2, Function() Not File.Exists(file2), Pick(2))
@@ -319,7 +319,7 @@ Public Class FilerTests
     End Sub
 
     <Fact>
-    Public Sub F7_Copy_Keeps_The_Original_And_Cut_Moves_It()
+    Public Sub Copy_Keeps_The_Original_And_Cut_Moves_It()
         Start()
         Dim file2 = dtIndex(1).Path
         Dim file3 = dtIndex(2).Path
@@ -335,7 +335,7 @@ Public Class FilerTests
     End Sub
 
     <Fact>
-    Public Sub F7_Rename_Refuses_A_Name_With_A_Path_Separator()
+    Public Sub Rename_Refuses_A_Name_With_A_Path_Separator()
         Start()
         Dim file2 = dtIndex(1).Path
         Dim msg As Friend_Short_Msg_Form = F.Friend_Short_Msg_Form
@@ -352,7 +352,7 @@ Public Class FilerTests
     End Sub
 
     <Fact>
-    Public Sub F8_Path_Bar_Explorer_Up_And_Drop()
+    Public Sub Path_Bar_Explorer_Up_And_Drop()
         Start()
         Dim bar As Friend_Folder_Form = F.Friend_Folder_Form
         Run(AddressOf bar.Friend_Folder_Button.PerformClick, Function() Logged("EXPLORER.EXE " & Folder) AndAlso Not TabsOpen())
@@ -369,7 +369,7 @@ Public Class FilerTests
     End Sub
 
     <Fact>
-    Public Sub F9_Index_Mode_Keys_Select_And_Open()
+    Public Sub Index_Mode_Keys_Select_And_Open()
         Dim filer = Start()
         Key(filer, Keys.Alt Or Keys.I)
         Assert.Equal("Start", dtFolder_Form_Filer_Mode)
@@ -383,7 +383,7 @@ Public Class FilerTests
     End Sub
 
     <Fact>
-    Public Sub F9_Index_Mode_Messages_Show_On_The_Screen()
+    Public Sub Index_Mode_Messages_Show_On_The_Screen()
         Dim filer = Start()
         Dim msg As Friend_Short_Msg_Form = F.Friend_Short_Msg_Form
         Run(Sub() Key(filer, Keys.Alt Or Keys.I), Function() msg.Friend_Msg_Button.Text.Contains("先頭インデックス"))
@@ -391,7 +391,7 @@ Public Class FilerTests
     End Sub
 
     <Fact>
-    Public Sub F10_Key_Help_And_Log_Buttons()
+    Public Sub Key_Help_And_Log_Buttons()
         Dim filer = Start()
         filer.Friend_Filer_Menu_Help_Button.PerformClick()
         Dim help As Friend_Filer_Key_Help_Form = F.Friend_Filer_Key_Help_Form
@@ -404,7 +404,7 @@ Public Class FilerTests
     End Sub
 
     <Fact>
-    Public Sub F11_Quit_Writes_History_And_Ended()
+    Public Sub Quit_Writes_History_And_Ended()
         Dim filer = Start()
         Run(AddressOf Btn(Tab(2), "Friend_Index_Button").PerformClick, Function() Not TabsOpen())
         filer.Friend_Filer_Menu_Term_Button.PerformClick()
@@ -413,7 +413,7 @@ Public Class FilerTests
     End Sub
 
     <Fact>
-    Public Sub F11_Tray_Quit_Writes_Ended_Too()
+    Public Sub Tray_Quit_Writes_Ended_Too()
         Dim filer = Start()
         Dim watcher = Path.Combine(Home, "Watcher")
         Run(Sub() filer.GetType().GetMethod("Friend_Main_NotifyIcon_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(filer, {filer, EventArgs.Empty}),
@@ -423,7 +423,7 @@ Public Class FilerTests
     End Sub
 
     <Fact>
-    Public Sub F5_Mapped_Program_Gets_A_Path_With_Spaces_As_One_Argument()
+    Public Sub Mapped_Program_Gets_A_Path_With_Spaces_As_One_Argument()
         Dim prog = Path.Combine(Home, "viewer.exe")
         File.WriteAllText(prog, "#!/bin/sh" & vbLf & "printf '%s\n' ""viewer $#:$1"" >> """ & StubsLog & """" & vbLf)
         Diagnostics.Process.Start("chmod", "+x " & prog).WaitForExit()

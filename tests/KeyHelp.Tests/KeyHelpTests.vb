@@ -15,7 +15,7 @@ Public Class KeyHelpTests
     End Sub
 
     <Fact>
-    Public Sub K1_Shows_Four_Tabs_Docked_Bottom_Right_On_Top()
+    Public Sub Shows_Four_Tabs_Docked_Bottom_Right_On_Top()
         Dim f = Open()
         Assert.Equal(4, f.TabControl1.TabCount)
         Assert.All({f.Label2, f.Label3, f.Label4, f.Label5, f.Label11, f.Label12}, Sub(l) Assert.StartsWith("  ＜", l.Text))
@@ -28,7 +28,7 @@ Public Class KeyHelpTests
     End Sub
 
     <Fact>
-    Public Sub K2_Dragging_The_Move_Button_Moves_The_Form()
+    Public Sub Dragging_The_Move_Button_Moves_The_Form()
         Dim f = Open()
         Dim x = f.Left, y = f.Top
         Raise(f.Friend_Help_Key_Form_Non_Button, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
@@ -39,7 +39,7 @@ Public Class KeyHelpTests
     End Sub
 
     <Fact>
-    Public Sub K3_Shrinks_To_A_Strip_And_Restores_On_Top()
+    Public Sub Shrinks_To_A_Strip_And_Restores_On_Top()
         Dim f = Open()
         Dim h = f.Height, t = f.Top
         f.Friend_Help_Key_Form_Mini_Button.PerformClick()
@@ -58,7 +58,7 @@ Public Class KeyHelpTests
     End Sub
 
     <Fact>
-    Public Sub K4_Hides_To_Tray_And_The_Tray_Click_Restores()
+    Public Sub Hides_To_Tray_And_The_Tray_Click_Restores()
         Dim f = Open()
         f.Friend_Help_Key_Form_Taskber_Button.PerformClick()
         Assert.False(f.Visible)
@@ -69,7 +69,7 @@ Public Class KeyHelpTests
     End Sub
 
     <Fact>
-    Public Sub K5_Close_Removes_The_Tray_Icon_And_Ends()
+    Public Sub Close_Removes_The_Tray_Icon_And_Ends()
         Dim f = Open()
         f.Friend_Help_Key_Form_Close_Button.PerformClick()
         Assert.Null(f.Friend_Help_Key_NotifyIcon.Icon)

@@ -62,7 +62,7 @@ Public Class SetupTests
     End Function
 
     <Fact>
-    Public Sub S1_Start_Makes_Work_Folders_And_Reads_Registry_State()
+    Public Sub Start_Makes_Work_Folders_And_Reads_Registry_State()
         Dim f = StartSetup()
         Assert.All(Work(), Sub(d) Assert.True(IO.Directory.Exists(d), d))
         Assert.Equal("SETUP", dcProgram_key_Status)
@@ -71,7 +71,7 @@ Public Class SetupTests
     End Sub
 
     <Fact>
-    Public Sub S2_Trial_Writes_Version_And_Options_With_Trial_Flags_And_Clears_Proc()
+    Public Sub Trial_Writes_Version_And_Options_With_Trial_Flags_And_Clears_Proc()
         Dim f = StartSetup()
         IO.File.WriteAllText(dcProgram_Proc_File_Dir & "\old.txt", "x")
         InstallTrial()
@@ -88,7 +88,7 @@ Public Class SetupTests
     End Sub
 
     <Fact>
-    Public Sub S2_Wrong_Key_Is_Refused_And_The_Form_Stays_Open()
+    Public Sub Wrong_Key_Is_Refused_And_The_Form_Stays_Open()
         Dim f = StartSetup()
         Dim s As New Friend_SetUp_Form()
         s.Show()
@@ -105,7 +105,7 @@ Public Class SetupTests
     End Sub
 
     <Fact>
-    Public Sub S2_Cancel_Ends_Without_Writing()
+    Public Sub Cancel_Ends_Without_Writing()
         Dim f = StartSetup()
         Dim s As New Friend_SetUp_Form()
         s.Show()
@@ -117,7 +117,7 @@ Public Class SetupTests
     End Sub
 
     <Fact>
-    Public Sub S3_Writes_Command_Keys_For_Desktop_And_Ticked_Kinds()
+    Public Sub Writes_Command_Keys_For_Desktop_And_Ticked_Kinds()
         Dim f = StartSetup()
         Dim m As New Friend_Menu_Shortcut_Form()
         m.Show()
@@ -142,7 +142,7 @@ Public Class SetupTests
     End Sub
 
     <Fact>
-    Public Sub S4_Uninstall_Deletes_Work_Folders_With_Subfolders_And_All_Keys()
+    Public Sub Uninstall_Deletes_Work_Folders_With_Subfolders_And_All_Keys()
         Dim f = StartSetup()
         InstallTrial()
         Dim m As New Friend_Menu_Shortcut_Form()

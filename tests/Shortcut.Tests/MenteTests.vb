@@ -2,7 +2,7 @@ Imports System.IO
 Imports Friend_of_Shortcut
 
 ''' <summary>
-''' C7–C10: registering by drag and drop and from the filer, the properties view and maintenance,
+''' Registering by drag and drop and from the filer, the properties view and maintenance,
 ''' each run from the program's start as a trial user. A Timer drives the forms one step a tick.
 ''' </summary>
 Public Class MenteTests
@@ -49,12 +49,12 @@ Public Class MenteTests
     End Function
 
     ''' <summary>
-    ''' C7 and C10: maintenance from the menu, Alt+A opens the drop box, a file and a folder are
+    ''' Maintenance from the menu, Alt+A opens the drop box, a file and a folder are
     ''' dropped on it and become entries (the file with its size); the submenu's "end
     ''' maintenance, discard all" goes back to the menu, not to maintenance again.
     ''' </summary>
     <Fact>
-    Public Sub C7_C10_Drop_In_Maintenance_Then_Discard_End_Returns_To_Menu()
+    Public Sub Drop_In_Maintenance_Then_Discard_End_Returns_To_Menu()
         Dim paths = Inputs()
         Dim entries As Integer, size As String = Nothing, menteAgain = False
         Run(Click(Function() Shown(Of Friend_Menu_Form)()?.Friend_Menu_Mente_Button),
@@ -79,11 +79,11 @@ Public Class MenteTests
     End Sub
 
     ''' <summary>
-    ''' C7: a trial user with 148 of 150 entries drops 3 paths on the menu's drop box (Alt+A): only
+    ''' A trial user with 148 of 150 entries drops 3 paths on the menu's drop box (Alt+A): only
     ''' 2 are taken, the index stops at the trial's 150 and the "O" notice is due.
     ''' </summary>
     <Fact>
-    Public Sub C7_Drop_Stops_At_The_Trial_Limit()
+    Public Sub Drop_Stops_At_The_Trial_Limit()
         Dim paths = Inputs(148)
         Run(AltA(Of Friend_Menu_Form)(),
             Drop({paths(0), paths(1), paths(0)}),
@@ -94,11 +94,11 @@ Public Class MenteTests
     End Sub
 
     ''' <summary>
-    ''' C8: an .Add_Index file already waiting in Watcher when the launcher starts is registered
+    ''' An .Add_Index file already waiting in Watcher when the launcher starts is registered
     ''' once the menu is up.
     ''' </summary>
     <Fact>
-    Public Sub C8_Waiting_Add_Index_Registered_From_Start()
+    Public Sub Waiting_Add_Index_Registered_From_Start()
         Dim paths = Inputs()
         Dim watcher = Friend_Module_Table.dcProgram_Watcher_File_Dir.Replace("\", "/")
         File.WriteAllText(Path.Combine(watcher, "Add_Index_1.Add_Index"), "dsIndex_Add_F," & paths(0) & vbCrLf & "dsIndex_Add_P," & paths(1) & vbCrLf)
@@ -106,12 +106,12 @@ Public Class MenteTests
     End Sub
 
     ''' <summary>
-    ''' C8 and C9: with the menu open, an .Add_Index file the filer writes (and a filer's .Start
+    ''' With the menu open, an .Add_Index file the filer writes (and a filer's .Start
     ''' report) in the Watcher folder is registered (and the process tracked); a right click on
     ''' the new entry's index button shows its properties.
     ''' </summary>
     <Fact>
-    Public Sub C8_C9_Filer_Add_Index_Registered_And_Shown_In_Properties()
+    Public Sub Filer_Add_Index_Registered_And_Shown_In_Properties()
         Dim paths = Inputs()
         Dim watcher As String = Nothing, proc As Friend_Module_Table.Dummy_dtProcess = Nothing, text As String = Nothing
         Run(Function()
@@ -145,11 +145,11 @@ Public Class MenteTests
     End Sub
 
     ''' <summary>
-    ''' C10: in maintenance a right click on entry 2 opens its edit dialog; at size L, ticking the
+    ''' In maintenance a right click on entry 2 opens its edit dialog; at size L, ticking the
     ''' fuka line there shows that line in the dialog's preview.
     ''' </summary>
     <Fact>
-    Public Sub C10_Edit_Dialog_Preview_Shows_The_Ticked_Fuka_Line()
+    Public Sub Edit_Dialog_Preview_Shows_The_Ticked_Fuka_Line()
         Friend_Module_Table.dtOption_Select_27 = 0
         Friend_Module_Table.dtOption_Select_28 = 1
         Inputs(2)

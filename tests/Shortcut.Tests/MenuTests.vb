@@ -2,7 +2,7 @@ Imports System.IO
 Imports Friend_of_Shortcut
 
 ''' <summary>
-''' C2–C6: the index panel, launching entries, pages, index kinds and the main submenu, each run
+''' The index panel, launching entries, pages, index kinds and the main submenu, each run
 ''' from the program's start as a trial user. A Timer drives the forms one step a tick.
 ''' </summary>
 Public Class MenuTests
@@ -49,7 +49,7 @@ Public Class MenuTests
     Private Shared ReadOnly OpenIndex As Func(Of Boolean) = Click(Function() Menu()?.Friend_Menu_Index_Botton)
 
     <Fact>
-    Public Sub C2_Index_Panel_Opens_Closes_And_Closes_When_Idle()
+    Public Sub Index_Panel_Opens_Closes_And_Closes_When_Idle()
         Register({"c2_folder", "c2_file.abc"})
         Dim opened, closed As Boolean
         Friend_Module_Table.dtOption_Select_42 = 3
@@ -69,7 +69,7 @@ Public Class MenuTests
     End Sub
 
     <Fact>
-    Public Sub C3_Launch_Folder_Mapped_And_Unmapped_Files_Writes_History()
+    Public Sub Launch_Folder_Mapped_And_Unmapped_Files_Writes_History()
         Dim log = Path.Combine(Home, "started.log")
         For Each prog In {"Friend_of_Filer.exe", "viewer.exe"}
             File.WriteAllText(Path.Combine(Home, prog), "#!/bin/sh" & vbLf & "echo """ & prog & " $*"" >> """ & log & """" & vbLf)
@@ -99,9 +99,9 @@ Public Class MenuTests
         Assert.Equal(paths, history)
     End Sub
 
-    ''' <summary>C3: a data file whose path holds a space reaches its mapped program as one argument.</summary>
+    ''' <summary>A data file whose path holds a space reaches its mapped program as one argument.</summary>
     <Fact>
-    Public Sub C3_Mapped_Program_Gets_Path_With_Space_As_One_Argument()
+    Public Sub Mapped_Program_Gets_Path_With_Space_As_One_Argument()
         Dim log = Path.Combine(Home, "started.log")
         File.WriteAllText(Path.Combine(Home, "viewer.exe"), "#!/bin/sh" & vbLf & "echo ""[$1]"" >> """ & log & """" & vbLf)
         Diagnostics.Process.Start("chmod", "+x " & Path.Combine(Home, "viewer.exe")).WaitForExit()
@@ -116,7 +116,7 @@ Public Class MenuTests
     End Sub
 
     <Fact>
-    Public Sub C4_Page_Moves_Refused_In_Trial()
+    Public Sub Page_Moves_Refused_In_Trial()
         Register(Enumerable.Range(1, 45).Select(Function(i) "c4_" & i & ".abc"))
         Dim pages As Integer
         Run(OpenIndex,
@@ -131,7 +131,7 @@ Public Class MenuTests
     End Sub
 
     <Fact>
-    Public Sub C5_Index_Kind_Switches_Shortcut_History_Windows()
+    Public Sub Index_Kind_Switches_Shortcut_History_Windows()
         Dim paths = Register({"c5_file.abc"})
         Friend_Module_Table.dtHistory_Use_Entry = 1
         Friend_Module_Table.dtHistory_Data(0).Access_Date = Now
@@ -154,9 +154,9 @@ Public Class MenuTests
             Quit)
     End Sub
 
-    ''' <summary>C5: デスクトップ and ドキュメント関連 ticked in the function options give the Windows index those folders that have a path here.</summary>
+    ''' <summary>デスクトップ and ドキュメント関連 ticked in the function options give the Windows index those folders that have a path here.</summary>
     <Fact>
-    Public Sub C5_Windows_Folders_Ticked_In_Options_Fill_Windows_Index()
+    Public Sub Windows_Folders_Ticked_In_Options_Fill_Windows_Index()
         Register({"c5_file.abc"})
         Dim listed As String() = Nothing
         Run(Click(Function() Menu()?.Eriend_Menu_Option_Button), Pick(2),
@@ -182,7 +182,7 @@ Public Class MenuTests
     End Sub
 
     <Fact>
-    Public Sub C6_Main_Submenu_Control_Panel_Quit_Mode_Drop_Mode_User_Info_And_Quit()
+    Public Sub Main_Submenu_Control_Panel_Quit_Mode_Drop_Mode_User_Info_And_Quit()
         Register({"c6_file.abc"})
         If File.Exists(StubLog) Then File.Delete(StubLog)
         Dim menuButton = Click(Function() Menu()?.Friend_Menu_Button)

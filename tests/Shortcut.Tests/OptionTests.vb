@@ -2,7 +2,7 @@ Imports System.IO
 Imports Friend_of_Shortcut
 
 ''' <summary>
-''' C11–C17: option, colour and extension forms, help, debug view, keys and quit. Forms are driven
+''' Option, colour and extension forms, help, debug view, keys and quit. Forms are driven
 ''' by a Timer, one visible form a tick; clicks that open another modal form go through BeginInvoke.
 ''' </summary>
 Public Class OptionTests
@@ -29,7 +29,7 @@ Public Class OptionTests
     End Sub
 
     <Fact>
-    Public Sub C11_Function_Options_Saved_To_Registry_And_Read_Back()
+    Public Sub Function_Options_Saved_To_Registry_And_Read_Back()
         Friend_Module_Registry.Friend_Module_Registry_Initilaize()
         Friend_Module_Table.dtOption_Select_22 = 1
         Friend_Module_Registry.Friend_Module_Registry_Sub_Registry_Save()
@@ -50,7 +50,7 @@ Public Class OptionTests
     End Sub
 
     <Fact>
-    Public Sub C12_Colour_Options_And_Sub_Form_Saved_To_Registry()
+    Public Sub Colour_Options_And_Sub_Form_Saved_To_Registry()
         Friend_Module_Table.Folder_Friend_Module_Table_Sub_First_Initilaize()
         Friend_Module_Registry.Friend_Module_Registry_Initilaize()
         Dim picked As Boolean
@@ -79,7 +79,7 @@ Public Class OptionTests
     End Sub
 
     <Fact>
-    Public Sub C11_Unused_Index_Size_X_Kept_When_Options_Reopened()
+    Public Sub Unused_Index_Size_X_Kept_When_Options_Reopened()
         Friend_Module_Table.dtIndex_Not_Use.Index_Type = "X"c
         ShowDialog(New Friend_Option_Form(), Sub(f) CType(f, Friend_Option_Form).Friend_Menu_Option_Close_Button.PerformClick())
 
@@ -90,7 +90,7 @@ Public Class OptionTests
     End Sub
 
     <Fact>
-    Public Sub C12_Colour_Reset_Saves_Default_Menu_Colours()
+    Public Sub Colour_Reset_Saves_Default_Menu_Colours()
         Friend_Module_Table.Folder_Friend_Module_Table_Sub_First_Initilaize()
         Friend_Module_Registry.Friend_Module_Registry_Initilaize()
         ShowDialog(New Friend_Option_Color_Form(),
@@ -106,7 +106,7 @@ Public Class OptionTests
     End Sub
 
     <Fact>
-    Public Sub C12_Sub_Form_Slider_Moved_Back_Restores_Incoming_Colour_Name()
+    Public Sub Sub_Form_Slider_Moved_Back_Restores_Incoming_Colour_Name()
         Friend_Module_Table.Folder_Friend_Module_Table_Sub_First_Initilaize()
         Friend_Module_Table.dtColor_Form_Color_Title = "メニュー"
         Friend_Module_Table.dtColor_Form_Input_Back_Color = Color.Navy
@@ -148,7 +148,7 @@ Public Class OptionTests
     End Function
 
     <Fact>
-    Public Sub C13_Extension_Mapping_Saved_To_Lnk_File_And_Read_Back()
+    Public Sub Extension_Mapping_Saved_To_Lnk_File_And_Read_Back()
         Assert.Equal("*I エントリを追加しました。", ExeFormAdd("*.hgx", True))
         Assert.Contains("dtExe_Prog_Kaku  ,*.hgx", File.ReadAllText(Friend_Module_Table.dcProgram_Proc_File_Dir & Friend_Module_Table.dcProgram_Icon_File_Name))
 
@@ -160,7 +160,7 @@ Public Class OptionTests
     End Sub
 
     <Fact>
-    Public Sub C13_Add_Refuses_Bad_Extension_Missing_Program_And_Registered_Extension()
+    Public Sub Add_Refuses_Bad_Extension_Missing_Program_And_Registered_Extension()
         Assert.Equal("*W 不正な拡張子です。", ExeFormAdd("hgx", True))
         Assert.Equal("*W 不正なアプリケーションです。", ExeFormAdd("*.hgx", False))
         ExeFormAdd("*.hgx", True)
@@ -169,7 +169,7 @@ Public Class OptionTests
     End Sub
 
     <Fact>
-    Public Sub C14_Help_Starts_Key_Help_Program_And_Warns_On_Missing_Help()
+    Public Sub Help_Starts_Key_Help_Program_And_Warns_On_Missing_Help()
         Dim fake = Path.Combine(Home, "Friend_of_Shortcut_Key_Help.exe")
         File.WriteAllText(fake, "#!/bin/sh" & vbLf & "touch """ & Home & "/started""" & vbLf)
         Diagnostics.Process.Start("chmod", "+x " & fake).WaitForExit()
@@ -203,7 +203,7 @@ Public Class OptionTests
     End Sub
 
     <Fact>
-    Public Sub C15_Debug_View_Offered_When_Marker_File_Exists()
+    Public Sub Debug_View_Offered_When_Marker_File_Exists()
         File.WriteAllText(Friend_Module_Table.dcProgram_Proc_File_Dir & Friend_Module_Table.dcProgram_Debag_Mode_File, "")
         Dim entries As Integer, listed As Integer, stepNo As Integer, logged As Boolean
         Run(EachTick(Sub(f)
@@ -239,7 +239,7 @@ Public Class OptionTests
     End Sub
 
     <Fact>
-    Public Sub C16_Menu_Bar_Keys_Open_Submenu_Close_Open_And_End()
+    Public Sub Menu_Bar_Keys_Open_Submenu_Close_Open_And_End()
         Dim title As String = Nothing, closedWidth As Integer = -1, openWidth As Integer = -1, stepNo As Integer
         Run(EachTick(Sub(f)
                      If TypeOf f Is Friend_Menu_Form Then
@@ -265,7 +265,7 @@ Public Class OptionTests
     End Sub
 
     <Fact>
-    Public Sub C17_Quit_Saves_Index_History_Icon_Map_And_Registry()
+    Public Sub Quit_Saves_Index_History_Icon_Map_And_Registry()
         Dim started = DateTime.Now.AddSeconds(-1), stepNo As Integer
         KeepEndForm = True
         Run(EachTick(Sub(f)

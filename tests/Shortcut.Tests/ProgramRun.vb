@@ -16,7 +16,7 @@ Friend Module ProgramRun
     Friend Home As String
     ''' <summary>The first message box of the run (the trial notice), answered by the driver.</summary>
     Friend Notice As String
-    ''' <summary>True lets the end form run its own saves and close (C17); otherwise it is closed at once.</summary>
+    ''' <summary>True lets the end form run its own saves and close; otherwise it is closed at once.</summary>
     Friend KeepEndForm As Boolean
 
     ''' <summary>

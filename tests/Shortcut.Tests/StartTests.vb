@@ -7,11 +7,11 @@ Public Class StartTests
     End Sub
 
     ''' <summary>
-    ''' C1: after a trial setup (version section, option flags 0/0) the start shows the trial notice,
+    ''' After a trial setup (version section, option flags 0/0) the start shows the trial notice,
     ''' then the menu bar, with the trial limit (option 110) on; then the program's own quit path.
     ''' </summary>
     <Fact>
-    Public Sub C1_Trial_Start_Shows_Notice_Then_Menu_Bar()
+    Public Sub Trial_Start_Shows_Notice_Then_Menu_Bar()
         Dim menuShown As Boolean = False, trialLimit As Integer = -1
         Run(Function()
                 Dim m = Shown(Of Friend_Menu_Form)()
@@ -27,25 +27,25 @@ Public Class StartTests
         Assert.Equal(1, trialLimit)
     End Sub
 
-    ''' <summary>C1: with no setup for this user (no version section), the start shows the not-set-up notice and ends.</summary>
+    ''' <summary>With no setup for this user (no version section), the start shows the not-set-up notice and ends.</summary>
     <Fact>
-    Public Sub C1_Not_Set_Up_Start_Shows_Notice_Then_Ends()
+    Public Sub Not_Set_Up_Start_Shows_Notice_Then_Ends()
         Friend_Module_Table.dcProgram_Reg_Key &= "_" & Guid.NewGuid().ToString("N")  ' the start reads a key no setup has written
         Run()
         Assert.Contains("初期設定が未実施です", Notice)
     End Sub
 
-    ''' <summary>C1: a start whose History folder is gone makes it anew and saves an empty history master there.</summary>
+    ''' <summary>A start whose History folder is gone makes it anew and saves an empty history master there.</summary>
     <Fact>
-    Public Sub C1_Start_Without_History_Folder_Saves_The_Master()
+    Public Sub Start_Without_History_Folder_Saves_The_Master()
         Directory.Delete(Friend_Module_Table.dcProgram_History_File_Dir.Replace("\", "/"))
         Friend_Module_Access_History.Friend_Module_History_List_Make()
         Assert.True(File.Exists(Path.Combine(Home, "History", Friend_Module_Table.dcProgram_History_Master_File)))
     End Sub
 
-    ''' <summary>C1: the start-up scan of Watcher takes a filer's .Start report that is newer than a .Msg file.</summary>
+    ''' <summary>The start-up scan of Watcher takes a filer's .Start report that is newer than a .Msg file.</summary>
     <Fact>
-    Public Sub C1_Start_Scan_Takes_Reports_Behind_A_Msg_File()
+    Public Sub Start_Scan_Takes_Reports_Behind_A_Msg_File()
         Dim dir = Friend_Module_Table.dcProgram_Watcher_File_Dir.Replace("\", "/")
         File.WriteAllText(Path.Combine(dir, "a.Msg"), "x")
         File.SetLastWriteTime(Path.Combine(dir, "a.Msg"), Now.AddMinutes(-1))
