@@ -201,9 +201,9 @@ Public Class Friend_Folder_Form
         dtDrop_Index_Status = "N"
         dtDrop_Index_Entry = 0
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
-            Dim Filch As String() = e.Data.GetData(DataFormats.FileDrop)
+            Dim Drop_Files As String() = e.Data.GetData(DataFormats.FileDrop)
             Dim f As String
-            For Each f In Filch
+            For Each f In Drop_Files
                 ' Only the first dropped item that exists is taken. Items that don't exist are
                 ' skipped until one is accepted. After that, any further item marks the status as
                 ' "O".

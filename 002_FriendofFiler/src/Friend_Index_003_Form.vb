@@ -319,14 +319,14 @@ Skip_Proc:
     ''' appears.
     ''' </summary>
     Private Sub Friend_Index_Image_Button_Click(sender As Object, e As EventArgs) Handles Friend_Index_Image_Button.Click
-        Dim pvDmy As Integer
+        Dim pvFolder_Entry As Integer
         If dtIndex(pvIndex_Entry - 1).Check = "C" Then
             dtIndex(pvIndex_Entry - 1).Check = " "
         Else
             dtIndex(pvIndex_Entry - 1).Check = "C"
         End If
-        pvDmy = dtIndex(pvIndex_Entry - 1).Folder_Entry
-        dtFolder_Data_Dmy(pvDmy - 1).Check = dtIndex(pvIndex_Entry - 1).Check
+        pvFolder_Entry = dtIndex(pvIndex_Entry - 1).Folder_Entry
+        dtFolder_Data_Dmy(pvFolder_Entry - 1).Check = dtIndex(pvIndex_Entry - 1).Check
 
         Call Friend_Image_SetUP()
     End Sub

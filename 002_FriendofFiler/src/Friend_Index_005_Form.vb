@@ -68,26 +68,26 @@ Public Class Friend_Index_005_Form
         End Select
     End Sub
     Private Sub Friend_Image_SetUP()
-        Dim pvSU25 As Font = Friend_Index_Button.Font
-        Dim pvSU251 As Font = Friend_Index_Image_Button.Font
+        Dim pvButton_Font As Font = Friend_Index_Button.Font
+        Dim pvImage_Font As Font = Friend_Index_Image_Button.Font
 
         ' Option values 0, 1 and 2 give 9, 9.5 and 10 points. Any other value is reset to 0 and
         ' gives 9 points.
         Select Case dtOption_Select_25
             Case 0
-                Friend_Index_Button.Font = New Font(pvSU25.FontFamily, 9, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(pvButton_Font.FontFamily, 9, FontStyle.Bold)
             Case 1
-                Friend_Index_Button.Font = New Font(pvSU25.FontFamily, 9.5, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(pvButton_Font.FontFamily, 9.5, FontStyle.Bold)
             Case 2
-                Friend_Index_Button.Font = New Font(pvSU25.FontFamily, 10, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(pvButton_Font.FontFamily, 10, FontStyle.Bold)
             Case Else
                 dtOption_Select_25 = 0
-                Friend_Index_Button.Font = New Font(pvSU25.FontFamily, 9, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(pvButton_Font.FontFamily, 9, FontStyle.Bold)
         End Select
-        If pvSU25 IsNot Me.Font AndAlso pvSU25 IsNot Friend_Index_Button.Font Then pvSU25.Dispose()
+        If pvButton_Font IsNot Me.Font AndAlso pvButton_Font IsNot Friend_Index_Button.Font Then pvButton_Font.Dispose()
         ' The icon button font is fixed at 7.25 points whatever the option says.
-        Friend_Index_Image_Button.Font = New Font(pvSU251.FontFamily, 7.25)
-        If pvSU251 IsNot Me.Font AndAlso pvSU251 IsNot Friend_Index_Image_Button.Font Then pvSU251.Dispose()
+        Friend_Index_Image_Button.Font = New Font(pvImage_Font.FontFamily, 7.25)
+        If pvImage_Font IsNot Me.Font AndAlso pvImage_Font IsNot Friend_Index_Image_Button.Font Then pvImage_Font.Dispose()
         ' Only statuses A, D and H are drawn. For any other status the text, colours and icon stay
         ' as they were.
         Select Case dtIndex(pvIndex_Entry - 1).Status

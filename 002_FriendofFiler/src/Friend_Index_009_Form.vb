@@ -74,7 +74,7 @@ Public Class Friend_Index_009_Form
 
     Private Sub Friend_Image_SetUP()
 
-        Dim WrkIndight As Integer
+        Dim Wrk_Image_Number As Integer
         ' The font family is taken from the current font, so a new size never changes the face set
         ' in the designer.
         Dim tmpIndex_Button_Font As Font = Friend_Index_Button.Font
@@ -188,7 +188,7 @@ Public Class Friend_Index_009_Form
                         Friend_Index_Button.BackColor = dtOption_Color_Index_Hold_Back
                         Friend_Index_Button.ForeColor = dtOption_Color_Index_Hold_Font
                 End Select
-                WrkIndight = dtIndex(pvIndex_Entry - 1).Image_Number
+                Wrk_Image_Number = dtIndex(pvIndex_Entry - 1).Image_Number
                 ' The checked image at index 9 overrides every other icon, including the index 7
                 ' image used for deleted entries.
                 If dtIndex(pvIndex_Entry - 1).Check = "C" Then
@@ -201,13 +201,13 @@ Public Class Friend_Index_009_Form
                         ' Image_ID clears the icon.
                         Select Case dtIndex(pvIndex_Entry - 1).Image_ID
                             Case "A"
-                                Friend_Index_Image_Button.BackgroundImage = dtIcon_ABC(WrkIndight - 1).Image
+                                Friend_Index_Image_Button.BackgroundImage = dtIcon_ABC(Wrk_Image_Number - 1).Image
                             Case "F"
-                                Friend_Index_Image_Button.BackgroundImage = dtIcon_Folder(WrkIndight - 1).Image
+                                Friend_Index_Image_Button.BackgroundImage = dtIcon_Folder(Wrk_Image_Number - 1).Image
                             Case "I"
-                                Friend_Index_Image_Button.BackgroundImage = dtImage(WrkIndight - 1).Image
+                                Friend_Index_Image_Button.BackgroundImage = dtImage(Wrk_Image_Number - 1).Image
                             Case "P"
-                                Friend_Index_Image_Button.BackgroundImage = dtParg_Icon(WrkIndight - 1).Image
+                                Friend_Index_Image_Button.BackgroundImage = dtParg_Icon(Wrk_Image_Number - 1).Image
                             Case Else
                                 Friend_Index_Image_Button.BackgroundImage = Nothing
                         End Select

@@ -84,22 +84,22 @@ Public Class Friend_Index_014_Form
         '
         '   フォントサイズの設定
         '
-        Dim F1 As Font = Friend_Index_Button.Font
-        Dim F2 As Font = Friend_Index_Image_Button.Font
+        Dim pvOld_Button_Font As Font = Friend_Index_Button.Font
+        Dim pvOld_Image_Font As Font = Friend_Index_Image_Button.Font
         Select Case dtOption_Select_25
             Case 0
-                Friend_Index_Button.Font = New Font(F1.FontFamily, 9, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(pvOld_Button_Font.FontFamily, 9, FontStyle.Bold)
             Case 1
-                Friend_Index_Button.Font = New Font(F1.FontFamily, 9.5, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(pvOld_Button_Font.FontFamily, 9.5, FontStyle.Bold)
             Case 2
-                Friend_Index_Button.Font = New Font(F1.FontFamily, 10, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(pvOld_Button_Font.FontFamily, 10, FontStyle.Bold)
             Case Else
                 ' Any value other than 0, 1 or 2 also resets the shared option to 0. The font
                 ' sizes are 9, 9.5 and 10 points.
                 dtOption_Select_25 = 0
-                Friend_Index_Button.Font = New Font(F1.FontFamily, 9, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(pvOld_Button_Font.FontFamily, 9, FontStyle.Bold)
         End Select
-        Friend_Index_Image_Button.Font = New Font(F2.FontFamily, 7.25)
+        Friend_Index_Image_Button.Font = New Font(pvOld_Image_Font.FontFamily, 7.25)
         If pvButton_Font IsNot Nothing AndAlso pvButton_Font IsNot Friend_Index_Button.Font Then pvButton_Font.Dispose()
         pvButton_Font = Friend_Index_Button.Font
         If pvImage_Font IsNot Nothing AndAlso pvImage_Font IsNot Friend_Index_Image_Button.Font Then pvImage_Font.Dispose()
@@ -429,7 +429,7 @@ Friend_Index_Button_Click_Proc_Menu_Init:
     '       倉庫ボタン　マウスボタンダウン処理（右クリック）サブ処理
     '======================================================================
     Private Sub Friend_Index_Button_MouseDown_Sub_Proc()
-        Dim pvfis As New ProcessStartInfo
+        Dim pvStartInfo As New ProcessStartInfo
 
 
         ' Cleared first so an earlier request is never carried over. On the "F" path, choices 0
@@ -553,10 +553,10 @@ Friend_Index_Button_Click_Proc_Menu_Init:
                 ' instance starts with "2 REG".
                 dtOption_Folder_02 = dtFolder_Data_Dmy(dtFile_Call_Folder_Entry - 1).Path
                 Friend_Module_Registry_Sub_Folder_Save()
-                pvfis.FileName = dcProgram_Home_Dir & "\Friend_of_Filer.exe"
-                pvfis.Arguments = "2 REG"
+                pvStartInfo.FileName = dcProgram_Home_Dir & "\Friend_of_Filer.exe"
+                pvStartInfo.Arguments = "2 REG"
                 Try
-                    Process.Start(pvfis)
+                    Process.Start(pvStartInfo)
                 Catch ex As Exception
                     dtShort_Mag_Top = Me.Top
                     dtShort_Msg_Left = Me.Left + 100

@@ -85,28 +85,28 @@ Public Class Friend_Index_019_Form
     ''' 7.25.
     ''' </summary>
     Private Sub Friend_Image_SetUP()
-        Dim svBase_fszie1 As Font
-        Dim svBase_fszie2 As Font
+        Dim svButton_Font As Font
+        Dim svImage_Font As Font
 
-        svBase_fszie1 = Friend_Index_Button.Font
-        svBase_fszie2 = Friend_Index_Image_Button.Font
+        svButton_Font = Friend_Index_Button.Font
+        svImage_Font = Friend_Index_Image_Button.Font
 
         'フォント補正(文字幅補正)
         Select Case dtOption_Select_25
             Case 0
-                Friend_Index_Button.Font = New Font(svBase_fszie1.FontFamily, 9, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(svButton_Font.FontFamily, 9, FontStyle.Bold)
             Case 1
-                Friend_Index_Button.Font = New Font(svBase_fszie1.FontFamily, 9.5, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(svButton_Font.FontFamily, 9.5, FontStyle.Bold)
             Case 2
-                Friend_Index_Button.Font = New Font(svBase_fszie1.FontFamily, 10, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(svButton_Font.FontFamily, 10, FontStyle.Bold)
             Case Else
                 ' Any value other than 0, 1 or 2 is written back as 0 in the shared option and
                 ' then treated as 9 point.
                 dtOption_Select_25 = 0
-                Friend_Index_Button.Font = New Font(svBase_fszie1.FontFamily, 9, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(svButton_Font.FontFamily, 9, FontStyle.Bold)
         End Select
 
-        Friend_Index_Image_Button.Font = New Font(svBase_fszie2.FontFamily, 7.25)
+        Friend_Index_Image_Button.Font = New Font(svImage_Font.FontFamily, 7.25)
 
         ' Fonts created by the previous run are released once the buttons hold the new ones.
         If pvSetUP_Font1 IsNot Nothing AndAlso pvSetUP_Font1 IsNot Friend_Index_Button.Font Then pvSetUP_Font1.Dispose()

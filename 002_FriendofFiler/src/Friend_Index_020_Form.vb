@@ -400,7 +400,7 @@ EXIT_SUB:
     Private Sub Friend_Index_Button_MouseDown_Sub_Proc()
 
 
-        Dim wkCute_Start As New ProcessStartInfo
+        Dim wkStartInfo As New ProcessStartInfo
 
         dtFile_Call_Reqest = ""
 
@@ -517,10 +517,10 @@ EXIT_SUB:
                 ' command line, so the save must come before Process.Start.
                 dtOption_Folder_02 = dtFolder_Data_Dmy(dtFile_Call_Folder_Entry - 1).Path
                 Call Friend_Module_Registry_Sub_Folder_Save()
-                wkCute_Start.FileName = dcProgram_Home_Dir & "\Friend_of_Filer.exe"
-                wkCute_Start.Arguments = "2" & " " & "REG"
+                wkStartInfo.FileName = dcProgram_Home_Dir & "\Friend_of_Filer.exe"
+                wkStartInfo.Arguments = "2" & " " & "REG"
                 Try
-                    System.Diagnostics.Process.Start(wkCute_Start)
+                    System.Diagnostics.Process.Start(wkStartInfo)
 
                 Catch ex As Exception
                     dtShort_Mag_Top = Me.Top

@@ -79,24 +79,24 @@ Public Class Friend_Index_022_Form
     End Sub
     Private Sub Friend_Image_SetUP()
         Dim pviButtonNumber As Integer
-        Dim pvsFont1 As Font = Friend_Index_Button.Font
-        Dim pvsFont2 As Font = Friend_Index_Image_Button.Font
+        Dim pvButton_Font As Font = Friend_Index_Button.Font
+        Dim pvImage_Font As Font = Friend_Index_Image_Button.Font
         ' dtOption_Select_25 picks the label size: 0 is 9pt, 1 is 9.5pt, 2 is 10pt. Any other
         ' value is reset to 0 in the shared option and uses 9pt.
         Select Case dtOption_Select_25
             Case 0
-                Friend_Index_Button.Font = New Font(pvsFont1.FontFamily, 9, Drawing.FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(pvButton_Font.FontFamily, 9, Drawing.FontStyle.Bold)
             Case 1
-                Friend_Index_Button.Font = New Font(pvsFont1.FontFamily, 9.5, Drawing.FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(pvButton_Font.FontFamily, 9.5, Drawing.FontStyle.Bold)
             Case 2
-                Friend_Index_Button.Font = New Font(pvsFont1.FontFamily, 10, Drawing.FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(pvButton_Font.FontFamily, 10, Drawing.FontStyle.Bold)
             Case Else
                 dtOption_Select_25 = 0
-                Friend_Index_Button.Font = New Font(pvsFont1.FontFamily, 9, Drawing.FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(pvButton_Font.FontFamily, 9, Drawing.FontStyle.Bold)
         End Select
-        Friend_Index_Image_Button.Font = New Font(pvsFont2.FontFamily, 7.25)
-        If pvsFont1 IsNot Me.Font AndAlso pvsFont1 IsNot Friend_Index_Button.Font Then pvsFont1.Dispose()
-        If pvsFont2 IsNot Me.Font AndAlso pvsFont2 IsNot Friend_Index_Image_Button.Font Then pvsFont2.Dispose()
+        Friend_Index_Image_Button.Font = New Font(pvImage_Font.FontFamily, 7.25)
+        If pvButton_Font IsNot Me.Font AndAlso pvButton_Font IsNot Friend_Index_Button.Font Then pvButton_Font.Dispose()
+        If pvImage_Font IsNot Me.Font AndAlso pvImage_Font IsNot Friend_Index_Image_Button.Font Then pvImage_Font.Dispose()
 
         ' Only status A, D or H updates text, colours and icon. Any other status keeps what the
         ' buttons already show, though the fonts above are still reset.

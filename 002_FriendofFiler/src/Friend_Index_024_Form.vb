@@ -115,36 +115,36 @@ Public Class Friend_Index_024_Form
     '**********************************************************************************
     Private Sub Friend_Image_SetUP()
 
-        Dim g1 As Drawing.Font
-        Dim g2 As Drawing.Font
+        Dim zButton_Font As Drawing.Font
+        Dim zImage_Font As Drawing.Font
 
         Dim zImage_Entry As Integer
 
-        g1 = Friend_Index_Button.Font
-        g2 = Friend_Index_Image_Button.Font
+        zButton_Font = Friend_Index_Button.Font
+        zImage_Font = Friend_Index_Image_Button.Font
 
         ' Options 0, 1 and 2 give 9, 9.5 and 10 point bold, keeping the current font family. Any
         ' other value resets the shared dtOption_Select_25 to 0 for every reader.
         Select Case dtOption_Select_25
             Case Is = 0
-                Friend_Index_Button.Font = New System.Drawing.Font(g1.FontFamily, 9, FontStyle.Bold)
+                Friend_Index_Button.Font = New System.Drawing.Font(zButton_Font.FontFamily, 9, FontStyle.Bold)
 
             Case Is = 1
-                Friend_Index_Button.Font = New System.Drawing.Font(g1.FontFamily, 9.5, FontStyle.Bold)
+                Friend_Index_Button.Font = New System.Drawing.Font(zButton_Font.FontFamily, 9.5, FontStyle.Bold)
 
             Case Is = 2
-                Friend_Index_Button.Font = New System.Drawing.Font(g1.FontFamily, 10, FontStyle.Bold)
+                Friend_Index_Button.Font = New System.Drawing.Font(zButton_Font.FontFamily, 10, FontStyle.Bold)
 
             Case Else
                 dtOption_Select_25 = 0
-                Friend_Index_Button.Font = New System.Drawing.Font(g1.FontFamily, 9, FontStyle.Bold)
+                Friend_Index_Button.Font = New System.Drawing.Font(zButton_Font.FontFamily, 9, FontStyle.Bold)
 
         End Select
 
         ' The image button font is always 7.25 point regular, whatever the option.
-        Friend_Index_Image_Button.Font = New System.Drawing.Font(g2.FontFamily, 7.25)
-        If g1 IsNot Me.Font AndAlso g1 IsNot Friend_Index_Button.Font Then g1.Dispose()
-        If g2 IsNot Me.Font AndAlso g2 IsNot Friend_Index_Image_Button.Font Then g2.Dispose()
+        Friend_Index_Image_Button.Font = New System.Drawing.Font(zImage_Font.FontFamily, 7.25)
+        If zButton_Font IsNot Me.Font AndAlso zButton_Font IsNot Friend_Index_Button.Font Then zButton_Font.Dispose()
+        If zImage_Font IsNot Me.Font AndAlso zImage_Font IsNot Friend_Index_Image_Button.Font Then zImage_Font.Dispose()
 
         ' Only status A, H or D goes on to text, colour and icon. Any other status exits here, so
         ' the tab keeps whatever text, colours and image it had before.

@@ -83,8 +83,8 @@ Public Class Friend_Index_026_Form
     ''' Redraws the text, the colours and the icon from the current dtIndex entry.
     ''' </summary>
     Private Sub Friend_Image_SetUP()
-        Dim pvF1 As Font
-        Dim pvF2 As Font
+        Dim pvButton_Font As Font
+        Dim pvImage_Font As Font
         Dim wkStatus As Char
         Dim wkGroup_ID As Char
         Dim wkColor_Mode As Char
@@ -95,24 +95,24 @@ Public Class Friend_Index_026_Form
         Dim wkCheck As Char
         Dim wkImage_ID As Char
 
-        pvF1 = Me.Friend_Index_Button.Font
-        pvF2 = Me.Friend_Index_Image_Button.Font
+        pvButton_Font = Me.Friend_Index_Button.Font
+        pvImage_Font = Me.Friend_Index_Image_Button.Font
         ' Sizes are 0 = 9 pt, 1 = 9.5 pt and 2 = 10 pt. Any other value is reset to 0 in the
         ' shared option, so later readers see the corrected setting.
         Select Case dtOption_Select_25
             Case 0
-                Me.Friend_Index_Button.Font = New Font(pvF1.FontFamily, 9.0!, FontStyle.Bold)
+                Me.Friend_Index_Button.Font = New Font(pvButton_Font.FontFamily, 9.0!, FontStyle.Bold)
             Case 1
-                Me.Friend_Index_Button.Font = New Font(pvF1.FontFamily, 9.5!, FontStyle.Bold)
+                Me.Friend_Index_Button.Font = New Font(pvButton_Font.FontFamily, 9.5!, FontStyle.Bold)
             Case 2
-                Me.Friend_Index_Button.Font = New Font(pvF1.FontFamily, 10.0!, FontStyle.Bold)
+                Me.Friend_Index_Button.Font = New Font(pvButton_Font.FontFamily, 10.0!, FontStyle.Bold)
             Case Else
                 dtOption_Select_25 = 0
-                Me.Friend_Index_Button.Font = New Font(pvF1.FontFamily, 9.0!, FontStyle.Bold)
+                Me.Friend_Index_Button.Font = New Font(pvButton_Font.FontFamily, 9.0!, FontStyle.Bold)
         End Select
-        Me.Friend_Index_Image_Button.Font = New Font(pvF2.FontFamily, 7.25!)
-        If pvF1 IsNot Me.Font AndAlso pvF1 IsNot Me.Friend_Index_Button.Font Then pvF1.Dispose()
-        If pvF2 IsNot Me.Font AndAlso pvF2 IsNot pvF1 AndAlso pvF2 IsNot Me.Friend_Index_Image_Button.Font Then pvF2.Dispose()
+        Me.Friend_Index_Image_Button.Font = New Font(pvImage_Font.FontFamily, 7.25!)
+        If pvButton_Font IsNot Me.Font AndAlso pvButton_Font IsNot Me.Friend_Index_Button.Font Then pvButton_Font.Dispose()
+        If pvImage_Font IsNot Me.Font AndAlso pvImage_Font IsNot pvButton_Font AndAlso pvImage_Font IsNot Me.Friend_Index_Image_Button.Font Then pvImage_Font.Dispose()
         wkStatus = dtIndex(pvIndex_Entry - 1).Status
         ' Text is set only for status D, A or H and a known Index_Type. Otherwise the button keeps
         ' its previous text, which on first load is the designer's "I". Lines are joined with
@@ -239,7 +239,7 @@ Exit_Friend_Set_Image:
     ''' Left click is dispatched by Status, then by ID. Deleted entries only get a warning message.
     ''' </summary>
     Private Sub Friend_Index_Button_Click_Proc_Menu()  '表示ボタン　左クリック処理
-        Dim pvv As String
+        Dim wkStartupPath As String
         Dim wkStatus As Char
         Dim wkIndex_ID As Char
 
@@ -303,8 +303,8 @@ Exit_Friend_Set_Image:
                             Case Else
                                 Try
                                     Dim p As System.Diagnostics.Process
-                                    pvv = "EXPLORER.EXE"
-                                    p = Process.Start(pvv, dtIndex(pvIndex_Entry - 1).Path)
+                                    wkStartupPath = "EXPLORER.EXE"
+                                    p = Process.Start(wkStartupPath, dtIndex(pvIndex_Entry - 1).Path)
                                     dtHistory_Add_Path = dtIndex(pvIndex_Entry - 1).Path
                                     Call Friend_Module_History_Data_Update()                        '履歴Update
                                 Catch ex As Exception

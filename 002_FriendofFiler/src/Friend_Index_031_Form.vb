@@ -143,26 +143,26 @@ Public Class Friend_Index_031_Form
 
 
         ' The current font families are kept, so only the size and style change between calls.
-        Dim FontFamily_Temp As Font = Me.Friend_Index_Button.Font
-        Dim FontFamily_Tmp As Font = Me.Friend_Index_Image_Button.Font
+        Dim pvButton_Font As Font = Me.Friend_Index_Button.Font
+        Dim pvImage_Font As Font = Me.Friend_Index_Image_Button.Font
 
         ' Option 0, 1 and 2 give 9, 9.5 and 10 point bold. Any other value is written back to the
         ' shared table as 0 and 9 point is used.
         Select Case Friend_Module_Table.dtOption_Select_25
             Case 0
-                Me.Friend_Index_Button.Font = New System.Drawing.Font(FontFamily_Temp.FontFamily, 9, FontStyle.Bold)
+                Me.Friend_Index_Button.Font = New System.Drawing.Font(pvButton_Font.FontFamily, 9, FontStyle.Bold)
             Case 1
-                Me.Friend_Index_Button.Font = New System.Drawing.Font(FontFamily_Temp.FontFamily, 9.5, FontStyle.Bold)
+                Me.Friend_Index_Button.Font = New System.Drawing.Font(pvButton_Font.FontFamily, 9.5, FontStyle.Bold)
             Case 2
-                Me.Friend_Index_Button.Font = New System.Drawing.Font(FontFamily_Temp.FontFamily, 10, FontStyle.Bold)
+                Me.Friend_Index_Button.Font = New System.Drawing.Font(pvButton_Font.FontFamily, 10, FontStyle.Bold)
             Case Else
                 Friend_Module_Table.dtOption_Select_25 = 0
-                Me.Friend_Index_Button.Font = New System.Drawing.Font(FontFamily_Temp.FontFamily, 9, FontStyle.Bold)
+                Me.Friend_Index_Button.Font = New System.Drawing.Font(pvButton_Font.FontFamily, 9, FontStyle.Bold)
         End Select
 
-        Me.Friend_Index_Image_Button.Font = New System.Drawing.Font(FontFamily_Tmp.FontFamily, 7.25)
-        If FontFamily_Temp IsNot Me.Font AndAlso FontFamily_Temp IsNot Me.Friend_Index_Button.Font Then FontFamily_Temp.Dispose()
-        If FontFamily_Tmp IsNot Me.Font AndAlso FontFamily_Tmp IsNot Me.Friend_Index_Image_Button.Font Then FontFamily_Tmp.Dispose()
+        Me.Friend_Index_Image_Button.Font = New System.Drawing.Font(pvImage_Font.FontFamily, 7.25)
+        If pvButton_Font IsNot Me.Font AndAlso pvButton_Font IsNot Me.Friend_Index_Button.Font Then pvButton_Font.Dispose()
+        If pvImage_Font IsNot Me.Font AndAlso pvImage_Font IsNot Me.Friend_Index_Image_Button.Font Then pvImage_Font.Dispose()
 
         Select Case Friend_Module_Table.dtIndex(pvIndex_Entry - 1).Status
             Case "A", "D", "H"

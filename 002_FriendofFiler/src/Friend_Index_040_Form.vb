@@ -77,7 +77,7 @@ Public Class Friend_Index_040_Form
         End Select
     End Sub
     Private Sub Friend_Image_SetUP()
-        Dim BW_Size As Integer
+        Dim pvImage_Number As Integer
         Dim Select_Font_01 As Font = Friend_Index_Button.Font
         Dim Select_Font_02 As Font = Friend_Index_Image_Button.Font
         ' The values 0, 1 and 2 pick 9, 9.5 and 10 point. Any other value is written back to the
@@ -198,7 +198,7 @@ Public Class Friend_Index_040_Form
                         Friend_Index_Button.BackColor = dtOption_Color_Index_Hold_Back
                         Friend_Index_Button.ForeColor = dtOption_Color_Index_Hold_Font
                 End Select
-                BW_Size = dtIndex(pvIndex_Entry - 1).Image_Number
+                pvImage_Number = dtIndex(pvIndex_Entry - 1).Image_Number
                 ' The check mark wins over the deleted icon, so a checked deleted entry shows the
                 ' check.
                 Select Case dtIndex(pvIndex_Entry - 1).Check
@@ -212,13 +212,13 @@ Public Class Friend_Index_040_Form
                                 'アイコンのコピー
                                 Select Case dtIndex(pvIndex_Entry - 1).Image_ID
                                     Case "A"
-                                        Friend_Index_Image_Button.BackgroundImage = dtIcon_ABC(BW_Size - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = dtIcon_ABC(pvImage_Number - 1).Image
                                     Case "F"
-                                        Friend_Index_Image_Button.BackgroundImage = dtIcon_Folder(BW_Size - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = dtIcon_Folder(pvImage_Number - 1).Image
                                     Case "I"
-                                        Friend_Index_Image_Button.BackgroundImage = dtImage(BW_Size - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = dtImage(pvImage_Number - 1).Image
                                     Case "P"
-                                        Friend_Index_Image_Button.BackgroundImage = dtParg_Icon(BW_Size - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = dtParg_Icon(pvImage_Number - 1).Image
                                     Case Else
                                         Friend_Index_Image_Button.BackgroundImage = Nothing
                                 End Select

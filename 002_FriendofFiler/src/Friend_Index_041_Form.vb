@@ -89,24 +89,24 @@ Public Class Friend_Index_041_Form
     ''' and only the size changes.
     ''' </summary>
     Private Sub Friend_Image_SetUP()
-        Dim mxFont41 As Font
+        Dim mxCurrent_Font As Font
 
-        mxFont41 = Friend_Index_Button.Font
+        mxCurrent_Font = Friend_Index_Button.Font
 
         Select Case dtOption_Select_25
-            Case 0 : Friend_Index_Button.Font = New Font(mxFont41.FontFamily, 9.0, FontStyle.Bold)
-            Case 1 : Friend_Index_Button.Font = New Font(mxFont41.FontFamily, 9.5, FontStyle.Bold)
-            Case 2 : Friend_Index_Button.Font = New Font(mxFont41.FontFamily, 10.0, FontStyle.Bold)
+            Case 0 : Friend_Index_Button.Font = New Font(mxCurrent_Font.FontFamily, 9.0, FontStyle.Bold)
+            Case 1 : Friend_Index_Button.Font = New Font(mxCurrent_Font.FontFamily, 9.5, FontStyle.Bold)
+            Case 2 : Friend_Index_Button.Font = New Font(mxCurrent_Font.FontFamily, 10.0, FontStyle.Bold)
             ' An out-of-range option is written back to the shared setting as 0, so later windows
             ' also use 9 pt.
             Case Else : dtOption_Select_25 = 0
-                Friend_Index_Button.Font = New Font(mxFont41.FontFamily, 9.0, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(mxCurrent_Font.FontFamily, 9.0, FontStyle.Bold)
         End Select
         If pvFont_Index IsNot Nothing AndAlso pvFont_Index IsNot Friend_Index_Button.Font Then pvFont_Index.Dispose()
         pvFont_Index = Friend_Index_Button.Font
 
-        mxFont41 = Friend_Index_Image_Button.Font
-        Friend_Index_Image_Button.Font = New Font(mxFont41.FontFamily, 7.25)
+        mxCurrent_Font = Friend_Index_Image_Button.Font
+        Friend_Index_Image_Button.Font = New Font(mxCurrent_Font.FontFamily, 7.25)
         If pvFont_Image IsNot Nothing AndAlso pvFont_Image IsNot Friend_Index_Image_Button.Font Then pvFont_Image.Dispose()
         pvFont_Image = Friend_Index_Image_Button.Font
 

@@ -105,27 +105,27 @@ Public Class Friend_Index_046_Form
     ''' </summary>
     Private Sub Friend_Image_SetUP()
         Dim dcImage As Integer
-        Dim dcFolder_Font As Font
-        Dim dcFile_Font As Font
+        Dim dcButton_Font As Font
+        Dim dcImage_Font As Font
         Dim dcIndex_Status As Char
         Dim dcColor_Mode As Char
 
-        dcFolder_Font = Friend_Index_Button.Font
-        dcFile_Font = Friend_Index_Image_Button.Font
+        dcButton_Font = Friend_Index_Button.Font
+        dcImage_Font = Friend_Index_Image_Button.Font
         Select Case dtOption_Select_25
             Case 0
-                Friend_Index_Button.Font = New Font(dcFolder_Font.FontFamily, 9, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(dcButton_Font.FontFamily, 9, FontStyle.Bold)
             Case 1
-                Friend_Index_Button.Font = New Font(dcFolder_Font.FontFamily, 9.5, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(dcButton_Font.FontFamily, 9.5, FontStyle.Bold)
             Case 2
-                Friend_Index_Button.Font = New Font(dcFolder_Font.FontFamily, 10, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(dcButton_Font.FontFamily, 10, FontStyle.Bold)
             Case Else
                 dtOption_Select_25 = 0
-                Friend_Index_Button.Font = New Font(dcFolder_Font.FontFamily, 9, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(dcButton_Font.FontFamily, 9, FontStyle.Bold)
         End Select
-        Friend_Index_Image_Button.Font = New Font(dcFile_Font.FontFamily, 7.25)
-        If dcFolder_Font IsNot Me.Font AndAlso dcFolder_Font IsNot Friend_Index_Button.Font Then dcFolder_Font.Dispose()
-        If dcFile_Font IsNot Me.Font AndAlso dcFile_Font IsNot Friend_Index_Image_Button.Font Then dcFile_Font.Dispose()
+        Friend_Index_Image_Button.Font = New Font(dcImage_Font.FontFamily, 7.25)
+        If dcButton_Font IsNot Me.Font AndAlso dcButton_Font IsNot Friend_Index_Button.Font Then dcButton_Font.Dispose()
+        If dcImage_Font IsNot Me.Font AndAlso dcImage_Font IsNot Friend_Index_Image_Button.Font Then dcImage_Font.Dispose()
 
         ' Only statuses "A", "D" and "H" are drawn. Any other status leaves the text, colours and
         ' icon as they were.

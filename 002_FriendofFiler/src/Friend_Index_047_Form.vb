@@ -397,7 +397,7 @@ Friend_Index_Button_Click_Proc_Menu_Skip:
     dtFile_Call_ReName_File_Name = dtFolder_Data_Dmy(dtFile_Call_Folder_Entry - 1).File_Name
     Select Case dtFile_Call_Index_ID
       Case "P"
-        Dim FF_in As Integer
+        Dim pvSelect_Menu_Entry As Integer
 
         Call Friend_Module_Registry_Sub_Cooperation_Input()
 
@@ -427,11 +427,11 @@ Friend_Index_Button_Click_Proc_Menu_Skip:
         ' ignores.
         dtFile_Call_Reqest = "Skip"
 
-        FF_in = CInt(dtLeft_Form_Select)
+        pvSelect_Menu_Entry = CInt(dtLeft_Form_Select)
 
         ' Selection numbers are one above the menu array index, so 2 means dtLeft_Form_Menu(1).
         ' Both 0 and 1 do nothing.
-        Select Case FF_in
+        Select Case pvSelect_Menu_Entry
           Case 0, 1
             GoTo Friend_Index_Button_MouseDown_Sub_Proc_SKIP
           Case 2

@@ -82,27 +82,27 @@ Public Class Friend_Index_048_Form
     ''' </summary>
     Private Sub Friend_Image_SetUP()
         Dim imgEntry As Integer
-        Dim drIndex_Button As Font
-        Dim drIndex_Image As Font
-        drIndex_Button = Me.Friend_Index_Button.Font
-        drIndex_Image = Me.Friend_Index_Image_Button.Font
+        Dim pvButton_Font As Font
+        Dim pvImage_Font As Font
+        pvButton_Font = Me.Friend_Index_Button.Font
+        pvImage_Font = Me.Friend_Index_Image_Button.Font
 
         ' 0, 1 and 2 give 9, 9.5 and 10 point. Any other value is reset to 0 in the shared option
         ' as well.
         Select Case dtOption_Select_25
             Case Is = 0
-                Me.Friend_Index_Button.Font = New Font(drIndex_Button.FontFamily, 9, FontStyle.Bold)
+                Me.Friend_Index_Button.Font = New Font(pvButton_Font.FontFamily, 9, FontStyle.Bold)
             Case Is = 1
-                Me.Friend_Index_Button.Font = New Font(drIndex_Button.FontFamily, 9.5, FontStyle.Bold)
+                Me.Friend_Index_Button.Font = New Font(pvButton_Font.FontFamily, 9.5, FontStyle.Bold)
             Case Is = 2
-                Me.Friend_Index_Button.Font = New Font(drIndex_Button.FontFamily, 10, FontStyle.Bold)
+                Me.Friend_Index_Button.Font = New Font(pvButton_Font.FontFamily, 10, FontStyle.Bold)
             Case Else
                 dtOption_Select_25 = 0
-                Me.Friend_Index_Button.Font = New Font(drIndex_Button.FontFamily, 9, FontStyle.Bold)
+                Me.Friend_Index_Button.Font = New Font(pvButton_Font.FontFamily, 9, FontStyle.Bold)
         End Select
-        Me.Friend_Index_Image_Button.Font = New Font(drIndex_Image.FontFamily, 7.25)
-        If drIndex_Button IsNot Me.Font AndAlso drIndex_Button IsNot Me.Friend_Index_Button.Font Then drIndex_Button.Dispose()
-        If drIndex_Image IsNot Me.Font AndAlso drIndex_Image IsNot Me.Friend_Index_Image_Button.Font Then drIndex_Image.Dispose()
+        Me.Friend_Index_Image_Button.Font = New Font(pvImage_Font.FontFamily, 7.25)
+        If pvButton_Font IsNot Me.Font AndAlso pvButton_Font IsNot Me.Friend_Index_Button.Font Then pvButton_Font.Dispose()
+        If pvImage_Font IsNot Me.Font AndAlso pvImage_Font IsNot Me.Friend_Index_Image_Button.Font Then pvImage_Font.Dispose()
 
         ' Lines are joined with vbNewLine. F gives Button_01 only. S adds Button_02, then
         ' Button_04 when Fuka_Line is "Y". M and L add Button_02, Button_03 when Comment_Line is
