@@ -125,25 +125,25 @@ Public Class Friend_Index_005_Form
     Private Sub Friend_Image_SetUP()
 
         Dim dcColor_Entry As Integer
-        Dim dcPic_Back As Font = Friend_Index_Button.Font
-        Dim dcPic_Pic As Font = Friend_Index_Image_Button.Font
+        Dim dcButton_Font As Font = Friend_Index_Button.Font
+        Dim dcImage_Font As Font = Friend_Index_Image_Button.Font
 
         ' Font size comes from dtOption_Select_25: 0 gives 9 pt, 1 gives 9.5 pt and 2 gives 10 pt.
         ' An out-of-range value is reset to 0 in the shared option itself, not only for this tab.
         Select Case dtOption_Select_25
             Case 0
-                Friend_Index_Button.Font = New Font(dcPic_Back.FontFamily, 9, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(dcButton_Font.FontFamily, 9, FontStyle.Bold)
             Case 1
-                Friend_Index_Button.Font = New Font(dcPic_Back.FontFamily, 9.5, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(dcButton_Font.FontFamily, 9.5, FontStyle.Bold)
             Case 2
-                Friend_Index_Button.Font = New Font(dcPic_Back.FontFamily, 10, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(dcButton_Font.FontFamily, 10, FontStyle.Bold)
             Case Else
                 dtOption_Select_25 = 0
-                Friend_Index_Button.Font = New Font(dcPic_Back.FontFamily, 9, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(dcButton_Font.FontFamily, 9, FontStyle.Bold)
         End Select
-        Friend_Index_Image_Button.Font = New Font(dcPic_Pic.FontFamily, 5.25)
-        If dcPic_Back IsNot Friend_Index_Button.Font Then dcPic_Back.Dispose()
-        If dcPic_Pic IsNot Friend_Index_Image_Button.Font Then dcPic_Pic.Dispose()
+        Friend_Index_Image_Button.Font = New Font(dcImage_Font.FontFamily, 5.25)
+        If dcButton_Font IsNot Friend_Index_Button.Font Then dcButton_Font.Dispose()
+        If dcImage_Font IsNot Friend_Index_Image_Button.Font Then dcImage_Font.Dispose()
 
         ' A, D and H are registered entries, while N and Z are unused slots. Any other status
         ' leaves text, colours and icon as they were.
@@ -588,8 +588,8 @@ Public Class Friend_Index_005_Form
         dtDrop_Index_Status = "N"
         dtDrop_Index_Use_Entry = 0
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
-            Dim docut_data As String() = e.Data.GetData(DataFormats.FileDrop)
-            For Each dcStr As String In docut_data
+            Dim dcDrop_Files As String() = e.Data.GetData(DataFormats.FileDrop)
+            For Each dcStr As String In dcDrop_Files
                 ' A path that is neither an existing folder nor an existing file is skipped and
                 ' not counted. Folders are recorded as "P" and files as "F".
                 If System.IO.Directory.Exists(dcStr) Then

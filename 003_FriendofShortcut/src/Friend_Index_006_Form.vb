@@ -132,30 +132,30 @@ Public Class Friend_Index_006_Form
     ''' </summary>
     Private Sub Friend_Image_SetUP()
         Dim Inx As Integer
-        Dim temp_Font_F As Font
-        Dim temp_Font_B As Font
+        Dim temp_Button_Font As Font
+        Dim temp_Image_Font As Font
 
         '設定されたフォントに設定を行う
-        temp_Font_F = Friend_Index_Button.Font
+        temp_Button_Font = Friend_Index_Button.Font
 
         Select Case dtOption_Select_25
             Case 0
-                Friend_Index_Button.Font = New System.Drawing.Font(temp_Font_F.FontFamily, 9, FontStyle.Bold)
+                Friend_Index_Button.Font = New System.Drawing.Font(temp_Button_Font.FontFamily, 9, FontStyle.Bold)
             Case 1
-                Friend_Index_Button.Font = New System.Drawing.Font(temp_Font_F.FontFamily, 9.5, FontStyle.Bold)
+                Friend_Index_Button.Font = New System.Drawing.Font(temp_Button_Font.FontFamily, 9.5, FontStyle.Bold)
             Case 2
-                Friend_Index_Button.Font = New System.Drawing.Font(temp_Font_F.FontFamily, 10, FontStyle.Bold)
+                Friend_Index_Button.Font = New System.Drawing.Font(temp_Button_Font.FontFamily, 10, FontStyle.Bold)
             Case Else
                 ' An out-of-range option is written back as 0, so the shared setting is corrected
                 ' as well as this font.
                 dtOption_Select_25 = 0
-                Friend_Index_Button.Font = New System.Drawing.Font(temp_Font_F.FontFamily, 9, FontStyle.Bold)
+                Friend_Index_Button.Font = New System.Drawing.Font(temp_Button_Font.FontFamily, 9, FontStyle.Bold)
         End Select
 
-        temp_Font_B = Friend_Index_Image_Button.Font
-        Friend_Index_Image_Button.Font = New System.Drawing.Font(temp_Font_B.FontFamily, 5.25)
-        If temp_Font_F IsNot Friend_Index_Button.Font Then temp_Font_F.Dispose()
-        If temp_Font_B IsNot Friend_Index_Image_Button.Font Then temp_Font_B.Dispose()
+        temp_Image_Font = Friend_Index_Image_Button.Font
+        Friend_Index_Image_Button.Font = New System.Drawing.Font(temp_Image_Font.FontFamily, 5.25)
+        If temp_Button_Font IsNot Friend_Index_Button.Font Then temp_Button_Font.Dispose()
+        If temp_Image_Font IsNot Friend_Index_Image_Button.Font Then temp_Image_Font.Dispose()
 
         Select Case dtIndex(dtIndex_Form_006_Entry - 1).Status
             Case "A", "D", "H"
@@ -731,7 +731,7 @@ Public Class Friend_Index_006_Form
     ''' first. It also fires when nothing usable was dropped, which leads to the message at the end.
     ''' </summary>
     Private Sub Friend_Drop_Timer_006_Tick(sender As Object, e As EventArgs) Handles Friend_Drop_Timer_006.Tick
-        Dim Inx2 As Short
+        Dim ptDrop_Use_Entry As Short
 
         Friend_Drop_Timer_006.Stop()
         Friend_Drop_Timer_006.Enabled = False
@@ -743,8 +743,8 @@ Public Class Friend_Index_006_Form
 
             Call Friend_Module_Master_Index_Height_Size_Make()
 
-            Inx2 = dtDrop_Index_Use_Entry
-            For dtDrop_Index_Entry = 1 To Inx2
+            ptDrop_Use_Entry = dtDrop_Index_Use_Entry
+            For dtDrop_Index_Entry = 1 To ptDrop_Use_Entry
                 dtIndex_Drop(dtDrop_Index_Entry - 1).Path = dtDrop_Path(dtDrop_Index_Entry - 1).Path
                 ' dtIndex_Param carries the entry into both Make calls and back out, so it is
                 ' copied back into dtIndex_Drop afterwards.

@@ -119,8 +119,8 @@ Public Class Friend_Index_007_Form
     ''' after a Mente check toggle.
     ''' </summary>
     Private Sub Friend_Image_SetUP()
-        Dim ptFont_Bold As Integer
-        Dim ptFont_Regular As Integer
+        Dim ptImage_Number As Integer
+        Dim ptColor_No As Integer
         Dim ptIndex_Font1 As Font = Me.Friend_Index_Button.Font      'ボタン・インデックスフォント
         Dim ptIndex_Font2 As Font = Me.Friend_Index_Image_Button.Font      'ボタン・インデックスフォント
         ' Font size for option 25: 0 gives 9 pt, 1 gives 9.5 pt and 2 gives 10 pt. Any other value
@@ -199,14 +199,14 @@ Public Class Friend_Index_007_Form
                                 End Select
                             Case "S"
                                 ' Colour numbers are one-based into dtIndex_Color, and 0 keeps the
-                                ' colour already set; ptFont_Regular holds the colour number here.
+                                ' colour already set; ptColor_No holds the colour number here.
                                 If dtIndex(dtIndex_Form_007_Entry - 1).Color_B_No > 0 Then
-                                    ptFont_Regular = dtIndex(dtIndex_Form_007_Entry - 1).Color_B_No
-                                    Me.Friend_Index_Button.BackColor = Color.FromArgb(dtIndex_Color(ptFont_Regular - 1).Color_A_No, dtIndex_Color(ptFont_Regular - 1).Color_R_No, dtIndex_Color(ptFont_Regular - 1).Color_G_No, dtIndex_Color(ptFont_Regular - 1).Color_B_No)
+                                    ptColor_No = dtIndex(dtIndex_Form_007_Entry - 1).Color_B_No
+                                    Me.Friend_Index_Button.BackColor = Color.FromArgb(dtIndex_Color(ptColor_No - 1).Color_A_No, dtIndex_Color(ptColor_No - 1).Color_R_No, dtIndex_Color(ptColor_No - 1).Color_G_No, dtIndex_Color(ptColor_No - 1).Color_B_No)
                                 End If
                                 If dtIndex(dtIndex_Form_007_Entry - 1).Color_F_No > 0 Then
-                                    ptFont_Regular = dtIndex(dtIndex_Form_007_Entry - 1).Color_F_No
-                                    Me.Friend_Index_Button.ForeColor = Color.FromArgb(dtIndex_Color(ptFont_Regular - 1).Color_A_No, dtIndex_Color(ptFont_Regular - 1).Color_R_No, dtIndex_Color(ptFont_Regular - 1).Color_G_No, dtIndex_Color(ptFont_Regular - 1).Color_B_No)
+                                    ptColor_No = dtIndex(dtIndex_Form_007_Entry - 1).Color_F_No
+                                    Me.Friend_Index_Button.ForeColor = Color.FromArgb(dtIndex_Color(ptColor_No - 1).Color_A_No, dtIndex_Color(ptColor_No - 1).Color_R_No, dtIndex_Color(ptColor_No - 1).Color_G_No, dtIndex_Color(ptColor_No - 1).Color_B_No)
                                 End If
                         End Select
                     Case "H"
@@ -219,7 +219,7 @@ Public Class Friend_Index_007_Form
                         Me.Friend_Index_Button.BackColor = dtOption_Color_Index_Hold_Back
                         Me.Friend_Index_Button.ForeColor = dtOption_Color_Index_Hold_Font
                 End Select
-                ptFont_Bold = dtIndex(dtIndex_Form_007_Entry - 1).Image_Number
+                ptImage_Number = dtIndex(dtIndex_Form_007_Entry - 1).Image_Number
                 ' A check mark (ImageList image 9) takes precedence over the deleted image (image
                 ' 7) and over the entry's own icon.
                 Select Case dtIndex(dtIndex_Form_007_Entry - 1).Check
@@ -232,13 +232,13 @@ Public Class Friend_Index_007_Form
                             Case Else
                                 Select Case dtIndex(dtIndex_Form_007_Entry - 1).Image_ID
                                     Case "A"
-                                        Me.Friend_Index_Image_Button.BackgroundImage = dtIcon_ABC(ptFont_Bold - 1).Image
+                                        Me.Friend_Index_Image_Button.BackgroundImage = dtIcon_ABC(ptImage_Number - 1).Image
                                     Case "F"
-                                        Me.Friend_Index_Image_Button.BackgroundImage = dtIcon_Folder(ptFont_Bold - 1).Image
+                                        Me.Friend_Index_Image_Button.BackgroundImage = dtIcon_Folder(ptImage_Number - 1).Image
                                     Case "I"
-                                        Me.Friend_Index_Image_Button.BackgroundImage = dtImage(ptFont_Bold - 1).Image
+                                        Me.Friend_Index_Image_Button.BackgroundImage = dtImage(ptImage_Number - 1).Image
                                     Case "P"
-                                        Me.Friend_Index_Image_Button.BackgroundImage = dtParg_Icon(ptFont_Bold - 1).Image
+                                        Me.Friend_Index_Image_Button.BackgroundImage = dtParg_Icon(ptImage_Number - 1).Image
                                     Case Else
                                         Me.Friend_Index_Image_Button.BackgroundImage = Nothing
                                 End Select

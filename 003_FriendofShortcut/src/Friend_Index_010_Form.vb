@@ -167,8 +167,8 @@ Public Class Friend_Index_010_Form
     ''' </summary>
     Private Sub Friend_Image_SetUP()
 
-        Dim ptAR As Integer
-        Dim ptCR As Integer
+        Dim ptImage_Number As Integer
+        Dim ptColor_No As Integer
 
 
         Dim dcButton_F As Font = Friend_Index_Button.Font
@@ -304,15 +304,15 @@ Public Class Friend_Index_010_Form
 
                                 If dtIndex(dtIndex_Form_010_Entry - 1).Color_B_No > 0 Then
 
-                                    ptCR = dtIndex(dtIndex_Form_010_Entry - 1).Color_B_No
-                                    Friend_Index_Button.BackColor = Color.FromArgb(dtIndex_Color(ptCR - 1).Color_A_No, dtIndex_Color(ptCR - 1).Color_R_No, dtIndex_Color(ptCR - 1).Color_G_No, dtIndex_Color(ptCR - 1).Color_B_No)
+                                    ptColor_No = dtIndex(dtIndex_Form_010_Entry - 1).Color_B_No
+                                    Friend_Index_Button.BackColor = Color.FromArgb(dtIndex_Color(ptColor_No - 1).Color_A_No, dtIndex_Color(ptColor_No - 1).Color_R_No, dtIndex_Color(ptColor_No - 1).Color_G_No, dtIndex_Color(ptColor_No - 1).Color_B_No)
 
                                 End If
 
                                 If dtIndex(dtIndex_Form_010_Entry - 1).Color_F_No > 0 Then
 
-                                    ptCR = dtIndex(dtIndex_Form_010_Entry - 1).Color_F_No
-                                    Friend_Index_Button.ForeColor = Color.FromArgb(dtIndex_Color(ptCR - 1).Color_A_No, dtIndex_Color(ptCR - 1).Color_R_No, dtIndex_Color(ptCR - 1).Color_G_No, dtIndex_Color(ptCR - 1).Color_B_No)
+                                    ptColor_No = dtIndex(dtIndex_Form_010_Entry - 1).Color_F_No
+                                    Friend_Index_Button.ForeColor = Color.FromArgb(dtIndex_Color(ptColor_No - 1).Color_A_No, dtIndex_Color(ptColor_No - 1).Color_R_No, dtIndex_Color(ptColor_No - 1).Color_G_No, dtIndex_Color(ptColor_No - 1).Color_B_No)
 
                                 End If
                         End Select
@@ -336,7 +336,7 @@ Public Class Friend_Index_010_Form
                 End Select
 
                 ' Image_Number is a 1-based position in the array chosen by Image_ID.
-                ptAR = dtIndex(dtIndex_Form_010_Entry - 1).Image_Number
+                ptImage_Number = dtIndex(dtIndex_Form_010_Entry - 1).Image_Number
 
                 ' A checked entry always shows image 9 of the control list, ahead of the deleted
                 ' image and the entry's own icon.
@@ -356,19 +356,19 @@ Public Class Friend_Index_010_Form
                                 Select Case dtIndex(dtIndex_Form_010_Entry - 1).Image_ID
                                     Case Is = "A"
 
-                                        Friend_Index_Image_Button.BackgroundImage = dtIcon_ABC(ptAR - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = dtIcon_ABC(ptImage_Number - 1).Image
 
                                     Case Is = "F"
 
-                                        Friend_Index_Image_Button.BackgroundImage = dtIcon_Folder(ptAR - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = dtIcon_Folder(ptImage_Number - 1).Image
 
                                     Case Is = "I"
 
-                                        Friend_Index_Image_Button.BackgroundImage = dtImage(ptAR - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = dtImage(ptImage_Number - 1).Image
 
                                     Case Is = "P"
 
-                                        Friend_Index_Image_Button.BackgroundImage = dtParg_Icon(ptAR - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = dtParg_Icon(ptImage_Number - 1).Image
 
                                     Case Else
 
@@ -809,9 +809,9 @@ Public Class Friend_Index_010_Form
         dtDrop_Index_Use_Entry = 0
 
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
-            Dim ff() As String
-            ff = e.Data.GetData(DataFormats.FileDrop)
-            For Each ptPATH In ff
+            Dim ptFiles() As String
+            ptFiles = e.Data.GetData(DataFormats.FileDrop)
+            For Each ptPATH In ptFiles
 
                 If System.IO.Directory.Exists(ptPATH) Then
 

@@ -173,7 +173,7 @@ Public Class Friend_Index_016_Form
     Private Sub Friend_Image_SetUP()
         Dim pcIcon_Entry As Int32
         Dim pdIndex_Entry As Int16
-        Dim pdFuka_XXX_Image As Image
+        Dim pdIcon_Image As Image
 
         Dim pdFriend_Index_Button_Font As Font
         Dim pdFriend_Index_Image_Button_Font As Font
@@ -317,17 +317,17 @@ Public Class Friend_Index_016_Form
                             Case Else
                                 Select Case dtIndex(pdIndex_Entry).Image_ID
                                     Case Is = "A"
-                                        pdFuka_XXX_Image = dtIcon_ABC(pcIcon_Entry - 1).Image
-                                        Friend_Index_Image_Button.BackgroundImage = pdFuka_XXX_Image
+                                        pdIcon_Image = dtIcon_ABC(pcIcon_Entry - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = pdIcon_Image
                                     Case Is = "F"
-                                        pdFuka_XXX_Image = dtIcon_Folder(pcIcon_Entry - 1).Image
-                                        Friend_Index_Image_Button.BackgroundImage = pdFuka_XXX_Image
+                                        pdIcon_Image = dtIcon_Folder(pcIcon_Entry - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = pdIcon_Image
                                     Case Is = "I"
-                                        pdFuka_XXX_Image = dtImage(pcIcon_Entry - 1).Image
-                                        Friend_Index_Image_Button.BackgroundImage = pdFuka_XXX_Image
+                                        pdIcon_Image = dtImage(pcIcon_Entry - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = pdIcon_Image
                                     Case Is = "P"
-                                        pdFuka_XXX_Image = dtParg_Icon(pcIcon_Entry - 1).Image
-                                        Friend_Index_Image_Button.BackgroundImage = pdFuka_XXX_Image
+                                        pdIcon_Image = dtParg_Icon(pcIcon_Entry - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = pdIcon_Image
                                     Case Else
                                         Friend_Index_Image_Button.BackgroundImage = Nothing
                                 End Select

@@ -124,8 +124,8 @@ Public Class Friend_Index_019_Form
     End Sub
 
     Private Sub Friend_Image_SetUP()
-        Dim Check_No As Integer
-        Dim Use_No As Integer
+        Dim ptImage_Number As Integer
+        Dim ptColor_No As Integer
         Dim ptFont As Font = Friend_Index_Button.Font
         Dim ptImage_Font As Font = Friend_Index_Image_Button.Font
         ' Option 25 picks the caption size: 0 is 9 pt, 1 is 9.5 pt and 2 is 10 pt. Any other value
@@ -221,20 +221,20 @@ Public Class Friend_Index_019_Form
                                 ' For example, Color_B_No 3 reads dtIndex_Color(2). Color.FromArgb
                                 ' throws if any of the four components is outside 0 to 255.
                                 If dtIndex(dtIndex_Form_019_Entry - 1).Color_B_No > 0 Then
-                                    Use_No = dtIndex(dtIndex_Form_019_Entry - 1).Color_B_No
+                                    ptColor_No = dtIndex(dtIndex_Form_019_Entry - 1).Color_B_No
                                     Friend_Index_Button.BackColor =
-                                                Color.FromArgb(dtIndex_Color(Use_No - 1).Color_A_No,
-                                                               dtIndex_Color(Use_No - 1).Color_R_No,
-                                                               dtIndex_Color(Use_No - 1).Color_G_No,
-                                                               dtIndex_Color(Use_No - 1).Color_B_No)
+                                                Color.FromArgb(dtIndex_Color(ptColor_No - 1).Color_A_No,
+                                                               dtIndex_Color(ptColor_No - 1).Color_R_No,
+                                                               dtIndex_Color(ptColor_No - 1).Color_G_No,
+                                                               dtIndex_Color(ptColor_No - 1).Color_B_No)
                                 End If
                                 If dtIndex(dtIndex_Form_019_Entry - 1).Color_F_No > 0 Then
-                                    Use_No = dtIndex(dtIndex_Form_019_Entry - 1).Color_F_No
+                                    ptColor_No = dtIndex(dtIndex_Form_019_Entry - 1).Color_F_No
                                     Friend_Index_Button.ForeColor =
-                                                Color.FromArgb(dtIndex_Color(Use_No - 1).Color_A_No,
-                                                               dtIndex_Color(Use_No - 1).Color_R_No,
-                                                               dtIndex_Color(Use_No - 1).Color_G_No,
-                                                               dtIndex_Color(Use_No - 1).Color_B_No)
+                                                Color.FromArgb(dtIndex_Color(ptColor_No - 1).Color_A_No,
+                                                               dtIndex_Color(ptColor_No - 1).Color_R_No,
+                                                               dtIndex_Color(ptColor_No - 1).Color_G_No,
+                                                               dtIndex_Color(ptColor_No - 1).Color_B_No)
                                 End If
                         End Select
                     Case "H"
@@ -247,7 +247,7 @@ Public Class Friend_Index_019_Form
                         Friend_Index_Button.BackColor = dtOption_Color_Index_Hold_Back
                         Friend_Index_Button.ForeColor = dtOption_Color_Index_Hold_Font
                 End Select
-                Check_No = dtIndex(dtIndex_Form_019_Entry - 1).Image_Number
+                ptImage_Number = dtIndex(dtIndex_Form_019_Entry - 1).Image_Number
                 ' Icon precedence: a marked entry shows image list entry 9 whatever its status,
                 ' then a deleted entry shows entry 7, then the entry's own icon.
                 Select Case dtIndex(dtIndex_Form_019_Entry - 1).Check
@@ -260,13 +260,13 @@ Public Class Friend_Index_019_Form
                             Case Else
                                 Select Case dtIndex(dtIndex_Form_019_Entry - 1).Image_ID
                                     Case "A"
-                                        Friend_Index_Image_Button.BackgroundImage = dtIcon_ABC(Check_No - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = dtIcon_ABC(ptImage_Number - 1).Image
                                     Case "F"
-                                        Friend_Index_Image_Button.BackgroundImage = dtIcon_Folder(Check_No - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = dtIcon_Folder(ptImage_Number - 1).Image
                                     Case "I"
-                                        Friend_Index_Image_Button.BackgroundImage = dtImage(Check_No - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = dtImage(ptImage_Number - 1).Image
                                     Case "P"
-                                        Friend_Index_Image_Button.BackgroundImage = dtParg_Icon(Check_No - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = dtParg_Icon(ptImage_Number - 1).Image
                                     Case Else
                                         Friend_Index_Image_Button.BackgroundImage = Nothing
                                 End Select

@@ -130,24 +130,24 @@ Public Class Friend_Index_024_Form
     Private Sub Friend_Image_SetUP()
         Dim ptImage_No, ptFont_No As Integer
         ' The current fonts are kept only for their FontFamily; size and style are replaced.
-        Dim ptFont_Small As Font = Me.Friend_Index_Button.Font
-        Dim ptFont_Large As Font = Me.Friend_Index_Image_Button.Font
+        Dim ptButton_Font As Font = Me.Friend_Index_Button.Font
+        Dim ptImage_Font As Font = Me.Friend_Index_Image_Button.Font
         ' Values 0, 1 and 2 give 9, 9.5 and 10 pt. Any other value is written back to the shared
         ' option as 0.
         Select Case dtOption_Select_25
             Case 0
-                Me.Friend_Index_Button.Font = New Font(ptFont_Small.FontFamily, 9.0, FontStyle.Bold)
+                Me.Friend_Index_Button.Font = New Font(ptButton_Font.FontFamily, 9.0, FontStyle.Bold)
             Case 1
-                Me.Friend_Index_Button.Font = New Font(ptFont_Small.FontFamily, 9.5, FontStyle.Bold)
+                Me.Friend_Index_Button.Font = New Font(ptButton_Font.FontFamily, 9.5, FontStyle.Bold)
             Case 2
-                Me.Friend_Index_Button.Font = New Font(ptFont_Small.FontFamily, 10.0, FontStyle.Bold)
+                Me.Friend_Index_Button.Font = New Font(ptButton_Font.FontFamily, 10.0, FontStyle.Bold)
             Case Else
                 dtOption_Select_25 = 0
-                Me.Friend_Index_Button.Font = New Font(ptFont_Small.FontFamily, 9.0, FontStyle.Bold)
+                Me.Friend_Index_Button.Font = New Font(ptButton_Font.FontFamily, 9.0, FontStyle.Bold)
         End Select
-        Me.Friend_Index_Image_Button.Font = New Font(ptFont_Large.FontFamily, 5.25)
-        If ptFont_Small IsNot Me.Friend_Index_Button.Font Then ptFont_Small.Dispose()
-        If ptFont_Large IsNot Me.Friend_Index_Image_Button.Font Then ptFont_Large.Dispose()
+        Me.Friend_Index_Image_Button.Font = New Font(ptImage_Font.FontFamily, 5.25)
+        If ptButton_Font IsNot Me.Friend_Index_Button.Font Then ptButton_Font.Dispose()
+        If ptImage_Font IsNot Me.Friend_Index_Image_Button.Font Then ptImage_Font.Dispose()
         Select Case dtIndex(dtIndex_Form_024_Entry - 1).Status
             Case "A", "D", "H"
                 ' Label lines always start with Button_01 and Button_02. "M" adds at most one more

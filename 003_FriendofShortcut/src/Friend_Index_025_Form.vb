@@ -147,8 +147,8 @@ Public Class Friend_Index_025_Form
     'Friend_Image_SetUP                        Friend_Index_SetUP_25,26,27,28,29 Only Call
     '----------------------------------------------------------------------------------------
     Private Sub Friend_Image_SetUP()
-        Dim nPtr_Color_R As Integer
-        Dim nPtr_Color_F As Integer
+        Dim ptColor_No As Integer
+        Dim ptImage_Number As Integer
         Dim ptFont As Font = Friend_Index_Button.Font
         Dim ptImage_Font As Font = Friend_Index_Image_Button.Font
         ' Font size by option: 0 gives 9 pt, 1 gives 9.5 pt and 2 gives 10 pt. Any other value is
@@ -265,18 +265,18 @@ Public Class Friend_Index_025_Form
                                 ' dtIndex_Color, and 0 keeps the current colour. For example,
                                 ' Color_B_No = 3 reads dtIndex_Color(2).
                                 If dtIndex(dtIndex_Form_025_Entry - 1).Color_B_No > 0 Then
-                                    nPtr_Color_R = dtIndex(dtIndex_Form_025_Entry - 1).Color_B_No
-                                    Friend_Index_Button.BackColor = Color.FromArgb(dtIndex_Color(nPtr_Color_R - 1).Color_A_No,
-                                                                                   dtIndex_Color(nPtr_Color_R - 1).Color_R_No,
-                                                                                   dtIndex_Color(nPtr_Color_R - 1).Color_G_No,
-                                                                                   dtIndex_Color(nPtr_Color_R - 1).Color_B_No)
+                                    ptColor_No = dtIndex(dtIndex_Form_025_Entry - 1).Color_B_No
+                                    Friend_Index_Button.BackColor = Color.FromArgb(dtIndex_Color(ptColor_No - 1).Color_A_No,
+                                                                                   dtIndex_Color(ptColor_No - 1).Color_R_No,
+                                                                                   dtIndex_Color(ptColor_No - 1).Color_G_No,
+                                                                                   dtIndex_Color(ptColor_No - 1).Color_B_No)
                                 End If
                                 If dtIndex(dtIndex_Form_025_Entry - 1).Color_F_No > 0 Then
-                                    nPtr_Color_R = dtIndex(dtIndex_Form_025_Entry - 1).Color_F_No
-                                    Friend_Index_Button.ForeColor = Color.FromArgb(dtIndex_Color(nPtr_Color_R - 1).Color_A_No,
-                                                                                   dtIndex_Color(nPtr_Color_R - 1).Color_R_No,
-                                                                                   dtIndex_Color(nPtr_Color_R - 1).Color_G_No,
-                                                                                   dtIndex_Color(nPtr_Color_R - 1).Color_B_No)
+                                    ptColor_No = dtIndex(dtIndex_Form_025_Entry - 1).Color_F_No
+                                    Friend_Index_Button.ForeColor = Color.FromArgb(dtIndex_Color(ptColor_No - 1).Color_A_No,
+                                                                                   dtIndex_Color(ptColor_No - 1).Color_R_No,
+                                                                                   dtIndex_Color(ptColor_No - 1).Color_G_No,
+                                                                                   dtIndex_Color(ptColor_No - 1).Color_B_No)
                                 End If
                         End Select
                     Case "H"
@@ -294,7 +294,7 @@ Public Class Friend_Index_025_Form
                 '   LargeImageList から イメージ選択
                 '----------------------------------------------------------------------------------------
 
-                nPtr_Color_F = dtIndex(dtIndex_Form_025_Entry - 1).Image_Number
+                ptImage_Number = dtIndex(dtIndex_Form_025_Entry - 1).Image_Number
                 ' Check "C" shows control image 9. This overrides both the deleted image 7 and the
                 ' entry's own icon.
                 Select Case dtIndex(dtIndex_Form_025_Entry - 1).Check
@@ -310,13 +310,13 @@ Public Class Friend_Index_025_Form
                                 ' Image_ID clears the icon.
                                 Select Case dtIndex(dtIndex_Form_025_Entry - 1).Image_ID
                                     Case "A"
-                                        Friend_Index_Image_Button.BackgroundImage = dtIcon_ABC(nPtr_Color_F - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = dtIcon_ABC(ptImage_Number - 1).Image
                                     Case "F"
-                                        Friend_Index_Image_Button.BackgroundImage = dtIcon_Folder(nPtr_Color_F - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = dtIcon_Folder(ptImage_Number - 1).Image
                                     Case "I"
-                                        Friend_Index_Image_Button.BackgroundImage = dtImage(nPtr_Color_F - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = dtImage(ptImage_Number - 1).Image
                                     Case "P"
-                                        Friend_Index_Image_Button.BackgroundImage = dtParg_Icon(nPtr_Color_F - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = dtParg_Icon(ptImage_Number - 1).Image
                                     Case Else
                                         Friend_Index_Image_Button.BackgroundImage = Nothing
                                 End Select

@@ -138,31 +138,31 @@ Public Class Friend_Index_026_Form
     ''' because every branch sets what it shows.
     ''' </summary>
     Private Sub Friend_Image_SetUP()
-        Dim ptName_Font, ptName_Back_Font As Font
+        Dim ptButton_Font, ptImage_Font As Font
         Dim ptColor As Integer
         '
-        ptName_Font = Friend_Index_Button.Font
-        ptName_Back_Font = Friend_Index_Image_Button.Font
+        ptButton_Font = Friend_Index_Button.Font
+        ptImage_Font = Friend_Index_Image_Button.Font
         '
         Select Case dtOption_Select_25
             ' The family is taken from the current font and only the size changes. For example,
             ' option 1 gives 9.5 pt bold.
             Case 0
-                Friend_Index_Button.Font = New Font(ptName_Font.FontFamily, 9, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(ptButton_Font.FontFamily, 9, FontStyle.Bold)
             Case 1
-                Friend_Index_Button.Font = New Font(ptName_Font.FontFamily, 9.5F, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(ptButton_Font.FontFamily, 9.5F, FontStyle.Bold)
             Case 2
-                Friend_Index_Button.Font = New Font(ptName_Font.FontFamily, 10, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(ptButton_Font.FontFamily, 10, FontStyle.Bold)
             Case Else
                 ' An out-of-range size option is written back as 0 into the shared setting, not
                 ' just used locally.
                 dtOption_Select_25 = 0
-                Friend_Index_Button.Font = New Font(ptName_Font.FontFamily, 9, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(ptButton_Font.FontFamily, 9, FontStyle.Bold)
         End Select
         '
-        Friend_Index_Image_Button.Font = New Font(ptName_Back_Font.FontFamily, 5.25F)
-        If ptName_Font IsNot Friend_Index_Button.Font Then ptName_Font.Dispose()
-        If ptName_Back_Font IsNot Friend_Index_Image_Button.Font Then ptName_Back_Font.Dispose()
+        Friend_Index_Image_Button.Font = New Font(ptImage_Font.FontFamily, 5.25F)
+        If ptButton_Font IsNot Friend_Index_Button.Font Then ptButton_Font.Dispose()
+        If ptImage_Font IsNot Friend_Index_Image_Button.Font Then ptImage_Font.Dispose()
         '
         Select Case dtIndex(dtIndex_Form_026_Entry - 1).Status
             ' Registered, deleted and held entries show caption lines from ptButton_Index. An

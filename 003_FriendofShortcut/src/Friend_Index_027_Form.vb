@@ -439,7 +439,7 @@ Public Class Friend_Index_027_Form
     Private Sub Friend_Index_Button_Click_Proc_Menu()
         ' *****  Menu mode Now Proc 
 
-        Dim ptXcreate_StartInfo As New ProcessStartInfo
+        Dim ptStartInfo As New ProcessStartInfo
 
         ' Only statuses A and H launch anything. Every path through this routine still ends by
         ' closing the tab and sending the close request below.
@@ -462,10 +462,10 @@ Public Class Friend_Index_027_Form
                                 ' be saved before Friend_of_Filer.exe is started.
                                 dtOption_Folder_01 = dtIndex(dtIndex_Form_027_Entry - 1).Path
                                 Call Friend_Module_Registry_Sub_Folder_Save()
-                                ptXcreate_StartInfo.FileName = dcProgram_Home_Dir + "\Friend_of_Filer.exe"
-                                ptXcreate_StartInfo.Arguments = "1 REG"
+                                ptStartInfo.FileName = dcProgram_Home_Dir + "\Friend_of_Filer.exe"
+                                ptStartInfo.Arguments = "1 REG"
                                 Try
-                                    System.Diagnostics.Process.Start(ptXcreate_StartInfo)
+                                    System.Diagnostics.Process.Start(ptStartInfo)
                                     ' History is updated only after Process.Start returns without
                                     ' an exception.
                                     dtHistory_Add_Path = dtIndex(dtIndex_Form_027_Entry - 1).Path
@@ -528,10 +528,10 @@ Public Class Friend_Index_027_Form
                             Case Is = "P"
                                 ' ****  Shortcut DB is Parg type then this taype of shortcut open by parg 
                                 dtParg_Icon_Entry = dtIndex(dtIndex_Form_027_Entry - 1).Image_Number
-                                ptXcreate_StartInfo.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
-                                ptXcreate_StartInfo.Arguments = """" + dtIndex(dtIndex_Form_027_Entry - 1).Path + """"
+                                ptStartInfo.FileName = dtParg_Icon(dtParg_Icon_Entry - 1).Path
+                                ptStartInfo.Arguments = """" + dtIndex(dtIndex_Form_027_Entry - 1).Path + """"
                                 Try
-                                    System.Diagnostics.Process.Start(ptXcreate_StartInfo)
+                                    System.Diagnostics.Process.Start(ptStartInfo)
                                     dtHistory_Add_Path = dtIndex(dtIndex_Form_027_Entry - 1).Path
                                     Call Friend_Module_History_Data_Update()
                                 Catch ex As Exception

@@ -138,34 +138,34 @@ Public Class Friend_Index_028_Form
     End Sub
 
     Private Sub Friend_Image_SetUP()
-        Dim ptIndex_Stock As Integer
+        Dim ptImage_Number As Integer
         Dim ptColor_No As Integer
-        Dim ptFont_Size As Font
+        Dim ptFont_Button As Font
         Dim ptFont_Image As Font
 
         ' The current fonts are read first so the new fonts keep the same families with only the
         ' size changed.
-        ptFont_Size = Friend_Index_Button.Font
+        ptFont_Button = Friend_Index_Button.Font
         ptFont_Image = Friend_Index_Image_Button.Font
         Select Case dtOption_Select_25
             '   9
             Case 0
-                Friend_Index_Button.Font = New System.Drawing.Font(ptFont_Size.FontFamily, 9, System.Drawing.FontStyle.Bold)
+                Friend_Index_Button.Font = New System.Drawing.Font(ptFont_Button.FontFamily, 9, System.Drawing.FontStyle.Bold)
             '   9.5
             Case 1
-                Friend_Index_Button.Font = New System.Drawing.Font(ptFont_Size.FontFamily, 9.5, System.Drawing.FontStyle.Bold)
+                Friend_Index_Button.Font = New System.Drawing.Font(ptFont_Button.FontFamily, 9.5, System.Drawing.FontStyle.Bold)
             '   10
             Case 2
-                Friend_Index_Button.Font = New System.Drawing.Font(ptFont_Size.FontFamily, 10, System.Drawing.FontStyle.Bold)
+                Friend_Index_Button.Font = New System.Drawing.Font(ptFont_Button.FontFamily, 10, System.Drawing.FontStyle.Bold)
             Case Else
                 ' An out-of-range size option is written back as 0, which changes the shared
                 ' option for every later reader.
                 dtOption_Select_25 = 0
-                Friend_Index_Button.Font = New System.Drawing.Font(ptFont_Size.FontFamily, 9, System.Drawing.FontStyle.Bold)
+                Friend_Index_Button.Font = New System.Drawing.Font(ptFont_Button.FontFamily, 9, System.Drawing.FontStyle.Bold)
         End Select
         ' The image strip is reset to the 5.25-point size the designer uses.
         Friend_Index_Image_Button.Font = New System.Drawing.Font(ptFont_Image.FontFamily, 5.25)
-        If ptFont_Size IsNot Friend_Index_Button.Font Then ptFont_Size.Dispose()
+        If ptFont_Button IsNot Friend_Index_Button.Font Then ptFont_Button.Dispose()
         If ptFont_Image IsNot Friend_Index_Image_Button.Font Then ptFont_Image.Dispose()
         '                   インデックス情報のステータス
         Select Case dtIndex(dtIndex_Form_028_Entry - 1).Status
@@ -293,7 +293,7 @@ Public Class Friend_Index_028_Form
                 End Select
 
                 ' Image_Number is 1-based into whichever table Image_ID selects below.
-                ptIndex_Stock = dtIndex(dtIndex_Form_028_Entry - 1).Image_Number
+                ptImage_Number = dtIndex(dtIndex_Form_028_Entry - 1).Image_Number
                 ' A checked entry shows the check image whatever its status or icon type.
                 ' Otherwise a status of "D" shows a fixed image before Image_ID is considered.
                 Select Case dtIndex(dtIndex_Form_028_Entry - 1).Check
@@ -309,15 +309,15 @@ Public Class Friend_Index_028_Form
                                 Select Case dtIndex(dtIndex_Form_028_Entry - 1).Image_ID
                                     '   ないまーた
                                     Case "A"
-                                        Friend_Index_Image_Button.BackgroundImage = dtIcon_ABC(ptIndex_Stock - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = dtIcon_ABC(ptImage_Number - 1).Image
                                     '   フォルダー
                                     Case "F"
-                                        Friend_Index_Image_Button.BackgroundImage = dtIcon_Folder(ptIndex_Stock - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = dtIcon_Folder(ptImage_Number - 1).Image
                                     '   イメージ
                                     Case "I"
-                                        Friend_Index_Image_Button.BackgroundImage = dtImage(ptIndex_Stock - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = dtImage(ptImage_Number - 1).Image
                                     Case "P"
-                                        Friend_Index_Image_Button.BackgroundImage = dtParg_Icon(ptIndex_Stock - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = dtParg_Icon(ptImage_Number - 1).Image
                                     Case Else
                                         ' An unrecognised Image_ID clears the icon rather than
                                         ' keeping the previous one.

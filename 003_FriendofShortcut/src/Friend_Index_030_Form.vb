@@ -125,26 +125,26 @@ Public Class Friend_Index_030_Form
     ''' and after each check toggle.
     ''' </summary>
     Private Sub Friend_Image_SetUP()
-        Dim Rc, Ri As Integer
-        Dim WF_B05 As Font = Friend_Index_Button.Font
-        Dim WF_B02 As Font = Friend_Index_Image_Button.Font
+        Dim ptImage_Number, ptColor_No As Integer
+        Dim ptButton_Font As Font = Friend_Index_Button.Font
+        Dim ptImage_Font As Font = Friend_Index_Image_Button.Font
 
         Select Case dtOption_Select_25
             Case 0
-                Friend_Index_Button.Font = New Font(WF_B05.FontFamily, 9, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(ptButton_Font.FontFamily, 9, FontStyle.Bold)
             Case 1
-                Friend_Index_Button.Font = New Font(WF_B05.FontFamily, 9.5, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(ptButton_Font.FontFamily, 9.5, FontStyle.Bold)
             Case 2
-                Friend_Index_Button.Font = New Font(WF_B05.FontFamily, 10, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(ptButton_Font.FontFamily, 10, FontStyle.Bold)
             Case Else
                 ' An out-of-range font option is written back to the global as 0, not only used
                 ' locally.
                 dtOption_Select_25 = 0
-                Friend_Index_Button.Font = New Font(WF_B05.FontFamily, 9, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(ptButton_Font.FontFamily, 9, FontStyle.Bold)
         End Select
-        Friend_Index_Image_Button.Font = New Font(WF_B02.FontFamily, 5.25)
-        If WF_B05 IsNot Friend_Index_Button.Font Then WF_B05.Dispose()
-        If WF_B02 IsNot Friend_Index_Image_Button.Font Then WF_B02.Dispose()
+        Friend_Index_Image_Button.Font = New Font(ptImage_Font.FontFamily, 5.25)
+        If ptButton_Font IsNot Friend_Index_Button.Font Then ptButton_Font.Dispose()
+        If ptImage_Font IsNot Friend_Index_Image_Button.Font Then ptImage_Font.Dispose()
 
         ' Only A, D, H, N and Z are handled. Any other status changes only the anchor color and
         ' clears the image button text.
@@ -222,20 +222,20 @@ Public Class Friend_Index_030_Form
                                 ' keeps the button's current color. For example, Color_B_No = 3
                                 ' reads dtIndex_Color(2).
                                 If dtIndex(dtIndex_Form_030_Entry - 1).Color_B_No > 0 Then
-                                    Ri = dtIndex(dtIndex_Form_030_Entry - 1).Color_B_No
+                                    ptColor_No = dtIndex(dtIndex_Form_030_Entry - 1).Color_B_No
                                     Friend_Index_Button.BackColor = Color.FromArgb(
-                                                              dtIndex_Color(Ri - 1).Color_A_No,
-                                                              dtIndex_Color(Ri - 1).Color_R_No,
-                                                              dtIndex_Color(Ri - 1).Color_G_No,
-                                                              dtIndex_Color(Ri - 1).Color_B_No)
+                                                              dtIndex_Color(ptColor_No - 1).Color_A_No,
+                                                              dtIndex_Color(ptColor_No - 1).Color_R_No,
+                                                              dtIndex_Color(ptColor_No - 1).Color_G_No,
+                                                              dtIndex_Color(ptColor_No - 1).Color_B_No)
                                 End If
                                 If dtIndex(dtIndex_Form_030_Entry - 1).Color_F_No > 0 Then
-                                    Ri = dtIndex(dtIndex_Form_030_Entry - 1).Color_F_No
+                                    ptColor_No = dtIndex(dtIndex_Form_030_Entry - 1).Color_F_No
                                     Friend_Index_Button.ForeColor = Color.FromArgb(
-                                                              dtIndex_Color(Ri - 1).Color_A_No,
-                                                              dtIndex_Color(Ri - 1).Color_R_No,
-                                                              dtIndex_Color(Ri - 1).Color_G_No,
-                                                              dtIndex_Color(Ri - 1).Color_B_No)
+                                                              dtIndex_Color(ptColor_No - 1).Color_A_No,
+                                                              dtIndex_Color(ptColor_No - 1).Color_R_No,
+                                                              dtIndex_Color(ptColor_No - 1).Color_G_No,
+                                                              dtIndex_Color(ptColor_No - 1).Color_B_No)
                                 End If
                         End Select
                     Case "H"
@@ -248,7 +248,7 @@ Public Class Friend_Index_030_Form
                         Friend_Index_Button.BackColor = dtOption_Color_Index_Hold_Back
                         Friend_Index_Button.ForeColor = dtOption_Color_Index_Hold_Font
                 End Select
-                Rc = dtIndex(dtIndex_Form_030_Entry - 1).Image_Number
+                ptImage_Number = dtIndex(dtIndex_Form_030_Entry - 1).Image_Number
                 Select Case dtIndex(dtIndex_Form_030_Entry - 1).Check
                     ' A checked entry always shows image 9 of the main form's list, whatever its
                     ' status. A deleted entry that is not checked shows image 7.
@@ -262,13 +262,13 @@ Public Class Friend_Index_030_Form
                             Case Else
                                 Select Case dtIndex(dtIndex_Form_030_Entry - 1).Image_ID
                                     Case "A"
-                                        Friend_Index_Image_Button.BackgroundImage = dtIcon_ABC(Rc - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = dtIcon_ABC(ptImage_Number - 1).Image
                                     Case "F"
-                                        Friend_Index_Image_Button.BackgroundImage = dtIcon_Folder(Rc - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = dtIcon_Folder(ptImage_Number - 1).Image
                                     Case "I"
-                                        Friend_Index_Image_Button.BackgroundImage = dtImage(Rc - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = dtImage(ptImage_Number - 1).Image
                                     Case "P"
-                                        Friend_Index_Image_Button.BackgroundImage = dtParg_Icon(Rc - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = dtParg_Icon(ptImage_Number - 1).Image
                                     Case Else
                                         Friend_Index_Image_Button.BackgroundImage = Nothing
                                 End Select

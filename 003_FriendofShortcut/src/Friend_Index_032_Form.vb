@@ -855,25 +855,25 @@ End Sub
         'ドラッグされたデータを全部取り出す
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             Dim ptFiles As String() = CType(e.Data.GetData(DataFormats.FileDrop), String())
-            Dim MBR As String
+            Dim ptFile As String
 
             ' At most two valid paths are collected: the loop stops once a second one is stored,
             ' so dtDrop_Path needs room for two. Paths that are neither a folder nor a file are
             ' skipped and not counted.
-            For Each MBR In ptFiles
+            For Each ptFile In ptFiles
 
                 'ファイルがどうか確認する
-                If System.IO.Directory.Exists(MBR) Then
+                If System.IO.Directory.Exists(ptFile) Then
                     'ディレクトリの場合（フォルダー優先）
                     dtDrop_Index_Use_Entry = dtDrop_Index_Use_Entry + 1
                     dtDrop_Path(dtDrop_Index_Use_Entry - 1).Mode = "P"
-                    dtDrop_Path(dtDrop_Index_Use_Entry - 1).Path = MBR
+                    dtDrop_Path(dtDrop_Index_Use_Entry - 1).Path = ptFile
                 Else
                     'ファイルの場合
-                    If System.IO.File.Exists(MBR) Then
+                    If System.IO.File.Exists(ptFile) Then
                         dtDrop_Index_Use_Entry = dtDrop_Index_Use_Entry + 1
                         dtDrop_Path(dtDrop_Index_Use_Entry - 1).Mode = "F"
-                        dtDrop_Path(dtDrop_Index_Use_Entry - 1).Path = MBR
+                        dtDrop_Path(dtDrop_Index_Use_Entry - 1).Path = ptFile
                     End If
                 End If
                 '*複数エントリーのチェック

@@ -131,26 +131,26 @@ Public Class Friend_Index_034_Form
     ''' and colours as they were.
     ''' </summary>
     Private Sub Friend_Image_SetUP()
-        Dim ibuf_03, ibuf_04 As Integer
-        Dim ftfm As Font = Friend_Index_Button.Font
-        Dim ftfb As Font = Friend_Index_Image_Button.Font
+        Dim ptImage_Number, ptColor_No As Integer
+        Dim ptButton_Font As Font = Friend_Index_Button.Font
+        Dim ptImage_Font As Font = Friend_Index_Image_Button.Font
         ' Font option 0 gives 9 pt, 1 gives 9.5 pt and 2 gives 10 pt. Any other value is written
         ' back to the shared option as 0.
         Select Case dtOption_Select_25
             Case 0
-                Friend_Index_Button.Font = New Font(ftfm.FontFamily, 9.0!, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(ptButton_Font.FontFamily, 9.0!, FontStyle.Bold)
             Case 1
-                Friend_Index_Button.Font = New Font(ftfm.FontFamily, 9.5!, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(ptButton_Font.FontFamily, 9.5!, FontStyle.Bold)
             Case 2
-                Friend_Index_Button.Font = New Font(ftfm.FontFamily, 10.0!, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(ptButton_Font.FontFamily, 10.0!, FontStyle.Bold)
             Case Else
                 dtOption_Select_25 = 0
-                Friend_Index_Button.Font = New Font(ftfm.FontFamily, 9.0!, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(ptButton_Font.FontFamily, 9.0!, FontStyle.Bold)
         End Select
 
-        Friend_Index_Image_Button.Font = New Font(ftfb.FontFamily, 5.25!)
-        If ftfm IsNot Friend_Index_Button.Font Then ftfm.Dispose()
-        If ftfb IsNot Friend_Index_Image_Button.Font Then ftfb.Dispose()
+        Friend_Index_Image_Button.Font = New Font(ptImage_Font.FontFamily, 5.25!)
+        If ptButton_Font IsNot Friend_Index_Button.Font Then ptButton_Font.Dispose()
+        If ptImage_Font IsNot Friend_Index_Image_Button.Font Then ptImage_Font.Dispose()
 
         Select Case dtIndex(dtIndex_Form_034_Entry - 1).Status
             Case "A", "D", "H"
@@ -219,14 +219,14 @@ Public Class Friend_Index_034_Form
                                 End Select
                             Case "S"
                                 If dtIndex(dtIndex_Form_034_Entry - 1).Color_B_No > 0 Then
-                                    ibuf_04 = dtIndex(dtIndex_Form_034_Entry - 1).Color_B_No
+                                    ptColor_No = dtIndex(dtIndex_Form_034_Entry - 1).Color_B_No
                                     ' Color.FromArgb throws if any stored component is outside
                                     ' 0–255.
-                                    Friend_Index_Button.BackColor = Drawing.Color.FromArgb(dtIndex_Color(ibuf_04 - 1).Color_A_No, dtIndex_Color(ibuf_04 - 1).Color_R_No, dtIndex_Color(ibuf_04 - 1).Color_G_No, dtIndex_Color(ibuf_04 - 1).Color_B_No)
+                                    Friend_Index_Button.BackColor = Drawing.Color.FromArgb(dtIndex_Color(ptColor_No - 1).Color_A_No, dtIndex_Color(ptColor_No - 1).Color_R_No, dtIndex_Color(ptColor_No - 1).Color_G_No, dtIndex_Color(ptColor_No - 1).Color_B_No)
                                 End If
                                 If dtIndex(dtIndex_Form_034_Entry - 1).Color_F_No > 0 Then
-                                    ibuf_04 = dtIndex(dtIndex_Form_034_Entry - 1).Color_F_No
-                                    Friend_Index_Button.ForeColor = Drawing.Color.FromArgb(dtIndex_Color(ibuf_04 - 1).Color_A_No, dtIndex_Color(ibuf_04 - 1).Color_R_No, dtIndex_Color(ibuf_04 - 1).Color_G_No, dtIndex_Color(ibuf_04 - 1).Color_B_No)
+                                    ptColor_No = dtIndex(dtIndex_Form_034_Entry - 1).Color_F_No
+                                    Friend_Index_Button.ForeColor = Drawing.Color.FromArgb(dtIndex_Color(ptColor_No - 1).Color_A_No, dtIndex_Color(ptColor_No - 1).Color_R_No, dtIndex_Color(ptColor_No - 1).Color_G_No, dtIndex_Color(ptColor_No - 1).Color_B_No)
                                 End If
                         End Select
                     Case "H"
@@ -239,7 +239,7 @@ Public Class Friend_Index_034_Form
                         Friend_Index_Button.BackColor = dtOption_Color_Index_Hold_Back
                         Friend_Index_Button.ForeColor = dtOption_Color_Index_Hold_Font
                 End Select
-                ibuf_03 = dtIndex(dtIndex_Form_034_Entry - 1).Image_Number
+                ptImage_Number = dtIndex(dtIndex_Form_034_Entry - 1).Image_Number
 
                 ' The check image (ImageList slot 9) overrides every status. The deleted image
                 ' (slot 7) comes next, then the entry's own icon.
@@ -253,13 +253,13 @@ Public Class Friend_Index_034_Form
                             Case Else
                                 Select Case dtIndex(dtIndex_Form_034_Entry - 1).Image_ID
                                     Case "A"
-                                        Friend_Index_Image_Button.BackgroundImage = dtIcon_ABC(ibuf_03 - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = dtIcon_ABC(ptImage_Number - 1).Image
                                     Case "F"
-                                        Friend_Index_Image_Button.BackgroundImage = dtIcon_Folder(ibuf_03 - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = dtIcon_Folder(ptImage_Number - 1).Image
                                     Case "I"
-                                        Friend_Index_Image_Button.BackgroundImage = dtImage(ibuf_03 - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = dtImage(ptImage_Number - 1).Image
                                     Case "P"
-                                        Friend_Index_Image_Button.BackgroundImage = dtParg_Icon(ibuf_03 - 1).Image
+                                        Friend_Index_Image_Button.BackgroundImage = dtParg_Icon(ptImage_Number - 1).Image
                                     Case Else
                                         Friend_Index_Image_Button.BackgroundImage = Nothing
                                 End Select

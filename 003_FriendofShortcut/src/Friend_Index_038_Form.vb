@@ -166,29 +166,29 @@ Public Class Friend_Index_038_Form
 
         'インデックステキスト制御
 
-        Dim F_Size As Font = Friend_Index_Button.Font
-        Dim F_Size_Image As Font = Friend_Index_Image_Button.Font
+        Dim Button_Font As Font = Friend_Index_Button.Font
+        Dim Image_Font As Font = Friend_Index_Image_Button.Font
         Dim Img_Number As Integer
         Dim ColorNo As Integer
 
 
         Select Case dtOption_Select_25
             Case "0"
-                Friend_Index_Button.Font = New Font(F_Size.FontFamily, 9, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(Button_Font.FontFamily, 9, FontStyle.Bold)
             Case "1"
-                Friend_Index_Button.Font = New Font(F_Size.FontFamily, 9.5, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(Button_Font.FontFamily, 9.5, FontStyle.Bold)
             Case "2"
-                Friend_Index_Button.Font = New Font(F_Size.FontFamily, 10, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(Button_Font.FontFamily, 10, FontStyle.Bold)
             Case Else
                 ' Any value other than "0", "1" or "2" is written back as 0, so the shared option
                 ' falls back to the 9 pt default from then on.
                 dtOption_Select_25 = 0
-                Friend_Index_Button.Font = New Font(F_Size.FontFamily, 9, FontStyle.Bold)
+                Friend_Index_Button.Font = New Font(Button_Font.FontFamily, 9, FontStyle.Bold)
         End Select
         ' The image button always gets 5.25 pt, whatever option 25 says.
-        Friend_Index_Image_Button.Font = New Font(F_Size_Image.FontFamily, 5.25)
-        If F_Size IsNot Friend_Index_Button.Font Then F_Size.Dispose()
-        If F_Size_Image IsNot Friend_Index_Image_Button.Font Then F_Size_Image.Dispose()
+        Friend_Index_Image_Button.Font = New Font(Image_Font.FontFamily, 5.25)
+        If Button_Font IsNot Friend_Index_Button.Font Then Button_Font.Dispose()
+        If Image_Font IsNot Friend_Index_Image_Button.Font Then Image_Font.Dispose()
 
         'インデックスチェック（起動状態）+判定処理
 

@@ -119,7 +119,7 @@ Public Class Friend_Index_039_Form
         End Select
     End Sub
     Private Sub Friend_Image_SetUP()
-        Dim ptRow As Integer
+        Dim ptImage_Number As Integer
         Dim ptClor_No As Integer
         Dim ptFont As Font
         Dim ptImage_Font As Font
@@ -243,7 +243,7 @@ Public Class Friend_Index_039_Form
                         Me.Friend_Index_Button.BackColor = dtOption_Color_Index_Hold_Back
                         Me.Friend_Index_Button.ForeColor = dtOption_Color_Index_Hold_Font
                 End Select
-                ptRow = dtIndex(dtIndex_Form_039_Entry - 1).Image_Number
+                ptImage_Number = dtIndex(dtIndex_Form_039_Entry - 1).Image_Number
                 ' A marked entry (Check "C") shows image 9 of the main form's control image list
                 ' whatever its status, and a deleted one shows image 7. Otherwise Image_ID picks
                 ' the icon table and Image_Number is its 1-based row, so it must be at least 1.
@@ -257,13 +257,13 @@ Public Class Friend_Index_039_Form
                             Case Else
                                 Select Case dtIndex(dtIndex_Form_039_Entry - 1).Image_ID
                                     Case "A"
-                                        Me.Friend_Index_Image_Button.BackgroundImage = dtIcon_ABC(ptRow - 1).Image
+                                        Me.Friend_Index_Image_Button.BackgroundImage = dtIcon_ABC(ptImage_Number - 1).Image
                                     Case "F"
-                                        Me.Friend_Index_Image_Button.BackgroundImage = dtIcon_Folder(ptRow - 1).Image
+                                        Me.Friend_Index_Image_Button.BackgroundImage = dtIcon_Folder(ptImage_Number - 1).Image
                                     Case "I"
-                                        Me.Friend_Index_Image_Button.BackgroundImage = dtImage(ptRow - 1).Image
+                                        Me.Friend_Index_Image_Button.BackgroundImage = dtImage(ptImage_Number - 1).Image
                                     Case "P"
-                                        Me.Friend_Index_Image_Button.BackgroundImage = dtParg_Icon(ptRow - 1).Image
+                                        Me.Friend_Index_Image_Button.BackgroundImage = dtParg_Icon(ptImage_Number - 1).Image
                                     Case Else
                                         Me.Friend_Index_Image_Button.BackgroundImage = Nothing
                                 End Select
