@@ -69,13 +69,8 @@ Public Class Friend_Menu_Shortcut_Form
             ' dcProgram_Reg_Shell and dcProgram_Reg_Command are reassigned in every block, so each
             ' value holds only for the block that just built it.
             dcProgram_Reg_Shell = dcProgram_Reg_DesktopBackground & dcProgram_Reg_Key_Exe_Command & dcProgram_Reg_Key_Sub_Command
-            Dim hCheckKey As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey(dcProgram_Reg_Shell, True)
-            If hCheckKey Is Nothing Then
-                hCheckKey = My.Computer.Registry.CurrentUser.CreateSubKey(dcProgram_Reg_Shell)
-            End If
-            hCheckKey.Close()
             ' CreateSubKey opens the key when it already exists, so this returns a writable key
-            ' whether or not the line above created it.
+            ' whether or not the key was there before.
             Dim hOpenKey As RegistryKey = My.Computer.Registry.CurrentUser.CreateSubKey(dcProgram_Reg_Shell)
 
             dcProgram_Reg_Shortcut = dcProgram_Home_Dir & dcProgram_Reg_Exe_Shortcut
@@ -94,11 +89,6 @@ Public Class Friend_Menu_Shortcut_Form
         If Friend_Shortcut_DesktopBackground_CheckBox.Checked Then
 
             dcProgram_Reg_Shell = dcProgram_Reg_DesktopBackground & dcProgram_Reg_Key_Exe_Filer_Command & dcProgram_Reg_Key_Sub_Command
-            Dim hCheckKey As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey(dcProgram_Reg_Shell, True)
-            If hCheckKey Is Nothing Then
-                hCheckKey = My.Computer.Registry.CurrentUser.CreateSubKey(dcProgram_Reg_Shell)
-            End If
-            hCheckKey.Close()
             Dim hOpenKey As RegistryKey = My.Computer.Registry.CurrentUser.CreateSubKey(dcProgram_Reg_Shell)
 
             dcProgram_Reg_Shortcut = dcProgram_Home_Dir & dcProgram_Reg_Filer_Shrtcut
@@ -126,11 +116,6 @@ Public Class Friend_Menu_Shortcut_Form
         If Friend_Shortcut_Directory_CheckBox.Checked Then
 
             dcProgram_Reg_Shell = dcProgram_Reg_Directory & dcProgram_Reg_Key_Filer_Command & dcProgram_Reg_Key_Sub_Command
-            Dim hCheckKey As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey(dcProgram_Reg_Shell, True)
-            If hCheckKey Is Nothing Then
-                hCheckKey = My.Computer.Registry.CurrentUser.CreateSubKey(dcProgram_Reg_Shell)
-            End If
-            hCheckKey.Close()
             Dim hOpenKey As RegistryKey = My.Computer.Registry.CurrentUser.CreateSubKey(dcProgram_Reg_Shell)
 
             dcProgram_Reg_Shortcut = dcProgram_Home_Dir & dcProgram_Reg_Filer_Shrtcut
@@ -155,11 +140,6 @@ Public Class Friend_Menu_Shortcut_Form
         If Friend_Shortcut_Drive_CheckBox.Checked Then
 
             dcProgram_Reg_Shell = dcProgram_Reg_Drive & dcProgram_Reg_Key_Filer_Command & dcProgram_Reg_Key_Sub_Command
-            Dim hCheckKey As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey(dcProgram_Reg_Shell, True)
-            If hCheckKey Is Nothing Then
-                hCheckKey = My.Computer.Registry.CurrentUser.CreateSubKey(dcProgram_Reg_Shell)
-            End If
-            hCheckKey.Close()
             Dim hOpenKey As RegistryKey = My.Computer.Registry.CurrentUser.CreateSubKey(dcProgram_Reg_Shell)
 
             dcProgram_Reg_Shortcut = dcProgram_Home_Dir & dcProgram_Reg_Filer_Shrtcut
@@ -186,11 +166,6 @@ Public Class Friend_Menu_Shortcut_Form
         If Friend_Shortcut_exefile_CheckBox.Checked Then
 
             dcProgram_Reg_Shell = dcProgram_Reg_exefile & dcProgram_Reg_Key_Filer_Command & dcProgram_Reg_Key_Sub_Command
-            Dim hCheckKey As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey(dcProgram_Reg_Shell, True)
-            If hCheckKey Is Nothing Then
-                hCheckKey = My.Computer.Registry.CurrentUser.CreateSubKey(dcProgram_Reg_Shell)
-            End If
-            hCheckKey.Close()
             Dim hOpenKey As RegistryKey = My.Computer.Registry.CurrentUser.CreateSubKey(dcProgram_Reg_Shell)
 
             dcProgram_Reg_Shortcut = dcProgram_Home_Dir & dcProgram_Reg_Filer_Shrtcut
@@ -215,11 +190,6 @@ Public Class Friend_Menu_Shortcut_Form
         If Friend_Shortcut_Linkfile_CheckBox.Checked Then
 
             dcProgram_Reg_Shell = dcProgram_Reg_lnkfile & dcProgram_Reg_Key_Filer_Command & dcProgram_Reg_Key_Sub_Command
-            Dim hCheckKey As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey(dcProgram_Reg_Shell, True)
-            If hCheckKey Is Nothing Then
-                hCheckKey = My.Computer.Registry.CurrentUser.CreateSubKey(dcProgram_Reg_Shell)
-            End If
-            hCheckKey.Close()
             Dim hOpenKey As RegistryKey = My.Computer.Registry.CurrentUser.CreateSubKey(dcProgram_Reg_Shell)
 
             dcProgram_Reg_Shortcut = dcProgram_Home_Dir & dcProgram_Reg_Filer_Shrtcut
