@@ -21,8 +21,9 @@ Friend Module ProgramRun
 
     ''' <summary>
     ''' Disposes an end form left by the last test (closed early, its timers would still save a
-    ''' master), renews the module state, swaps the last test's home folder for a new one and sets
-    ''' the trial registry's default options (a test may set options before Run, which saves them).
+    ''' master), renews the module state, swaps the last test's home folder for a new one, sets
+    ''' the trial registry's default options (a test may set options before Run, which saves them)
+    ''' and the button widths that the start sets, which a form opened on its own shows.
     ''' </summary>
     Friend Sub NewHome()
         Friend_of_Shortcut.My.MyProject.Forms.Friend_Ended_Form = Nothing
@@ -40,6 +41,7 @@ Friend Module ProgramRun
             Directory.CreateDirectory(d)
         Next
         Friend_Module_Registry.Friend_Module_Registry_Initilaize()
+        Friend_Module_Index_Access.Friend_Module_Index_Initilaize()
         Friend_Module_Table.dcProgram_Reg_Key_Version = Friend_Module_Table.dcProgram_key_Version
         Friend_Module_Table.dcProgram_Reg_Key_Number = Friend_Module_Table.dcProgram_key_Number
     End Sub
@@ -107,12 +109,15 @@ Friend Module ProgramRun
                                If f IsNot Nothing Then f.Close()
                            End Sub
         t.Start()
-        start()
-        Do Until done() OrElse sw.Elapsed.TotalSeconds > 90
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-        t.Dispose()
+        Try
+            start()
+            Do Until done() OrElse sw.Elapsed.TotalSeconds > 90
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            Loop
+        Finally
+            t.Dispose()  ' a timer left running would close the next test's forms
+        End Try
         For Each f In seen
             For Each x In f.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Where(Function(i) i.FieldType Is GetType(Timer))
                 CType(x.GetValue(f), Timer)?.Stop()
