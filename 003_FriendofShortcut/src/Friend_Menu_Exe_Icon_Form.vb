@@ -266,7 +266,7 @@ Public Class Friend_Menu_Exe_Icon_Form
 
         Call Friend_Menu_Exe_ListBox_Make()                 ' リストボックスの再表示
 
-        Friend_Menu_Exe_ListBox.SelectedIndex = dtExe_Prog_Select_Entry
+        Friend_Menu_Exe_ListBox.SelectedIndex = dtExe_Prog_Select_Entry - 2
 
     End Sub
 
@@ -342,7 +342,7 @@ Public Class Friend_Menu_Exe_Icon_Form
         ' The list is rebuilt on the warning paths as well.
         Call Friend_Menu_Exe_ListBox_Make()                 ' リストボックスの再表示
 
-        Friend_Menu_Exe_ListBox.SelectedIndex = dtExe_Prog_Select_Entry
+        Friend_Menu_Exe_ListBox.SelectedIndex = dtExe_Prog_Select_Entry - 1
 
     End Sub
 
@@ -443,6 +443,8 @@ Public Class Friend_Menu_Exe_Icon_Form
                 dtExe_Prog(dtExe_Prog_Last_Entry - 1).Image = Friend_Menu_Exe_Image_PictureBox.Image
 
                 Call Friend_Menu_Exe_ListBox_Make()                  ' リストボックスの再表示
+
+                dtExe_Prog_Select_Entry = dtExe_Prog_Last_Entry      ' 削除・更新・移動は追加したエントリが対象
 
             Case "Kaku Name"                                ' 拡張子の重複設定?
 

@@ -169,6 +169,36 @@ Public Class OptionTests
     End Sub
 
     <Fact>
+    Public Sub Up_Hold_And_Delete_After_Add_Act_On_The_Row_Shown()
+        ExeFormAdd("*.aaa", True)
+        Dim up, hold As Integer
+        ShowDialog(New Friend_Menu_Exe_Icon_Form(),
+                   Sub(f)
+                       Dim x = CType(f, Friend_Menu_Exe_Icon_Form)
+                       x.Friend_Menu_Exe_ListBox.SelectedIndex = 0
+                       x.Friend_Menu_Exe_Kaku_TextBox.Text = "*.bbb"
+                       x.Friend_Menu_Exe_Add_Button.PerformClick()
+                       x.Friend_Menu_Exe_ListBox.SelectedIndex = 1
+                       x.Friend_Menu_Exe_UP_Button.PerformClick()
+                       up = x.Friend_Menu_Exe_ListBox.SelectedIndex
+                       x.Friend_Menu_Exe_ListBox.SelectedIndex = 2          ' the add row
+                       x.Friend_Menu_Exe_HOLD_Button.PerformClick()
+                       hold = x.Friend_Menu_Exe_ListBox.SelectedIndex
+                       x.Friend_Menu_Exe_ListBox.SelectedIndex = 0          ' *.bbb's path, a new extension
+                       x.Friend_Menu_Exe_Kaku_TextBox.Text = "*.ccc"
+                       x.Friend_Menu_Exe_Add_Button.PerformClick()
+                       x.Friend_Menu_Exe_Delete_Button.PerformClick()
+                       x.Friend_Menu_Exe_Term_Button.PerformClick()
+                   End Sub)
+
+        Assert.Equal(0, up)
+        Assert.Equal(2, hold)
+        Assert.Equal("*.bbb", Friend_Module_Table.dtExe_Prog(0).Kaku)
+        Assert.Equal("A", CStr(Friend_Module_Table.dtExe_Prog(0).Status))
+        Assert.Equal("D", CStr(Friend_Module_Table.dtExe_Prog(2).Status))
+    End Sub
+
+    <Fact>
     Public Sub Help_Starts_Key_Help_Program_And_Warns_On_Missing_Help()
         Dim fake = Path.Combine(Home, "Friend_of_Shortcut_Key_Help.exe")
         File.WriteAllText(fake, "#!/bin/sh" & vbLf & "touch """ & Home & "/started""" & vbLf)

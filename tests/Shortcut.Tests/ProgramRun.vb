@@ -71,8 +71,9 @@ Friend Module ProgramRun
                  End Sub,
                  Function() Friend_Module_Table.dfMenu_Form_Mode = "TERM" OrElse main.IsDisposed)
         Finally
-            Using q As New Form With {.Opacity = 0, .ShowInTaskbar = False}  ' takes the quit that the program's Application.Exit leaves for the next modal loop
-                AddHandler q.Shown, Sub() q.Close()
+            Using q As New Form With {.Opacity = 0, .ShowInTaskbar = False}, t As New Timer With {.Interval = 500}
+                AddHandler t.Tick, Sub() q.Close()  ' takes the quit that the program's Application.Exit leaves for the next modal loop, seen once the queue is empty
+                AddHandler q.Shown, Sub() t.Start()
                 q.ShowDialog()
             End Using
             Friend_of_Shortcut.My.MyProject.Forms.Friend_Ended_Form = Nothing
